@@ -1,0 +1,52 @@
+Imports ERP.Public.EMVC
+
+''' <summary>
+''' Read-only report model for stock entries and exits, including the supplier. There is no identity
+''' key and it cannot be edited, so it is only listed and printed.
+''' </summary>
+Public Class V_IN_Out_Center
+    Inherits MVC_Classes
+    Public Sub New()
+
+        Z_Type = Table_Type.V_IN_Out_Center
+        Z_Caption = "ورود و خروج"
+        Z_Name_Table = "V_IN_Out_Center"
+        Z_Name_PK = "Code_Sanad"
+        ' Ltrim turns the numeric Code_Sanad into text so that + joins the two columns instead of
+        ' adding them. For code 15 the caption is the document type, a space, then "15".
+        Z_Name_Caption = "Noe_Sanad + ' ' + Ltrim(Code_Sanad)"
+        ' The form is named by a plain string, so renaming the form is not caught by the compiler.
+        Z_Name_Form = "frm_V_IN_Out_Center"
+        IS_Identity = False
+        IS_Editable = False
+        IS_Print = True
+        IS_SMS = False
+        IS_VOIP = False
+        Z_Category = Category.Report
+    End Sub
+    Public Property Code_Sanad As New V_Object("Code_Sanad", "کد سند", V_Object.DataType.Int, 0, True, V_Object.List_View_Type.Always)
+    Public Property Date_Sanad As New V_Object("Date_Sanad", "تاریخ", V_Object.DataType.DateType, 0, True, V_Object.List_View_Type.Always)
+    Public Property Noe_Sanad As New V_Object("Noe_Sanad", "نوع سند", V_Object.DataType.String, 20, False, V_Object.List_View_Type.Always)
+
+    Public Property Code_Product As New V_Object("Code_Product", "کد محصول", True, 130, V_Object.List_View_Type.Always, True, V_Object.DataType.Int)
+    ''' <summary>
+    ''' Code_Product must stay declared above this line. Initializers run in order, and its DB_Name
+    ''' is read here to correlate the product-name subquery with Table_TMP.
+    ''' </summary>
+    Public Property Name_Product As New V_Object(String.Format("(Select {0} From {1} F2 Where {2}.{3}= F2.{3})", New P_Product().Name_Product.DB_Name, New P_Product().Z_Name_Table, Table_TMP, Code_Product.DB_Name), "نام محصول", V_Object.DataType.String, 50, True, V_Object.List_View_Type.Link)
+
+    Public Property Code_P_Color As New V_Object("Code_P_Color", "کد رنگ", V_Object.DataType.Short, 0, False, V_Object.List_View_Type.Always)
+    Public Property Code_Size As New V_Object("Code_Size", "سایز", V_Object.DataType.Byte, 0, False, V_Object.List_View_Type.Always)
+
+    Public Property Input As New V_Object("Input", "ورودی", V_Object.DataType.Short, 0, True, V_Object.List_View_Type.Always)
+    Public Property OutPut As New V_Object("OutPut", "خروجی", V_Object.DataType.Short, 0, True, V_Object.List_View_Type.Always)
+
+    Public Property ShortDescription As New V_Object("ShortDescription", "توضیحات", V_Object.DataType.String, 20000, False, V_Object.List_View_Type.Always)
+    Public Property Code_WareHouse As New V_Object("Code_WareHouse", "انبار", True, 105, V_Object.List_View_Type.Always, True, V_Object.DataType.Int)
+    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, 100, V_Object.List_View_Type.Always, True, V_Object.DataType.Int)
+    Public Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", False, 101, V_Object.List_View_Type.Always, True, V_Object.DataType.Int)
+    ''' <summary>
+    ''' This supplier column exists only in this model. V_IN_Out has no equivalent.
+    ''' </summary>
+    Public Property Code_Provider As New V_Object("Code_Provider", "کد تامین کننده", False, 150, V_Object.List_View_Type.DefaultCode, True, V_Object.DataType.Int)
+End Class
