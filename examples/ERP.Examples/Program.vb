@@ -1,0 +1,14 @@
+''' <summary>
+''' Runs the short example of the part named by the first argument: public, ...
+''' </summary>
+Module Program
+    Function Main(args As String()) As Integer
+        Select Case If(args.Length > 0, args(0).ToLower(), "")
+            Case "public" : Example_Public.Run()
+            Case Else
+                Console.WriteLine("usage: ERP.Examples.exe public")
+                Return 1
+        End Select
+        Return 0
+    End Function
+End Module

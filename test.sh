@@ -1,0 +1,7 @@
+#!/usr/bin/env bash
+# Builds every part and runs all the tests under Mono (forms tests under Xvfb).
+set -euo pipefail
+cd "$(dirname "$0")"
+export MONO_IOMAP=all
+dotnet build ERP.sln
+xvfb-run -a mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe tests/ERP.Tests/bin/Debug/net48/ERP.Tests.dll
