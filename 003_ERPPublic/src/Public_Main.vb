@@ -60,7 +60,7 @@ Public Module Public_Main
         If Convert.IsDBNull(Input) Then Return Nothing
         If Input = Nothing Then Return Nothing
 
-        Return Input.Replace("ى", "ی").Replace("ک", "ك")
+        Return Input.Replace("ى", "ی").Replace("ك", "ک")
 
     End Function
     Public Function PM_ToEnglishNumber(ByVal input As String) As String
@@ -79,7 +79,7 @@ Public Module Public_Main
         Dim Str As String = Nothing
         Dim X As New Random
 
-        For B As Integer = 0 To Length
+        For B As Integer = 1 To Length
             Dim i As Integer = 0
             Do
                 i = X.Next(30, 122)
