@@ -99,6 +99,7 @@ Public Class SAMAN_POS : Inherits ALL_POS
         Event_PosResultReceived(Last_PosResult)
     End Sub
     Private Sub SAMAN_CardSwiped(result As SSP1126.PcPos.Infrastructure.PosResult)
+        Fill_PosResult_SAMAN(result)
         Event_CardSwiped(Last_PosResult)
     End Sub
 
