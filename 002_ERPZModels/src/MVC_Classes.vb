@@ -6,12 +6,34 @@ Public Class MVC_Classes
 
     Enum Noe_Child
         SL_Madrak = 101
+        D_Discount = 140
+        Child = 0
     End Enum
     Enum Category
         Setting = 10
         Anbar = 11
         SHOP = 12
-
+        ' Other names the table models use for the groups above
+        Accounting_financial = Setting
+        C0010_S_Setting_Store = Setting
+        Constants = Setting
+        Operation = Setting
+        FACTORY_Category = Setting
+        Define = SHOP
+        N0012_Customer_Total = SHOP
+        ChangePrice = SHOP
+        SH = SHOP
+        Sales = SHOP
+        sale = SHOP
+        _SH_Factors = SHOP
+        Sales_Transactions = SHOP
+        World_Do = SHOP
+        Document_Input_And_Output = Anbar
+        ICT = Anbar
+        P_Product = Anbar
+        Report = Anbar
+        Warehouse = Anbar
+        Other = 0
     End Enum
     ''' <summary>
     ''' Every member has an explicit value, so reordering or inserting members leaves existing
@@ -109,6 +131,19 @@ Public Class MVC_Classes
         V_P_Sum = 232
         V_IN_Out_Center = 233
         V_IN_Out_Center_List = 234
+        ' Other names the table models use for the types above
+        S_User = 100
+        Form_Registered = 106
+        S_Notification_F = 110
+        N0116_S_Customer_Turnover = 116
+        z_User_Log = 118
+        z_sync_Error = 119
+        z_sync_OK = 120
+        Document_Item = 152
+        Document = 153
+        WS_Input_F = 157
+        _Fact = 206
+        SH_Invoice_Detailes = 208
     End Enum
 
     ''' <summary>

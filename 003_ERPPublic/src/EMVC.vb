@@ -3,6 +3,19 @@ Imports Newtonsoft.Json
 Public Class EMVC
     Public Enum Category
         xNot
+        Setting = 10
+        Anbar = 11
+        SHOP = 12
+        Basic_Struct = Setting
+        Saves = Setting
+        SMS_Setting = Setting
+        Basic_System = Anbar
+        Logistics = Anbar
+        Warehouse_Sahamdari = Anbar
+        Финансы = Anbar
+        Stimolsof = Anbar
+        Sell = SHOP
+        Warranty = SHOP
     End Enum
     Public Enum Noe_Child
         xNot
@@ -10,6 +23,24 @@ Public Class EMVC
     Public Enum Table_Type
         xNot
         SMS_Panel
+        S_DiscountFaulty = 113
+        S_Footer = 115
+        P_TaxCategory_Enum = 133
+        New_Base_Information = 151
+        frm_W_Output_Items = 154
+        frm_W_Transporter = 155
+        frm_W_Transport = 156
+        WS_Input_Items = 158
+        SMS_List_Send = 170
+        SMS_Send_OK = 171
+        S_POS = 205
+        Z_SH_Checkout = 210
+        SH_Order_Change = 213
+        SH_Order_Faulty = 214
+        Z_SH_DepositBank = 218
+        SH_Stock_Taking = 219
+        SH_Stock_Taking_Items = 220
+        V_IN_Out_Center_List = 234
     End Enum
 
     Public Class V_Object
@@ -36,6 +67,124 @@ Public Class EMVC
             BigInt_
             GUID_
             Decimal_30_
+            ' Other names the table models and UC_TextBox use for the kinds above
+            _Nvarchar = Varchar_
+            _Nvarchar_Max = Varchar_
+            DT_Text_NotNul = Varchar_
+            MString = Varchar_
+            NStr = Varchar_
+            NVarChar = Varchar_
+            NvarChar_or_MultiLanguage = Varchar_
+            Str = Varchar_
+            [String] = Varchar_
+            STRING_100 = Varchar_
+            Text = Varchar_
+            Varchar = Varchar_
+            vstring = Varchar_
+            Z_Code_Eghtesadi = Varchar_
+            Z_Password = Varchar_
+            Z_Mail = Varchar_
+            Z_Other = Varchar_
+            _Int = Int_
+            DT_ID_Item = Int_
+            Int = Int_
+            [Integer] = Int_
+            Num_int = Int_
+            Number = Int_
+            Numeric = Int_
+            dbint2 = Int_
+            Z_Code = Int_
+            [Short] = Smallint_
+            SmallInt = Smallint_
+            Guid_String = Smallint_
+            Z_Zarib = Smallint_
+            _Date = Date_
+            [Date] = Date_
+            Date_Persia = Date_
+            Date_Shamsi = Date_
+            DateTimeSh = Date_
+            DateType = Date_
+            Persian_Date = Date_
+            Shamsi = Date_
+            Varchar_Date = Date_
+            [Char] = Date_
+            Str_Tel = Tel_
+            Tel = Tel_
+            Z_Tel = Tel_
+            _Bool = Bit_
+            Bit = Bit_
+            Bool = Bit_
+            [Boolean] = Bit_
+            Check = Bit_
+            Confirm = Bit_
+            DT_Bit_NotNull = Bit_
+            MBolean = Bit_
+            _Status = Tiny_
+            Bool_Status = Tiny_
+            [Byte] = Tiny_
+            Combo_Box = Tiny_
+            Fix_List = Tiny_
+            MByte = Tiny_
+            More = Tiny_
+            MultiReference = Tiny_
+            Status = Tiny_
+            StatusType = Tiny_
+            TinyInt = Tiny_
+            Type = Tiny_
+            Z_Wan_Mamad = Tiny_
+            Real = Num_Text_
+            Z_Barcode = Num_Text_
+            _DateTime = Time_
+            Date_Create_SQL = Time_
+            Date_MiladiDateTimeR = Time_
+            Date_Time = Time_
+            Date_Time_With_UserName = Time_
+            DateTime = Time_
+            Datetime_miladi = Time_
+            DateTmie_Miladi = Time_
+            DT_DateTime_NotNull = Time_
+            MDate = Time_
+            Dbfloat = Real_
+            Float = Real_
+            Money_ND2 = Real_
+            Z_ErtebathTahzilerClose = Real_
+            _Money = Money_
+            Currency = Money_
+            Decimal_Number = Money_
+            Money = Money_
+            MobPol_4Num = Money_
+            Z_Money = Money_
+            Image = Image_
+            Mobile = Mobile_
+            Str_Number = Mobile_
+            UnicodeStr = Mobile_
+            Z_Mobile = Mobile_
+            Binary = Varbinary_
+            BigInt = BigInt_
+            Code_Link = BigInt_
+            dbbigint = BigInt_
+            [Long] = BigInt_
+            MLong = BigInt_
+            NEWID_Number = BigInt_
+            DT_ID_int_NotNul = BigInt_
+            ForeignKey = BigInt_
+            INT_FK = BigInt_
+            Link = BigInt_
+            List = BigInt_
+            ListformID = BigInt_
+            Numeric_Code = BigInt_
+            Reference = BigInt_
+            String_List = BigInt_
+            Table_ID = BigInt_
+            Z_Volume = BigInt_
+            _UniqueIdentifier = GUID_
+            ByteArray = GUID_
+            Guid = GUID_
+            MGUID = GUID_
+            NEWID = GUID_
+            UniqueIdentifier = GUID_
+            [Decimal] = Decimal_30_
+            Z_ErtebathTahzilerOpen = Decimal_30_
         End Enum
         Public Enum List_View_Type
             Not_SMA
@@ -44,6 +193,74 @@ Public Class EMVC
             Not_Report
             Only_View
             Only_SMA
+            ' Other names the table models use for the kinds above
+            _Both = SMA_Report
+            All = SMA_Report
+            All_View = SMA_Report
+            Always = SMA_Report
+            Both = SMA_Report
+            Columns = SMA_Report
+            Display = SMA_Report
+            Dont_Show = SMA_Report
+            Enabled = SMA_Report
+            First_Column = SMA_Report
+            IS_VIEW = SMA_Report
+            ListView_Show = SMA_Report
+            Main = SMA_Report
+            Normal = SMA_Report
+            Show = SMA_Report
+            Show_in_list = SMA_Report
+            Show_Open_MS_Access = SMA_Report
+            T_Update = SMA_Report
+            [True] = SMA_Report
+            Visible = SMA_Report
+            DefaultCode = Not_SMA
+            Disable_Edit = Not_SMA
+            Disabled = Not_SMA
+            Edit = Not_SMA
+            Edit_View = Not_SMA
+            False_ = Not_SMA
+            Form = Not_SMA
+            Hidden = Not_SMA
+            Hide = Not_SMA
+            Hide_Open_MS_Access = Not_SMA
+            IS_VIEW_1 = Not_SMA
+            Just_MVC = Not_SMA
+            List = Not_SMA
+            ListView_Hide = Not_SMA
+            Master = Not_SMA
+            Non_Visible = Not_SMA
+            NoVisible = Not_SMA
+            Show_Code_And_Link = Not_SMA
+            Show_List_All = Not_SMA
+            Show_List_Edit = Not_SMA
+            T_List_View = Not_SMA
+            Filter = Report
+            Show_in_Search = Report
+            _None = Not_Report
+            Show_List_None = Not_Report
+            _List_View = Only_SMA
+            Add_Item_Full = Only_SMA
+            Calculated = Only_SMA
+            Column_New = Only_SMA
+            CustomQ = Only_SMA
+            DB_View = Only_SMA
+            Display_Only = Only_SMA
+            Link = Only_SMA
+            ListView_Select = Only_SMA
+            NoEdit = Only_SMA
+            Out = Only_SMA
+            Show_Calculate = Only_SMA
+            Show_in_MVC = Only_SMA
+            Show_in_Result = Only_SMA
+            Show_List_All_AS_S = Only_SMA
+            Sort_Search = Only_SMA
+            Summary_Number = Only_SMA
+            T_All_View = Only_SMA
+            In_Visible = Only_View
+            Non_Visualize = Only_View
+            Sub_Query = Only_View
+            Uniq_View = Only_View
         End Enum
         <Newtonsoft.Json.JsonIgnore()>
         Public Obj As Object
@@ -108,14 +325,17 @@ Public Class EMVC
             If DB_Name.StartsWith("List") Then xDataType = DataType.SL_List_
             New_All(DB_Name, Caption, xDataType, 0, xIS_Required, List_View, DataType.BigInt_)
         End Sub
-        Public Sub New(DB_Name As String, Caption As String, xIS_Required As Boolean, Noe_List As Integer, List_View As List_View_Type, IS_Print As Boolean, Optional xDataType_SH As DataType = DataType.BigInt_)
+        Public Sub New(DB_Name As String, Caption As String, xIS_Required As Boolean, Noe_List As Integer, Optional List_View As List_View_Type = List_View_Type.Not_SMA, Optional IS_Print As Boolean = False, Optional xDataType_SH As DataType = DataType.BigInt_)
             Z_Type = Noe_List
             Me.IS_Print = IS_Print
             New_All(DB_Name, Caption, DataType.SH_List, 0, xIS_Required, List_View, DataType.BigInt_)
         End Sub
 
-        Public Sub New(DB_Name As String, Caption As String, xDataType As DataType, Max_Len As Integer, xIS_Required As Boolean, List_View As List_View_Type)
+        Public Sub New(DB_Name As String, Caption As String, xDataType As DataType, Optional Max_Len As Integer = 0, Optional xIS_Required As Boolean = False, Optional List_View As List_View_Type = List_View_Type.SMA_Report)
             New_All(DB_Name, Caption, xDataType, Max_Len, xIS_Required, List_View)
+        End Sub
+        Public Sub New(DB_Name As String, Caption As String, xDataType As Integer, Max_Len As Integer, xIS_Required As Boolean, List_View As List_View_Type)
+            Me.New(DB_Name, Caption, CType(xDataType, DataType), Max_Len, xIS_Required, List_View)
         End Sub
         Private Sub New_All(DB_Name As String, Caption As String, xDataType As DataType, Max_Len As Integer, xIS_Required As Boolean, List_View As List_View_Type, Optional xDataType_SH As DataType = DataType.BigInt_)
             Me.DB_Name = DB_Name
