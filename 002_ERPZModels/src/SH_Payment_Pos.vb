@@ -66,7 +66,7 @@ Public Class SH_Payment_Pos
 
         IS_Manual = New V_Object("IS_Manual", "ثبت دستی", _Bool, 0, True, _Both)
 
-        Status = New V_Object("Status", "وضعیت", _Status, 0, True, _None)
+        Status = New V_Object("Status", "وضعیت", V_Object.DataType._Status, 0, True, _None)
 
         Date_Create = New V_Object("Date_Create", "تاریخ ثبت اولیه", _DateTime, 0, True, _None)
 

@@ -35,7 +35,7 @@ Public Class S_Cashier : Inherits MVC_Classes
         ' Correlated subquery: {3} appears on both sides, so the store code column must have the
         ' same name in S_Store and here. If no store matches, the name is NULL. If several match,
         ' SQL Server fails with a subquery that returned more than one value.
-        Name_Store = New V_Object(String.Format("(Select {0} From {1} F2 Where {2}.{3}= F2.{3})", New S_Store().Name_Store.DB_Name, New S_Store().Z_Name_Table, Table_TMP, Code_Store.DB_Name), "فروشگاه", V_Object.DataType.String, 50, True, V_Object.List_View_Type.Hide)
+        Name_Store = New V_Object(String.Format("(Select {0} From {1} F2 Where {2}.{3}= F2.{3})", New S_Store().Name_Store.DB_Name, New S_Store().Z_Name_Table, Table_TMP, Code_Store.DB_Name), "فروشگاه", V_Object.DataType.String, 50, True, V_Object.List_View_Type.Only_View)
 
         Z_Type = Table_Type.S_Cashier
         Z_Caption = "صندوق"

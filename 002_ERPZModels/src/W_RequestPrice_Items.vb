@@ -20,12 +20,12 @@ Public Class W_RequestPrice_Items : Inherits MVC_Classes
 	''' Code_Product must stay declared above, because its DB_Name is read while this initializer
 	''' runs.
 	''' </summary>
-	Public Property Name_Product As New V_Object("(Select " & New P_Product().Name_Product.DB_Name & " From " & New P_Product().Z_Name_Table & " F2 Where " & Table_TMP & "." & Code_Product.DB_Name & "= F2." & Code_Product.DB_Name & ")", "نام محصول", V_Object.DataType.String, 50, True, V_Object.List_View_Type.Hide)
+	Public Property Name_Product As New V_Object("(Select " & New P_Product().Name_Product.DB_Name & " From " & New P_Product().Z_Name_Table & " F2 Where " & Table_TMP & "." & Code_Product.DB_Name & "= F2." & Code_Product.DB_Name & ")", "نام محصول", V_Object.DataType.String, 50, True, V_Object.List_View_Type.Only_View)
 	''' <summary>
 	''' Takes the product's price row with the highest ID_NewPrice. A product with no rows shows 0
 	''' instead of NULL.
 	''' </summary>
-	Public Property LastPrice As New V_Object("IsNull((Select TOP 1 " & "NewPrice" & " From " & "SH_NewPrice_Items" & " F2 Where " & Table_TMP & "." & Code_Product.DB_Name & "= F2." & Code_Product.DB_Name & " Order By " & "ID_NewPrice" & " Desc),0)", "آخرین قیمت", V_Object.DataType.Money, 10, True, V_Object.List_View_Type.Hide)
+	Public Property LastPrice As New V_Object("IsNull((Select TOP 1 " & "NewPrice" & " From " & "SH_NewPrice_Items" & " F2 Where " & Table_TMP & "." & Code_Product.DB_Name & "= F2." & Code_Product.DB_Name & " Order By " & "ID_NewPrice" & " Desc),0)", "آخرین قیمت", V_Object.DataType.Money, 10, True, V_Object.List_View_Type.Only_View)
 
 	Public Property PriceReq As New V_Object("PriceReq", "مبلغ درخواستی", V_Object.DataType.Money, 0, True, V_Object.List_View_Type.True)
 	Public Property PriceOK As New V_Object("PriceOK", "مبلغ تایید شده", V_Object.DataType.Money, 0, False, V_Object.List_View_Type.True)

@@ -25,7 +25,7 @@ Public Class W_Return_Items : Inherits MVC_Classes
 	''' Code_Product must stay declared above, because its DB_Name is read while this initializer
 	''' runs.
 	''' </summary>
-	Public Property Name_Product As New V_Object("(Select " & New P_Product().Name_Product.DB_Name & " From " & New P_Product().Z_Name_Table & " F2 Where " & Table_TMP & "." & Code_Product.DB_Name & "= F2." & Code_Product.DB_Name & ")", "نام محصول", V_Object.DataType.String, 50, True, V_Object.List_View_Type.Hide)
+	Public Property Name_Product As New V_Object("(Select " & New P_Product().Name_Product.DB_Name & " From " & New P_Product().Z_Name_Table & " F2 Where " & Table_TMP & "." & Code_Product.DB_Name & "= F2." & Code_Product.DB_Name & ")", "نام محصول", V_Object.DataType.String, 50, True, V_Object.List_View_Type.Only_View)
 
 	''' <summary>
 	''' W_Return.Num_Items sums this column per return. Num_Recive is not part of that total.
