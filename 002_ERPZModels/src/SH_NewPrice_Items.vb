@@ -24,7 +24,7 @@ Public Class SH_NewPrice_Items
     Public Property DatePrice As EMVC.V_Object = New EMVC.V_Object(" (Select Date_SH_NewPrice FROM SH_NewPrice F2 WHERE F2." & Code_NewPrice.DB_Name & " = " & Table_TMP & "." & Code_NewPrice.DB_Name & ") ", "تاریخ", EMVC.V_Object.DataType.MobPol_4Num, 10, True, EMVC.V_Object.List_View_Type.In_Visible)
     Public Property LastPrice As EMVC.V_Object = New EMVC.V_Object("IsNull((Select TOP 1 NewPrice From SH_NewPrice_Items F2 Where " & Table_TMP & "." & Code_Product.DB_Name & "= F2." & Code_Product.DB_Name & " Order By " & ID_NewPrice.DB_Name & " Desc),0)", "آخرین قیمت", EMVC.V_Object.DataType.MobPol_4Num, 10, True, EMVC.V_Object.List_View_Type.Out)
     Public Property Code_User As EMVC.V_Object = New EMVC.V_Object(" (Select Name_User +' '+ Fame_User FROM S_User_Setting U INNER JOIN SH_NewPrice F2 ON U.Code_User = F2.Code_USER WHERE F2." & Code_NewPrice.DB_Name & " = " & Table_TMP & "." & Code_NewPrice.DB_Name & ") ", "کاربر", EMVC.V_Object.DataType.NStr, 10, True, EMVC.V_Object.List_View_Type.In_Visible)
-    Public Property NewPrice As EMVC.V_Object = New EMVC.V_Object("NewPrice", "قیمت جدید", False, 130, EMVC.V_Object.List_View_Type.Show, True, EMVC.V_Object.DataType.Int)
+    Public Property NewPrice As EMVC.V_Object = New EMVC.V_Object("NewPrice", "قیمت جدید", EMVC.V_Object.DataType.MobPol_4Num, 0, False, EMVC.V_Object.List_View_Type.Show)
     Public Property NEWID_Faktor As EMVC.V_Object = New EMVC.V_Object("NEWID_Faktor", "NEWID_Faktor", EMVC.V_Object.DataType.BigInt, 0, False, EMVC.V_Object.List_View_Type.Edit)
 
 

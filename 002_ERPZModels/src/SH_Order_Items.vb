@@ -54,7 +54,7 @@ Public Class SH_Order_Items
         Z_Type = Table_Type.SH_Order_Items
         Z_Caption = "اقلام فاکتور فروش"
         Z_Name_PK = "ID_Order"
-        Z_Name_Caption = "'فاکتور شماره ' + Ltrim(Code_W_Order)"
+        Z_Name_Caption = "'فاکتور شماره ' + Ltrim(Code_Order)"
         Z_Name_Form = "frm_W_Order"
         IS_Identity = True
         IS_Editable = True

@@ -5,7 +5,7 @@ Public Class SH_Payment_BON
 
 #Region "Column"
     Public Property Code_Payment_BON As New V_Object("Code_Payment_BON", "کد رسید بن", V_Object.DataType.Bigint, 0, True, V_Object.List_View_Type.Display)
-    Public Property Code_Order As New V_Object("Code_Order", "شماره فاکتور", True, 153, V_Object.List_View_Type.Display, True, V_Object.DataType.ListformID)
+    Public Property Code_Order As New V_Object("Code_Order", "شماره فاکتور", True, 207, V_Object.List_View_Type.Display, True, V_Object.DataType.ListformID)
     ''' <summary>
     ''' Read from SH_Order through Code_Order, so it is NULL when the voucher's order row does
     ''' not exist.

@@ -5,8 +5,9 @@ Module Program
     Function Main(args As String()) As Integer
         Select Case If(args.Length > 0, args(0).ToLower(), "")
             Case "public" : Example_Public.Run()
+            Case "models" : Example_Models.Run()
             Case Else
-                Console.WriteLine("usage: ERP.Examples.exe public")
+                Console.WriteLine("usage: ERP.Examples.exe public|models")
                 Return 1
         End Select
         Return 0
