@@ -219,6 +219,16 @@ Public Class ModelsTests
     End Sub
 
     <Fact>
+    Public Sub Set_SMS_List_Adds_The_Listed_Columns_To_Magic_SMS()
+        Dim Magic As New ERP.SMS.SMS.Magic_SMS(MVC_Classes.Table_Type.SH_NewPrice_Items, "قیمت", "SH_NewPrice_Items", "ID_NewPrice", System.Drawing.Color.Red)
+        Assert.True(Load_Class(MVC_Classes.Table_Type.SH_NewPrice_Items).Set_SMS_List(Magic))
+        Assert.Equal({"@کد@", "@کد_محصول@", "@نام_محصول@", "@تاریخ@", "@آخرین_قیمت@", "@کاربر@", "@قیمت_جدید@"}, Magic.List_Magic.Select(Function(M) M.Magic_Name).ToArray())
+        Assert.Equal({"SH_NewPrice_Items.", "Code_Product", "کد محصول"}, {Magic.List_Magic(1).Table_Name, Magic.List_Magic(1).Column_Name, Magic.List_Magic(1).Caption})
+        Assert.Equal(" ", Magic.List_Magic(2).Table_Name)
+        Assert.StartsWith("(Select Name_Product From P_Product", Magic.List_Magic(2).Column_Name)
+    End Sub
+
+    <Fact>
     Public Sub Set_RPT_Helpers_Quote_Text_Columns_Only()
         Dim Model As New S_City
         Assert.Equal(" AND S_City.Name_S_City = 'تهران'", Model.Name_S_City.Set_RPT_Param("تهران", "S_City."))
