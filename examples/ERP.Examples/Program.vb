@@ -1,13 +1,14 @@
 ''' <summary>
-''' Runs the short example of the part named by the first argument: public, ...
+''' Runs the short example of the part named by the first argument.
 ''' </summary>
 Module Program
     Function Main(args As String()) As Integer
         Select Case If(args.Length > 0, args(0).ToLower(), "")
             Case "public" : Example_Public.Run()
+            Case "models" : Example_Models.Run()
             Case "pos" : Example_Pos.Run()
             Case Else
-                Console.WriteLine("usage: ERP.Examples.exe public|pos")
+                Console.WriteLine("usage: ERP.Examples.exe public|models|pos|...")
                 Return 1
         End Select
         Return 0
