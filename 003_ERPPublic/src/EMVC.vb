@@ -246,6 +246,9 @@ Public Class EMVC
                 Return Decimal.Parse(Val(Value))
             End If
         End Function
+        Public Sub Set_Param(xPA As Object, Value As Object)
+            xPA.Add("@" & DB_Name, Type, Value, Not IS_Required, Max_Len)
+        End Sub
 
     End Class
 #Region "Object ID"

@@ -246,7 +246,7 @@ Public Class WS_Data_Class
     Public Function WS_Data_Save_SP(ByVal xCls_Object As EMVC, ByVal Code_Data As Long, ByVal SQL_SP_String As String, ByRef ID_IDENTITY As Double) As Boolean
         Dim SQL_Save As String = SQL_SP_String
         Dim xPA_Save As New Data_ParametrCollection
-        xCls_Object.Save_To_Db(xPA_Save)
+        xCls_Object.Save_To_Db(xPA_Save, xCls_Object.Z_Name_PK)
 
         Return E_Data.SQL_ExecuteNonquery(xCls_Object.Z_Caption, SQL_Save, xPA_Save, ID_IDENTITY)
     End Function
