@@ -650,7 +650,7 @@ Close_Err:
 
                     t.Append(" Bigint")
                     AllowInt = True
-                Case "SYSTEM.Decimal"
+                Case "SYSTEM.DECIMAL"
 
 
                     t.AppendFormat(" Decimal(18, 6)")
