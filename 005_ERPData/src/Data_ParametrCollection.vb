@@ -4,7 +4,7 @@
 Public Class Data_ParametrCollection
     Public Params As List(Of Data_Parametr)
 
-    Public Sub Add(ByVal ParametrName As String, ByVal DataType As SqlDbType, ByVal Value As Object, Optional ByVal IS_Nullable As Boolean = True, Optional ByVal Size As Integer = 0)
+    Public Sub Add(ByVal ParametrName As String, ByVal DataType As SqlDbType, ByVal Value As Object, Optional ByVal IS_Nullable As Boolean = False, Optional ByVal Size As Integer = 0)
         If Params Is Nothing Then Params = New List(Of Data_Parametr)
         Params.Add(New Data_Parametr With {.ParametrName = ParametrName, .DataType = DataType, .Value = Value, .IS_Nullable = IS_Nullable, .Size = Size})
     End Sub
