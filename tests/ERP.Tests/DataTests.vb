@@ -35,6 +35,21 @@ Public Class DataTests
         Assert.IsType(Of DBNull)(xPA.Params(1).To_SQL_Paramter().Value)
     End Sub
 
+    <Fact>
+    Public Sub Key_Parameter_Is_Added_Only_To_An_Empty_Collection()
+        Dim WS As New WS_Data_Class
+        WS.E_Data.Dir_Sys = New_Dir()
+        Dim xPA As New Data_ParametrCollection
+        Assert.Null(xPA.Params)
+        Assert.False(WS.WS_Data_Delete(New S_City, 7, xPA))
+        Assert.Equal({"@Code_S_City BigInt 0 7 False"}, Describe(xPA))
+
+        xPA = New Data_ParametrCollection
+        xPA.Add("@Name_EN", SqlDbType.VarChar, "THR")
+        Assert.False(WS.WS_Data_Delete(New S_City, 7, xPA, " Where Name_EN = @Name_EN"))
+        Assert.Equal({"@Name_EN VarChar 3 THR False"}, Describe(xPA))
+    End Sub
+
     Private Shared Function Describe(xPA As Data_ParametrCollection) As String()
         Return xPA.Params.Select(Function(Item) Item.To_SQL_Paramter()).Select(Function(P) String.Join(" ", P.ParameterName, P.SqlDbType, P.Size, P.Value, P.IsNullable)).ToArray()
     End Function
