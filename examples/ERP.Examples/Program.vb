@@ -7,6 +7,7 @@ Module Program
             Case "public" : Example_Public.Run()
             Case "models" : Example_Models.Run()
             Case "pos" : Example_Pos.Run()
+            Case "data" : Example_Data.Run()
             Case Else
                 Console.WriteLine("usage: ERP.Examples.exe public|models|pos|...")
                 Return 1
