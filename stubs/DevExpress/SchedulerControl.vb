@@ -1,0 +1,269 @@
+' Stand-in for DevExpress.XtraScheduler.SchedulerControl and its options: a list of the storage's appointments from the start date, grouped by resource, that opens an appointment on double click or Enter and builds its context menu through PopupMenuShowing.
+Imports System.ComponentModel
+
+Namespace XtraScheduler
+
+    Public Class TimeIndicatorDisplayOptions
+        Public Property ShowOverAppointment As Boolean
+    End Class
+
+    Public Class DayView
+        Public ReadOnly Property TimeRulers As New List(Of TimeRuler)
+        Public Property Enabled As Boolean = True
+        Public Property TimeScale As TimeSpan = TimeSpan.FromMinutes(30)
+        Public Property WorkTime As New TimeOfDayInterval(TimeSpan.FromHours(8), TimeSpan.FromHours(17))
+        Public Property ShowWorkTimeOnly As Boolean
+        Public ReadOnly Property TimeIndicatorDisplayOptions As New TimeIndicatorDisplayOptions
+    End Class
+
+    Public Class WorkWeekView
+        Inherits DayView
+    End Class
+
+    Public Class FullWeekView
+        Inherits DayView
+    End Class
+
+    Public Class SchedulerViewRepository
+        Public ReadOnly Property DayView As New DayView
+        Public ReadOnly Property WorkWeekView As New WorkWeekView
+        Public ReadOnly Property FullWeekView As New FullWeekView
+    End Class
+
+    Public Class NavigationButtonOptions
+        Public Property Visibility As NavigationButtonVisibility
+    End Class
+
+    Public Class SchedulerOptionsView
+        Public Property FirstDayOfWeek As FirstDayOfWeek
+        Public Property EnableAnimation As Boolean
+        ''' <summary>When set, appointments whose ResourceId names no shown resource are left out.</summary>
+        Public Property ShowOnlyResourceAppointments As Boolean
+        Public ReadOnly Property NavigationButtons As New NavigationButtonOptions
+    End Class
+
+    Public Class WorkDaysCollection
+        Inherits List(Of WeekDays)
+        Public Sub BeginUpdate()
+        End Sub
+        Public Sub EndUpdate()
+        End Sub
+    End Class
+
+    Public Delegate Sub AppointmentFormEventHandler(sender As Object, e As AppointmentFormEventArgs)
+    Public Delegate Sub PopupMenuShowingEventHandler(sender As Object, e As PopupMenuShowingEventArgs)
+
+    Public Class SchedulerControl
+        Inherits Control
+        Implements ISupportInitialize
+        Public Event EditAppointmentFormShowing As AppointmentFormEventHandler
+        Public Event PopupMenuShowing As PopupMenuShowingEventHandler
+        Public ReadOnly Property Views As New SchedulerViewRepository
+        Public ReadOnly Property OptionsView As New SchedulerOptionsView
+        Public ReadOnly Property WorkDays As New WorkDaysCollection
+        Public Property MenuManager As Object
+        Private WithEvents AppointmentList As New ListView With {.Dock = DockStyle.Fill, .View = View.Details, .FullRowSelect = True, .HideSelection = False, .MultiSelect = False}
+        Private WithEvents PopupMenu As New ContextMenuStrip
+        Private _DataStorage As SchedulerStorage
+        Private _Start As Date = Today
+        Private _GroupType As SchedulerGroupType
+        Private initializing As Boolean
+
+        Public Sub New()
+            For Each header As String In {"Start", "End", "Subject", "Location", "Description"}
+                AppointmentList.Columns.Add(header, 130)
+            Next
+            AppointmentList.ContextMenuStrip = PopupMenu
+            ContextMenuStrip = PopupMenu
+            Controls.Add(AppointmentList)
+        End Sub
+
+        Public ReadOnly Property DayView As DayView
+            Get
+                Return Views.DayView
+            End Get
+        End Property
+
+        Public Property DataStorage As SchedulerStorage
+            Get
+                Return _DataStorage
+            End Get
+            Set(value As SchedulerStorage)
+                If _DataStorage IsNot Nothing Then
+                    RemoveHandler _DataStorage.AppointmentsInserted, AddressOf StorageChanged
+                    RemoveHandler _DataStorage.AppointmentsChanged, AddressOf StorageChanged
+                    RemoveHandler _DataStorage.AppointmentsDeleted, AddressOf StorageChanged
+                    RemoveHandler _DataStorage.ResourcesChanged, AddressOf StorageChanged
+                End If
+                _DataStorage = value
+                If value IsNot Nothing Then
+                    AddHandler value.AppointmentsInserted, AddressOf StorageChanged
+                    AddHandler value.AppointmentsChanged, AddressOf StorageChanged
+                    AddHandler value.AppointmentsDeleted, AddressOf StorageChanged
+                    AddHandler value.ResourcesChanged, AddressOf StorageChanged
+                End If
+                RefreshData()
+            End Set
+        End Property
+
+        ''' <summary>The first date shown: appointments that end before it are left out.</summary>
+        Public Property Start As Date
+            Get
+                Return _Start
+            End Get
+            Set(value As Date)
+                _Start = value
+                RefreshData()
+            End Set
+        End Property
+
+        Public Property GroupType As SchedulerGroupType
+            Get
+                Return _GroupType
+            End Get
+            Set(value As SchedulerGroupType)
+                _GroupType = value
+                RefreshData()
+            End Set
+        End Property
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+            initializing = True
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+            initializing = False
+            RefreshData()
+        End Sub
+
+        Private Sub StorageChanged(sender As Object, e As EventArgs)
+            RefreshData()
+        End Sub
+
+        ''' <summary>The resources to show, in storage order, without those a FilterResource handler cancels.</summary>
+        Private Function ShownResources() As List(Of Resource)
+            Dim shown As New List(Of Resource)
+            If _DataStorage Is Nothing Then Return shown
+            For Each res As Resource In _DataStorage.Resources
+                If _DataStorage.IsResourceVisible(res) Then shown.Add(res)
+            Next
+            Return shown
+        End Function
+
+        ''' <summary>Rebuilds the list: one group per resource (or per date), the appointments from Start on, by start time.</summary>
+        Public Sub RefreshData()
+            If initializing Then Exit Sub
+            AppointmentList.BeginUpdate()
+            AppointmentList.Items.Clear()
+            AppointmentList.Groups.Clear()
+            If _DataStorage IsNot Nothing Then
+                Dim resources As List(Of Resource) = ShownResources()
+                Dim groups As New Dictionary(Of String, ListViewGroup)
+                If _GroupType = SchedulerGroupType.Resource Then
+                    For Each res As Resource In resources
+                        groups(KeyOf(res.Id)) = AppointmentList.Groups.Add(KeyOf(res.Id), res.Caption)
+                    Next
+                End If
+                Dim shown As New List(Of Appointment)
+                For Each apt As Appointment In _DataStorage.Appointments
+                    If apt.Start < _Start.Date AndAlso apt.End < _Start.Date Then Continue For
+                    Dim res As Resource = resources.Find(Function(r) Object.Equals(r.Id, apt.ResourceId))
+                    If res Is Nothing AndAlso OptionsView.ShowOnlyResourceAppointments Then Continue For
+                    shown.Add(apt)
+                Next
+                shown.Sort(Function(a, b) a.Start.CompareTo(b.Start))
+                For Each apt As Appointment In shown
+                    Dim item As New ListViewItem({apt.Start.ToString("yyyy/MM/dd HH:mm"), apt.End.ToString("yyyy/MM/dd HH:mm"), apt.Subject, apt.Location, apt.Description}) With {.Tag = apt}
+                    If _GroupType <> SchedulerGroupType.None Then
+                        Dim key As String = If(_GroupType = SchedulerGroupType.Resource, KeyOf(apt.ResourceId), apt.Start.ToString("yyyy/MM/dd"))
+                        If Not groups.ContainsKey(key) Then groups(key) = AppointmentList.Groups.Add(key, If(apt.ResourceId Is EmptyResourceId.Id AndAlso _GroupType = SchedulerGroupType.Resource, EmptyResourceId.Id.ToString(), key))
+                        item.Group = groups(key)
+                    End If
+                    AppointmentList.Items.Add(item)
+                Next
+            End If
+            AppointmentList.EndUpdate()
+        End Sub
+
+        Private Shared Function KeyOf(id As Object) As String
+            Return If(id Is Nothing, "", id.GetType().Name & ":" & id.ToString())
+        End Function
+
+        Private Function SelectedAppointment() As Appointment
+            If AppointmentList.SelectedItems.Count = 0 Then Return Nothing
+            Return CType(AppointmentList.SelectedItems(0).Tag, Appointment)
+        End Function
+
+        ''' <summary>Raises EditAppointmentFormShowing for the appointment; no form of its own opens when a handler sets Handled.</summary>
+        Public Sub ShowEditAppointmentForm(apt As Appointment, Optional openRecurrenceForm As Boolean = False)
+            RaiseEvent EditAppointmentFormShowing(Me, New AppointmentFormEventArgs(apt, openRecurrenceForm))
+        End Sub
+
+        Private Sub AppointmentList_DoubleClick(sender As Object, e As EventArgs) Handles AppointmentList.DoubleClick
+            Dim apt As Appointment = SelectedAppointment()
+            If apt IsNot Nothing Then ShowEditAppointmentForm(apt)
+        End Sub
+
+        Private Sub AppointmentList_KeyDown(sender As Object, e As KeyEventArgs) Handles AppointmentList.KeyDown
+            If e.KeyCode = Keys.Enter Then AppointmentList_DoubleClick(sender, e)
+        End Sub
+
+        ''' <summary>Builds the menu's commands, lets PopupMenuShowing change them, and shows what is left.</summary>
+        Private Sub PopupMenu_Opening(sender As Object, e As CancelEventArgs) Handles PopupMenu.Opening
+            Dim popup As New SchedulerPopupMenu
+            popup.Items.Add(New SchedulerMenuItem(SchedulerMenuItemId.NewAppointment, "New Appointment"))
+            popup.Items.Add(New SchedulerMenuItem(SchedulerMenuItemId.NewAllDayEvent, "New All Day Event"))
+            popup.Items.Add(New SchedulerMenuItem(SchedulerMenuItemId.NewRecurringAppointment, "New Recurring Appointment"))
+            popup.Items.Add(New SchedulerMenuItem(SchedulerMenuItemId.NewRecurringEvent, "New Recurring Event"))
+            popup.Items.Add(New SchedulerMenuItem(SchedulerMenuItemId.GotoToday, "Go to Today"))
+            popup.Items.Add(New SchedulerMenuItem(SchedulerMenuItemId.GotoDate, "Go to Date..."))
+            RaiseEvent PopupMenuShowing(Me, New PopupMenuShowingEventArgs(popup))
+            PopupMenu.Items.Clear()
+            For Each mi As SchedulerMenuItem In popup.Items
+                PopupMenu.Items.Add(New ToolStripMenuItem(mi.Caption, Nothing, AddressOf MenuItem_Click) With {.Tag = mi.Id})
+            Next
+            e.Cancel = PopupMenu.Items.Count = 0
+        End Sub
+
+        Private Sub MenuItem_Click(sender As Object, e As EventArgs)
+            Select Case CType(CType(sender, ToolStripItem).Tag, SchedulerMenuItemId)
+                Case SchedulerMenuItemId.NewAppointment : NewAppointment(False, False)
+                Case SchedulerMenuItemId.NewAllDayEvent : NewAppointment(True, False)
+                Case SchedulerMenuItemId.NewRecurringAppointment : NewAppointment(False, True)
+                Case SchedulerMenuItemId.NewRecurringEvent : NewAppointment(True, True)
+                Case SchedulerMenuItemId.GotoToday : Start = Today
+                Case SchedulerMenuItemId.GotoDate
+                    Using dlg As New Form With {.Text = "Go to Date", .FormBorderStyle = FormBorderStyle.FixedDialog, .ClientSize = New Size(220, 70), .StartPosition = FormStartPosition.CenterParent}
+                        Dim picker As New DateTimePicker With {.Value = _Start, .Location = New Point(10, 10), .Width = 200}
+                        Dim ok As New Button With {.Text = "OK", .DialogResult = DialogResult.OK, .Location = New Point(135, 38)}
+                        dlg.Controls.AddRange({picker, ok})
+                        dlg.AcceptButton = ok
+                        If dlg.ShowDialog(Me) = DialogResult.OK Then Start = picker.Value.Date
+                    End Using
+            End Select
+        End Sub
+
+        ''' <summary>A new appointment at the selected appointment's start and resource (else at Start, for the first resource), handed to the edit form.</summary>
+        Private Sub NewAppointment(allDay As Boolean, recurring As Boolean)
+            If _DataStorage Is Nothing Then Exit Sub
+            Dim apt As Appointment = _DataStorage.CreateAppointment(AppointmentType.Normal)
+            Dim selected As Appointment = SelectedAppointment()
+            Dim resources As List(Of Resource) = ShownResources()
+            If selected IsNot Nothing Then
+                apt.ResourceId = selected.ResourceId
+                apt.Start = selected.Start
+            Else
+                If resources.Count > 0 AndAlso _GroupType = SchedulerGroupType.Resource Then apt.ResourceId = resources(0).Id
+                apt.Start = _Start
+            End If
+            If allDay Then
+                apt.Start = apt.Start.Date
+                apt.End = apt.Start.AddDays(1)
+            Else
+                apt.End = apt.Start + DayView.TimeScale
+            End If
+            ShowEditAppointmentForm(apt, recurring)
+        End Sub
+    End Class
+
+End Namespace
