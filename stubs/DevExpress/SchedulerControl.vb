@@ -150,51 +150,57 @@ Namespace XtraScheduler
             Return shown
         End Function
 
-        ''' <summary>Rebuilds the list: one group per resource (or per date), the appointments from Start on, by start time.</summary>
+        ''' <summary>
+        ''' Rebuilds the list from the storage: the appointments that end on or after Start, by start time,
+        ''' each group (a shown resource, or a date) under a header row that carries the resource or date.
+        ''' </summary>
         Public Sub RefreshData()
             If initializing Then Exit Sub
             AppointmentList.BeginUpdate()
             AppointmentList.Items.Clear()
-            AppointmentList.Groups.Clear()
             If _DataStorage IsNot Nothing Then
                 Dim resources As List(Of Resource) = ShownResources()
-                Dim groups As New Dictionary(Of String, ListViewGroup)
-                If _GroupType = SchedulerGroupType.Resource Then
-                    For Each res As Resource In resources
-                        groups(KeyOf(res.Id)) = AppointmentList.Groups.Add(KeyOf(res.Id), res.Caption)
-                    Next
-                End If
                 Dim shown As New List(Of Appointment)
                 For Each apt As Appointment In _DataStorage.Appointments
                     If apt.Start < _Start.Date AndAlso apt.End < _Start.Date Then Continue For
-                    Dim res As Resource = resources.Find(Function(r) Object.Equals(r.Id, apt.ResourceId))
-                    If res Is Nothing AndAlso OptionsView.ShowOnlyResourceAppointments Then Continue For
+                    If OptionsView.ShowOnlyResourceAppointments AndAlso Not resources.Exists(Function(r) Object.Equals(r.Id, apt.ResourceId)) Then Continue For
                     shown.Add(apt)
                 Next
                 shown.Sort(Function(a, b) a.Start.CompareTo(b.Start))
-                For Each apt As Appointment In shown
-                    Dim item As New ListViewItem({apt.Start.ToString("yyyy/MM/dd HH:mm"), apt.End.ToString("yyyy/MM/dd HH:mm"), apt.Subject, apt.Location, apt.Description}) With {.Tag = apt}
-                    If _GroupType <> SchedulerGroupType.None Then
-                        Dim key As String = If(_GroupType = SchedulerGroupType.Resource, KeyOf(apt.ResourceId), apt.Start.ToString("yyyy/MM/dd"))
-                        If Not groups.ContainsKey(key) Then groups(key) = AppointmentList.Groups.Add(key, If(apt.ResourceId Is EmptyResourceId.Id AndAlso _GroupType = SchedulerGroupType.Resource, EmptyResourceId.Id.ToString(), key))
-                        item.Group = groups(key)
-                    End If
-                    AppointmentList.Items.Add(item)
-                Next
+                Select Case _GroupType
+                    Case SchedulerGroupType.Resource
+                        For Each res As Resource In resources
+                            AddGroup(res.Caption, res, shown.FindAll(Function(a) Object.Equals(a.ResourceId, res.Id)))
+                        Next
+                        Dim others As List(Of Appointment) = shown.FindAll(Function(a) Not resources.Exists(Function(r) Object.Equals(r.Id, a.ResourceId)))
+                        If others.Count > 0 Then AddGroup(EmptyResourceId.Id.ToString(), EmptyResourceId.Id, others)
+                    Case SchedulerGroupType.Date
+                        For Each day As Date In shown.Select(Function(a) a.Start.Date).Distinct()
+                            AddGroup(day.ToString("yyyy/MM/dd"), day, shown.FindAll(Function(a) a.Start.Date = day))
+                        Next
+                    Case Else
+                        AddGroup(Nothing, Nothing, shown)
+                End Select
             End If
             AppointmentList.EndUpdate()
         End Sub
 
-        Private Shared Function KeyOf(id As Object) As String
-            Return If(id Is Nothing, "", id.GetType().Name & ":" & id.ToString())
-        End Function
+        Private Sub AddGroup(header As String, tag As Object, appointments As List(Of Appointment))
+            If header IsNot Nothing Then
+                AppointmentList.Items.Add(New ListViewItem(header) With {.Tag = tag, .BackColor = SystemColors.ControlLight, .Font = New Font(Font, FontStyle.Bold)})
+            End If
+            For Each apt As Appointment In appointments
+                AppointmentList.Items.Add(New ListViewItem({apt.Start.ToString("yyyy/MM/dd HH:mm"), apt.End.ToString("yyyy/MM/dd HH:mm"), apt.Subject, apt.Location, apt.Description}) With {.Tag = apt})
+            Next
+        End Sub
 
+        ''' <summary>The selected appointment, or Nothing when none (or a header row) is selected.</summary>
         Private Function SelectedAppointment() As Appointment
             If AppointmentList.SelectedItems.Count = 0 Then Return Nothing
-            Return CType(AppointmentList.SelectedItems(0).Tag, Appointment)
+            Return TryCast(AppointmentList.SelectedItems(0).Tag, Appointment)
         End Function
 
-        ''' <summary>Raises EditAppointmentFormShowing for the appointment; no form of its own opens when a handler sets Handled.</summary>
+        ''' <summary>Raises EditAppointmentFormShowing for the appointment; the stand-in has no edit form of its own to open after it.</summary>
         Public Sub ShowEditAppointmentForm(apt As Appointment, Optional openRecurrenceForm As Boolean = False)
             RaiseEvent EditAppointmentFormShowing(Me, New AppointmentFormEventArgs(apt, openRecurrenceForm))
         End Sub
@@ -243,18 +249,25 @@ Namespace XtraScheduler
             End Select
         End Sub
 
-        ''' <summary>A new appointment at the selected appointment's start and resource (else at Start, for the first resource), handed to the edit form.</summary>
+        ''' <summary>
+        ''' A new appointment, handed to the edit form: at the selected appointment's start and resource,
+        ''' or at Start for the selected resource or date header, else for the first shown resource.
+        ''' </summary>
         Private Sub NewAppointment(allDay As Boolean, recurring As Boolean)
             If _DataStorage Is Nothing Then Exit Sub
             Dim apt As Appointment = _DataStorage.CreateAppointment(AppointmentType.Normal)
-            Dim selected As Appointment = SelectedAppointment()
+            Dim selected As Object = If(AppointmentList.SelectedItems.Count = 0, Nothing, AppointmentList.SelectedItems(0).Tag)
             Dim resources As List(Of Resource) = ShownResources()
-            If selected IsNot Nothing Then
-                apt.ResourceId = selected.ResourceId
-                apt.Start = selected.Start
-            Else
-                If resources.Count > 0 AndAlso _GroupType = SchedulerGroupType.Resource Then apt.ResourceId = resources(0).Id
-                apt.Start = _Start
+            apt.Start = _Start
+            If TypeOf selected Is Appointment Then
+                apt.ResourceId = CType(selected, Appointment).ResourceId
+                apt.Start = CType(selected, Appointment).Start
+            ElseIf TypeOf selected Is Resource Then
+                apt.ResourceId = CType(selected, Resource).Id
+            ElseIf TypeOf selected Is Date Then
+                apt.Start = CDate(selected)
+            ElseIf resources.Count > 0 AndAlso _GroupType = SchedulerGroupType.Resource Then
+                apt.ResourceId = resources(0).Id
             End If
             If allDay Then
                 apt.Start = apt.Start.Date
