@@ -162,7 +162,7 @@ Err_Catch:
     End Function
     Public Function GET_Cradit() As Long
         Dim Cradit As Long
-        Cradit = SMS_W.GetCredit(SMS_User, SMS_Pass, Cradit)
+        SMS_W.GetCredit(SMS_User, SMS_Pass, Cradit)
 
         GET_Cradit = Cradit
     End Function
