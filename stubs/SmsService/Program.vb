@@ -93,6 +93,7 @@ Module Program
     ''' <summary>
     ''' Sends the messages when the credit covers them all: each gets a new id and its delivery status
     ''' (SMS_Int.SMS_Status_Delivery: 3 delivered to a mobile number 09xxxxxxxxx, 2 failed for any other number).
+    ''' Else the provider's error number: 2 data format, 1 empty mobile, 14 credit not enough.
     ''' </summary>
     Function Send(Messages As List(Of String), Mobiles As List(Of String), Ids As List(Of Long)) As Integer
         If Messages.Count <> Mobiles.Count Then Return 2
