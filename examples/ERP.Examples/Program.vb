@@ -8,8 +8,9 @@ Module Program
             Case "models" : Example_Models.Run()
             Case "pos" : Example_Pos.Run()
             Case "data" : Example_Data.Run()
+            Case "sms" : Example_Sms.Run()
             Case Else
-                Console.WriteLine("usage: ERP.Examples.exe public|models|pos|...")
+                Console.WriteLine("usage: ERP.Examples.exe public|models|pos|data|sms|...")
                 Return 1
         End Select
         Return 0
