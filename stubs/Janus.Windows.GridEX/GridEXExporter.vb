@@ -21,11 +21,11 @@ Namespace Export
             Using w As XmlWriter = XmlWriter.Create(stream, New XmlWriterSettings With {.Indent = True, .CloseOutput = False})
                 w.WriteStartDocument()
                 w.WriteProcessingInstruction("mso-application", "progid=""Excel.Sheet""")
-                w.WriteStartElement("Workbook", SS)
+                w.WriteStartElement("", "Workbook", SS)
                 w.WriteAttributeString("xmlns", "ss", Nothing, SS)
-                w.WriteStartElement("Worksheet", SS)
-                w.WriteAttributeString("Name", SS, "Sheet1")
-                w.WriteStartElement("Table", SS)
+                w.WriteStartElement("", "Worksheet", SS)
+                w.WriteAttributeString("ss", "Name", SS, "Sheet1")
+                w.WriteStartElement("", "Table", SS)
                 If IncludeHeaders Then WriteRow(w, cols.Select(Function(c) CObj(c.Caption)))
                 For Each row As GridEXRow In GridEX.GetRows()
                     WriteRow(w, cols.Select(Function(c) row.Cells(c.Index).Value))
@@ -35,13 +35,13 @@ Namespace Export
         End Sub
 
         Private Shared Sub WriteRow(w As XmlWriter, values As IEnumerable(Of Object))
-            w.WriteStartElement("Row", SS)
+            w.WriteStartElement("", "Row", SS)
             For Each v As Object In values
-                w.WriteStartElement("Cell", SS)
+                w.WriteStartElement("", "Cell", SS)
                 If v IsNot Nothing AndAlso Not IsDBNull(v) Then
                     Dim number As Boolean = TypeOf v Is IConvertible AndAlso Not TypeOf v Is String AndAlso Not TypeOf v Is Boolean AndAlso Not TypeOf v Is Date AndAlso IsNumeric(v)
-                    w.WriteStartElement("Data", SS)
-                    w.WriteAttributeString("Type", SS, If(number, "Number", "String"))
+                    w.WriteStartElement("", "Data", SS)
+                    w.WriteAttributeString("ss", "Type", SS, If(number, "Number", "String"))
                     w.WriteString(If(number, Convert.ToString(v, CultureInfo.InvariantCulture), Convert.ToString(v)))
                     w.WriteEndElement()
                 End If
