@@ -407,9 +407,16 @@ Public Class GridEX
                               View.RowHeadersDefaultCellStyle.ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.HorizontalCenter)
     End Sub
 
-    ''' <summary>A ticked check box is written to the data at once.</summary>
-    Private Sub View_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles View.CurrentCellDirtyStateChanged
-        If View.IsCurrentCellDirty AndAlso TypeOf View.CurrentCell Is DataGridViewCheckBoxCell Then View.CommitEdit(DataGridViewDataErrorContexts.Commit)
+    ''' <summary>A click on a row's check box ticks or clears it in the data at once.</summary>
+    Private Sub View_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles View.CellClick
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse Not TypeOf View.Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn Then Exit Sub
+        Dim col As GridEXColumn = DirectCast(View.Columns(e.ColumnIndex).Tag, GridEXColumn)
+        Dim row As DataRowView = TryCast(View.Rows(e.RowIndex).DataBoundItem, DataRowView)
+        If row Is Nothing Then Exit Sub
+        row(col.DataMember) = Not (TypeOf row(col.DataMember) Is Boolean AndAlso CBool(row(col.DataMember)))
+        row.EndEdit()
+        RaiseEvent CellValueChanged(Me, New ColumnActionEventArgs(col))
+        TotalPanel.Invalidate()
     End Sub
 
     Private Sub View_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles View.CellValueChanged

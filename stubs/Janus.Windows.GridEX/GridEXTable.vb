@@ -216,7 +216,7 @@ Public Class GridEXColumn
     End Property
 
     ''' <summary>Copies caption, field, visibility, width and read-only state to the DataGridView column.
-    ''' A Boolean column is the row's check box and stays editable.</summary>
+    ''' A Boolean column is the row's check box, which the grid ticks on a click (GridEX.View_CellClick).</summary>
     Friend Sub ApplyToView()
         If ViewColumn Is Nothing Then Exit Sub
         ViewColumn.HeaderText = xCaption
@@ -225,7 +225,7 @@ Public Class GridEXColumn
         ViewColumn.MinimumWidth = 2
         ViewColumn.Width = Math.Max(xWidth, 2)
         ViewColumn.FillWeight = Math.Max(xWidth, 1)
-        ViewColumn.ReadOnly = xSelectableCells = SelectableCells.None AndAlso Not TypeOf ViewColumn Is DataGridViewCheckBoxColumn
+        ViewColumn.ReadOnly = xSelectableCells = SelectableCells.None OrElse TypeOf ViewColumn Is DataGridViewCheckBoxColumn
         If Table.Grid IsNot Nothing Then Table.Grid.LayoutChanged()
     End Sub
 End Class
