@@ -23,7 +23,7 @@ Partial Class Form_DataAttach
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.txt_Server = New ERP.Tools.UC_TextBox()
-        Me.GroupBox2 = New System.Windows.Forms.GroupBox()
+        Me.GroupBox2 = New GroupBox()
         Me.cmd_Log = New System.Windows.Forms.Button()
         Me.cmd_Data = New System.Windows.Forms.Button()
         Me.txt_Log = New ERP.Tools.UC_TextBox()

@@ -56,11 +56,11 @@ Public Class UC_Date
             Else
                 If Z_Roz_Visible = False Then
                     ' Unlike the full form, the month text is padded as typed, without Val.
-                    Value = (txt_Sal.Text) & "/" & Right("00" & txt_Mah.Text, 2)
+                    Value = (txt_Sal.Text) & "/" & Strings.Right("00" & txt_Mah.Text, 2)
                 Else
                     ' Val strips non-numeric text before padding, for example month "7" and day
                     ' "3" give "1402/07/03". An empty year yields "" whatever month and day hold.
-                    Value = (txt_Sal.Text) & "/" & Right("00" & Val(txt_Mah.Text), 2) & "/" & Right("00" & Val(txt_Roz.Text), 2)
+                    Value = (txt_Sal.Text) & "/" & Strings.Right("00" & Val(txt_Mah.Text), 2) & "/" & Strings.Right("00" & Val(txt_Roz.Text), 2)
                 End If
 
             End If
@@ -76,10 +76,10 @@ Public Class UC_Date
                 Parts = Split(Value, "/")
                 txt_Sal.Text = Parts(0)
                 If Parts.Length > 1 Then
-                    txt_Mah.Text = Right("00" & Parts(1), 2)
+                    txt_Mah.Text = Strings.Right("00" & Parts(1), 2)
                 End If
                 If Parts.Length > 2 Then
-                    txt_Roz.Text = Right("00" & Parts(2), 2)
+                    txt_Roz.Text = Strings.Right("00" & Parts(2), 2)
                 End If
             End If
         End Set
@@ -95,10 +95,10 @@ Public Class UC_Date
             If Value = Nothing Then Exit Property
 
             txt_Sal.Text = PDate.GetYear(Value)
-            txt_Mah.Text = Right("00" & PDate.GetMonth(Value), 2)
+            txt_Mah.Text = Strings.Right("00" & PDate.GetMonth(Value), 2)
             ' Month is set before day because the day limit in TxT_Change reads txt_Mah. Setting
             ' the day first could reset a valid 31 to "01".
-            txt_Roz.Text = Right("00" & PDate.GetDayOfMonth(Value), 2)
+            txt_Roz.Text = Strings.Right("00" & PDate.GetDayOfMonth(Value), 2)
 
         End Set
     End Property
@@ -210,11 +210,11 @@ Public Class UC_Date
         Select Case sender.Name
 
             Case txt_Roz.Name
-                txt_Roz.Text = Right("00" & txt_Roz.Text, 2)
+                txt_Roz.Text = Strings.Right("00" & txt_Roz.Text, 2)
             Case txt_Mah.Name
                 ' Pads a single digit, for example "5" becomes "05". When the box is empty, the
                 ' routine exits above, so the tooltip is not hidden.
-                txt_Mah.Text = Right("00" & txt_Mah.Text, 2)
+                txt_Mah.Text = Strings.Right("00" & txt_Mah.Text, 2)
             Case txt_Sal.Name
         End Select
 

@@ -93,11 +93,11 @@ Public Class UC_Date_Time
             ' parts. Example: "1403/1/5-9:3" fills 1403, 01, 05, 09, 03.
             If Mystring.Length < 2 Then Exit Property
             txt_Sal.Text = Mystring(0).Split("/")(0)
-            txt_Mah.Text = Right("00" & Mystring(0).Split("/")(1), 2)
-            txt_Roz.Text = Right("00" & Mystring(0).Split("/")(2), 2)
+            txt_Mah.Text = Strings.Right("00" & Mystring(0).Split("/")(1), 2)
+            txt_Roz.Text = Strings.Right("00" & Mystring(0).Split("/")(2), 2)
             If Mystring.Count > 1 Then
-                txt_H.Text = Right("00" & Val(Mystring(1).Split(":")(0)), 2)
-                txt_M.Text = Right("00" & Val(Mystring(1).Split(":")(1)), 2)
+                txt_H.Text = Strings.Right("00" & Val(Mystring(1).Split(":")(0)), 2)
+                txt_M.Text = Strings.Right("00" & Val(Mystring(1).Split(":")(1)), 2)
 
             End If
 
@@ -122,11 +122,11 @@ Public Class UC_Date_Time
             ' Nothing is DateTime.MinValue here; it leaves all boxes unchanged.
             If value = Nothing Then Exit Property
             txt_Sal.Text = PDate.GetYear(value)
-            txt_Mah.Text = Right("00" & PDate.GetMonth(value), 2)
+            txt_Mah.Text = Strings.Right("00" & PDate.GetMonth(value), 2)
 
-            txt_Roz.Text = Right("00" & PDate.GetDayOfMonth(value), 2)
-            txt_H.Text = Right("00" & PDate.GetHour(value), 2)
-            txt_M.Text = Right("00" & PDate.GetMinute(value), 2)
+            txt_Roz.Text = Strings.Right("00" & PDate.GetDayOfMonth(value), 2)
+            txt_H.Text = Strings.Right("00" & PDate.GetHour(value), 2)
+            txt_M.Text = Strings.Right("00" & PDate.GetMinute(value), 2)
         End Set
     End Property
     ''' <summary>
@@ -231,13 +231,13 @@ Public Class UC_Date_Time
             Case txt_H.Name
                 ' Val drops trailing non-digits before padding, so "7" becomes "07". Day and month
                 ' are padded without Val.
-                txt_H.Text = Right("00" & Val(txt_H.Text), 2)
+                txt_H.Text = Strings.Right("00" & Val(txt_H.Text), 2)
             Case txt_M.Name
-                txt_M.Text = Right("00" & Val(txt_M.Text), 2)
+                txt_M.Text = Strings.Right("00" & Val(txt_M.Text), 2)
             Case txt_Roz.Name
-                txt_Roz.Text = Right("00" & txt_Roz.Text, 2)
+                txt_Roz.Text = Strings.Right("00" & txt_Roz.Text, 2)
             Case txt_Mah.Name
-                txt_Mah.Text = Right("00" & txt_Mah.Text, 2)
+                txt_Mah.Text = Strings.Right("00" & txt_Mah.Text, 2)
             Case txt_Sal.Name
         End Select
         ToltHelp.Hide(txt_Roz)

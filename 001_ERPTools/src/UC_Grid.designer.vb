@@ -37,7 +37,7 @@ Partial Class UC_Grid
         Me._JanusGrid = New Janus.Windows.GridEX.GridEX()
         Me.BGNT = New System.Windows.Forms.ToolStripComboBox()
         Me.TOPCOUNT = New System.Windows.Forms.ToolStripComboBox()
-        Me._GRP_Find = New System.Windows.Forms.GroupBox()
+        Me._GRP_Find = New GroupBox()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.cmd_Find = New System.Windows.Forms.Button()
         Me.txt_Find = New System.Windows.Forms.TextBox()

@@ -124,7 +124,7 @@ Public Class UC_List_Multi
             Dim xzlist = value.Split(","c)
             If value <> Nothing Then
                 If Load_From_DB() Then
-                    For Each str In xzlist
+                    For Each str As String In xzlist
                         ' Math.Min keeps the index inside both lists when the handler returns more
                         ' codes than names, or fewer.
                         For I = 0 To Math.Min(List_Code.Count, ListBox1.Items.Count) - 1

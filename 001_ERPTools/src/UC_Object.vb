@@ -37,7 +37,7 @@ Public Class UC_Object
     ''' </summary>
     Function GetLeftOffset(ByVal UserControl As Control) As Integer
         Dim LOffset As Integer = 0
-        If Not TypeOf UserControl.Parent Is Form Then
+        If Not TypeOf UserControl.Parent Is System.Windows.Forms.Form Then
             LOffset = UserControl.Parent.Left
             LOffset += GetLeftOffset(UserControl.Parent)
         End If
@@ -48,7 +48,7 @@ Public Class UC_Object
     ''' </summary>
     Function GetTopOffset(ByVal UserControl As Control) As Integer
         Dim LOffset As Integer = 0
-        If Not TypeOf UserControl.Parent Is Form Then
+        If Not TypeOf UserControl.Parent Is System.Windows.Forms.Form Then
             LOffset = UserControl.Parent.Top
             LOffset += GetTopOffset(UserControl.Parent)
         End If

@@ -19,6 +19,23 @@ Public Class Public_Error
         Dim Objects As String
     End Structure
 
+    ''' <summary>
+    ''' The icon and the buttons of frm_MsgBox: OkOnly* show one button, YesNo* three.
+    ''' </summary>
+    Public Enum Msg_Type
+        OkOnlyInfo
+        OkOnlyExcl
+        OkOnlyCrit
+        YesNoInfo
+        YesNoExcl
+        YesNoCrit
+    End Enum
+
+    Public Enum MSG_Button_Type
+        TAID_Enseraf
+        YES_NO
+    End Enum
+
     Public DirectoryName As String
     ''' <summary>
     ''' VB compares an empty string as equal to Nothing, so passing "" also selects the default
