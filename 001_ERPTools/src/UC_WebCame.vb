@@ -33,6 +33,7 @@ Public Class UC_WebCame
     Public Function Z_Start() As Boolean
         Try
             If MyVideoDevices.Count > 0 Then
+                If FinalVideo IsNot Nothing Then FinalVideo.SignalToStop() : FinalVideo.WaitForStop()
                 FinalVideo = New VideoCaptureDevice(MyVideoDevices.Item(ComboBox1.SelectedIndex).MonikerString)
                 FinalVideo.DesiredFrameSize = New Size(320, 240)
                 FinalVideo.DesiredFrameRate = 15

@@ -32,7 +32,7 @@ Namespace DirectShow
 
     ''' <summary>
     ''' Delivers generated frames (a moving bar, the frame number and time) through NewFrame on its
-    ''' own thread from Start until SignalToStop; an unknown device raises VideoSourceError.
+    ''' own thread from Start until SignalToStop; an unknown device, or one another capture holds, raises VideoSourceError.
     ''' </summary>
     Public Class VideoCaptureDevice
         Public Event NewFrame(sender As Object, eventArgs As NewFrameEventArgs)
@@ -42,6 +42,7 @@ Namespace DirectShow
         Private ReadOnly deviceMoniker As String
         Private stopping As Boolean
         Private worker As Thread
+        Private Shared ReadOnly devicesInUse As New HashSet(Of String)
 
         Public Sub New(deviceMoniker As String)
             Me.deviceMoniker = deviceMoniker
@@ -58,9 +59,21 @@ Namespace DirectShow
             stopping = True
         End Sub
 
+        Public Sub WaitForStop()
+            If worker IsNot Nothing Then worker.Join()
+        End Sub
+
         Private Sub Capture()
             If deviceMoniker <> FilterInfoCollection.CameraMoniker Then
                 RaiseEvent VideoSourceError(Me, New VideoSourceErrorEventArgs("No video device: " & deviceMoniker))
+                Exit Sub
+            End If
+            Dim claimed As Boolean
+            SyncLock devicesInUse
+                claimed = devicesInUse.Add(deviceMoniker)
+            End SyncLock
+            If Not claimed Then
+                RaiseEvent VideoSourceError(Me, New VideoSourceErrorEventArgs("The device is in use: " & deviceMoniker))
                 Exit Sub
             End If
             Dim interval As Integer = 1000 \ Math.Max(1, DesiredFrameRate)
@@ -72,6 +85,9 @@ Namespace DirectShow
                 End Using
                 Thread.Sleep(interval)
             Loop
+            SyncLock devicesInUse
+                devicesInUse.Remove(deviceMoniker)
+            End SyncLock
         End Sub
 
         Private Function DrawFrame(number As Long) As Bitmap

@@ -87,4 +87,41 @@ Public Class ToolsSchedulerTests
             Assert.Equal(Day, Got.Start)
         End Using
     End Sub
+
+    ''' <summary>Pumps messages until the camera shows a picture other than Previous (Nothing after 5 seconds).</summary>
+    Private Shared Function NextFrame(Cam As UC_WebCame, Previous As Byte()) As Byte()
+        Dim Until As Date = Now.AddSeconds(5)
+        Do While Now < Until
+            Application.DoEvents()
+            Dim Shown As Byte() = Cam.Value()
+            If Shown IsNot Nothing AndAlso (Previous Is Nothing OrElse Not Shown.SequenceEqual(Previous)) Then Return Shown
+            Threading.Thread.Sleep(20)
+        Loop
+        Return Nothing
+    End Function
+
+    <Fact>
+    Public Sub WebCame_Start_Shows_Frames_Stop_Stops_Them_And_Bytes_Load()
+        Using Host As New Windows.Forms.Form, Cam As New UC_WebCame
+            Host.Controls.Add(Cam)
+            Host.Show()
+            Assert.Equal({"Stand-in Camera"}, Cam.Controls.OfType(Of ComboBox)().Single().Items.Cast(Of String)().ToArray())
+            Dim Frame As Byte() = NextFrame(Cam, Nothing)
+            Assert.True(Cam.Z_Start())
+            Frame = NextFrame(Cam, Frame)
+            Assert.NotNull(Frame)
+            Assert.Equal({&HFF, &HD8}, Frame.Take(2).Select(Function(b) CInt(b)).ToArray())
+            Cam.Z_Stop()
+            Threading.Thread.Sleep(200)
+            Application.DoEvents()
+            Assert.Null(NextFrame(Cam, Cam.Value()))
+            Using Pic As New Drawing.Bitmap(8, 6), ms As New IO.MemoryStream
+                Pic.Save(ms, Drawing.Imaging.ImageFormat.Png)
+                Cam.Z_Load_Byte(ms.ToArray())
+            End Using
+            Assert.Equal(New Drawing.Size(8, 6), Cam.Z_Pic().Size)
+            Cam.Z_Load_Byte(DBNull.Value)
+            Assert.Null(Cam.Value())
+        End Using
+    End Sub
 End Class
