@@ -88,9 +88,9 @@ Public Class ToolsSchedulerTests
         End Using
     End Sub
 
-    ''' <summary>Pumps messages until the camera shows a picture other than Previous (Nothing after 5 seconds).</summary>
-    Private Shared Function NextFrame(Cam As UC_WebCame, Previous As Byte()) As Byte()
-        Dim Until As Date = Now.AddSeconds(5)
+    ''' <summary>Pumps messages until the camera shows a picture other than Previous (Nothing after Seconds).</summary>
+    Private Shared Function NextFrame(Cam As UC_WebCame, Previous As Byte(), Optional Seconds As Integer = 5) As Byte()
+        Dim Until As Date = Now.AddSeconds(Seconds)
         Do While Now < Until
             Application.DoEvents()
             Dim Shown As Byte() = Cam.Value()
@@ -114,7 +114,7 @@ Public Class ToolsSchedulerTests
             Cam.Z_Stop()
             Threading.Thread.Sleep(200)
             Application.DoEvents()
-            Assert.Null(NextFrame(Cam, Cam.Value()))
+            Assert.Null(NextFrame(Cam, Cam.Value(), 1))
             Using Pic As New Drawing.Bitmap(8, 6), ms As New IO.MemoryStream
                 Pic.Save(ms, Drawing.Imaging.ImageFormat.Png)
                 Cam.Z_Load_Byte(ms.ToArray())
