@@ -85,7 +85,6 @@ Partial Class Form_DataAttach
         '
         Me.cmd_Log.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.cmd_Log.BackColor = System.Drawing.Color.SteelBlue
-        Me.cmd_Log.DialogResult = System.Windows.Forms.DialogResult.Yes
         Me.cmd_Log.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.cmd_Log.Location = New System.Drawing.Point(9, 196)
         Me.cmd_Log.Name = "cmd_Log"
@@ -98,7 +97,6 @@ Partial Class Form_DataAttach
         '
         Me.cmd_Data.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.cmd_Data.BackColor = System.Drawing.Color.SteelBlue
-        Me.cmd_Data.DialogResult = System.Windows.Forms.DialogResult.Yes
         Me.cmd_Data.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.cmd_Data.Location = New System.Drawing.Point(9, 152)
         Me.cmd_Data.Name = "cmd_Data"

@@ -81,7 +81,7 @@ Public Class Form_DataAttach
         If (result = System.Windows.Forms.DialogResult.OK) Then
             Dim fileName As String = System.IO.Path.GetFileName(myFile.FileName)
             Dim direName As String = System.IO.Path.GetDirectoryName(myFile.FileName)
-            txt_Data.Text = myFile.FileName
+            txt_Data.Value = myFile.FileName
 
         End If
         Exit Sub
@@ -102,7 +102,7 @@ EL_Error:
         If (result = System.Windows.Forms.DialogResult.OK) Then
             Dim fileName As String = System.IO.Path.GetFileName(myFile.FileName)
             Dim direName As String = System.IO.Path.GetDirectoryName(myFile.FileName)
-            txt_Log.Text = myFile.FileName
+            txt_Log.Value = myFile.FileName
 
         End If
         Exit Sub

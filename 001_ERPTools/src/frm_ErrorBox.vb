@@ -5,7 +5,7 @@ Imports ERP.Public
 ''' <summary>
 ''' Error dialog. Each constructor fills the title, the short message in Label1 and the detail text
 ''' in TextBox1 from a different error source: the custom error object, a general Exception or a
-''' SqlException.
+''' SqlException, and logs it through the Public_Error given.
 ''' </summary>
 Public Class frm_ErrorBox
     Private RALVELIN_Error As Public_Error
@@ -38,6 +38,7 @@ Public Class frm_ErrorBox
         Details = Details & "Object : " & xErr_Sender & vbNewLine
         Details = Details & "Form : " & Form_Name & vbNewLine
         TextBox1.Text = Details
+        RALVELIN_Error.Error_Log(Form_Name, "Error", Details)
     End Sub
     ''' <summary>
     ''' The number comes from xErrObJ.Data("Number") and is blank unless the thrower set it.
@@ -63,6 +64,7 @@ Public Class frm_ErrorBox
         Details = Details & "Object : " & xErrObJ.Source & vbNewLine
         Details = Details & "Form : " & Form_Name & vbNewLine
         TextBox1.Text = Details
+        RALVELIN_Error.Error_Log(xErrObJ, Form_Name, xErrObJ.Source)
     End Sub
     Public Sub New(ByVal RALVELIN_Error As Public_Error, ByVal Form_Name As String, ByVal xErrObJ As SqlException, ByVal xErr_Txt As String)
         Me.RALVELIN_Error = RALVELIN_Error
@@ -84,6 +86,7 @@ Public Class frm_ErrorBox
         Details = Details & "Object : " & xErrObJ.Source & vbNewLine
         Details = Details & "Form : " & Form_Name & vbNewLine
         TextBox1.Text = Details
+        RALVELIN_Error.Error_Log(xErrObJ, Form_Name, xErrObJ.Source)
     End Sub
 #End Region
 
