@@ -36,6 +36,9 @@ Public Class Form_ChildEdit
             Box.Size = New Size(450, 38)
             Box.Text_Auto_Size = UC_Object.Noe_Size.Fixed
         Next
+        txt_Code.Name = "txt_Code"
+        txt_Name.Name = "txt_Name"
+        CmdSave.Name = "CmdSave"
         txt_Code.Caption = "کد:"
         txt_Code.Location = New Point(9, 20)
         txt_Name.Caption = "نام:"

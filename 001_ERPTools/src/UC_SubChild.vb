@@ -270,9 +270,9 @@ Public Class UC_SubChild : Inherits UC_Object
         zChange()
     End Sub
     Private Sub Cmd_Select_Click(sender As Object, e As EventArgs) Handles Cmd_Select.Click
-        Dim c_code As Long = Val(txt_Code.Text)
         Dim frm As Form_ChildList = New Form_ChildList(Me)
         If frm.ShowDialog = Windows.Forms.DialogResult.Yes Then
+            Dim c_code As Long = Val(txt_Code.Text)
             If c_code > 0 Then
                 txt_Code.Text = c_code
                 L_Data()
