@@ -24,13 +24,14 @@ Public Class Form
         CmdExit.UseVisualStyleBackColor = False
         GroupBox1.Anchor = AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
         GroupBox1.Controls.Add(CmdExit)
-        GroupBox1.Location = New Point(3, 232)
+        GroupBox1.Location = New Point(3, 490)
         GroupBox1.Name = "GroupBox1"
-        GroupBox1.Size = New Size(464, 68)
+        GroupBox1.Size = New Size(778, 68)
         GroupBox1.TabStop = False
-        ClientSize = New Size(470, 303)
+        ClientSize = New Size(784, 561)
         Controls.Add(GroupBox1)
         CancelButton = CmdExit
+        Font = New Font("B Traffic", 12.0!, FontStyle.Bold, GraphicsUnit.Point, CType(178, Byte))
         KeyPreview = True
         StartPosition = FormStartPosition.CenterScreen
         GroupBox1.ResumeLayout(False)
