@@ -48,17 +48,20 @@ Public Class Database
         If Rc <> SQLITE_ROW AndAlso Rc <> SQLITE_DONE Then Throw Last_Error()
     End Sub
 
-    ''' <summary>SQLite's last error as SQL Server's error number and message.</summary>
-    Private Function Last_Error() As SqlError
+    ''' <summary>SQLite's last error as SQL Server's error number and message; Verb is the failing statement's first word.</summary>
+    Private Function Last_Error(Optional ByVal Verb As String = "") As SqlError
         Dim Message As String = Utf16(sqlite3_errmsg16(Db))
+        Dim Table As String = Message.Substring(Message.IndexOf(":"c) + 1).Trim.Split("."c)(0)
         Select Case sqlite3_extended_errcode(Db)
-            Case 1555 : Return New SqlError(2627, "Violation of PRIMARY KEY constraint. Cannot insert duplicate key (" & Message & ").")
-            Case 2067 : Return New SqlError(2601, "Cannot insert duplicate key row with unique index (" & Message & ").")
-            Case 787, 275 : Return New SqlError(547, "The statement conflicted with the REFERENCE constraint (" & Message & ").")
-            Case 1299 : Return New SqlError(515, "Cannot insert the value NULL into column (" & Message & ").")
+            Case 1555 : Return New SqlError(2627, "Violation of PRIMARY KEY constraint 'PK_" & Table & "'. Cannot insert duplicate key in object 'dbo." & Table & "'. (" & Message & ")")
+            Case 2067 : Return New SqlError(2601, "Cannot insert duplicate key row in object 'dbo." & Table & "' with unique index. (" & Message & ")")
+            Case 787, 275
+                If Verb = "delete" Then Return New SqlError(547, "The DELETE statement conflicted with the REFERENCE constraint. (" & Message & ")")
+                Return New SqlError(547, "The " & Verb.ToUpper & " statement conflicted with the FOREIGN KEY constraint. (" & Message & ")")
+            Case 1299 : Return New SqlError(515, "Cannot insert the value NULL into column '" & Message.Substring(Message.IndexOf(":"c) + 1).Trim & "'; column does not allow nulls.")
         End Select
-        If Message.StartsWith("no such table") Then Return New SqlError(208, "Invalid object name (" & Message & ").")
-        If Message.StartsWith("no such column") Then Return New SqlError(207, "Invalid column name (" & Message & ").")
+        If Message.StartsWith("no such table") Then Return New SqlError(208, "Invalid object name '" & Table & "'.")
+        If Message.StartsWith("no such column") Then Return New SqlError(207, "Invalid column name '" & Table & "'.")
         If Message.Contains("syntax error") Then Return New SqlError(102, "Incorrect syntax (" & Message & ").")
         Return New SqlError(50000, Message)
     End Function
@@ -76,7 +79,7 @@ Public Class Database
         If Verb = "set" Then Return Nothing
         Dim Sql As String = Translate(Tokens, Scope_Identity)
         Dim Stmt As IntPtr, Tail As IntPtr
-        If sqlite3_prepare16_v2(Db, Sql, -1, Stmt, Tail) <> 0 Then Throw Last_Error()
+        If sqlite3_prepare16_v2(Db, Sql, -1, Stmt, Tail) <> 0 Then Throw Last_Error(Verb)
         Try
             For i As Integer = 1 To sqlite3_bind_parameter_count(Stmt)
                 Dim Param_Name As String = Utf8(sqlite3_bind_parameter_name(Stmt, i))
@@ -87,7 +90,7 @@ Public Class Database
             Dim Result As New Statement_Result
             Dim Count As Integer = sqlite3_column_count(Stmt)
             If Count = 0 Then
-                If sqlite3_step(Stmt) <> SQLITE_DONE Then Throw Last_Error()
+                If sqlite3_step(Stmt) <> SQLITE_DONE Then Throw Last_Error(Verb)
                 Select Case Verb
                     Case "insert" : Result.Command = &HC3
                     Case "delete" : Result.Command = &HC4
@@ -120,7 +123,7 @@ Public Class Database
                 Result.Rows.Add(Row)
                 Rc = sqlite3_step(Stmt)
             End While
-            If Rc <> SQLITE_DONE Then Throw Last_Error()
+            If Rc <> SQLITE_DONE Then Throw Last_Error(Verb)
             Dim Hints As List(Of String()) = Select_Hints(Tokens)
             Result.Columns = New List(Of Column)
             For i As Integer = 0 To Count - 1
