@@ -5,7 +5,7 @@ Module Program
     Function Main(args As String()) As Integer
         Select Case If(args.Length > 0, args(0).ToLower(), "")
             Case "public" : Example_Public.Run()
-            Case "data" : Example_Data.Run()
+            Case "data" : Example_Data.Run(args.Skip(1).ToArray())
             Case Else
                 Console.WriteLine("usage: ERP.Examples.exe public")
                 Return 1
