@@ -23,24 +23,28 @@ Public Class Statement_Result
     Public Command As Integer = &HC1
 End Class
 
-Public Class Database
+Partial Public Class Database
     Public ReadOnly Name As String
     Public ReadOnly Db As IntPtr
+    Public ReadOnly Server As Program
     Public Scope_Identity As Object
+    Public Fmt_Only As Boolean
 
-    Public Sub New(ByVal Name As String, ByVal File As String)
+    Public Sub New(ByVal Name As String, ByVal File As String, ByVal Server As Program)
         Me.Name = Name
+        Me.Server = Server
         If sqlite3_open16(File, Db) <> 0 Then Throw New SqlError(4060, "Cannot open database """ & Name & """ requested by the login. The login failed.")
         sqlite3_busy_timeout(Db, 10000)
         sqlite3_extended_result_codes(Db, 1)
         Run_Plain("PRAGMA foreign_keys = ON")
+        Open_Catalog()
     End Sub
 
     Public Sub Close()
         sqlite3_close(Db)
     End Sub
 
-    Private Sub Run_Plain(ByVal Sql As String)
+    Public Sub Run_Plain(ByVal Sql As String)
         Dim Stmt As IntPtr, Tail As IntPtr
         If sqlite3_prepare16_v2(Db, Sql, -1, Stmt, Tail) <> 0 Then Throw Last_Error()
         Dim Rc As Integer = sqlite3_step(Stmt)
@@ -66,15 +70,7 @@ Public Class Database
         Return New SqlError(50000, Message)
     End Function
 
-    ''' <summary>Runs a T-SQL batch; each statement's result is added to Results. A failing statement ends the batch with its SqlError.</summary>
-    Public Sub Execute(ByVal Sql As String, ByVal Params As Dictionary(Of String, Object), ByVal Results As List(Of Statement_Result))
-        For Each Statement In Split_Statements(Tokenize(Sql))
-            Dim Result As Statement_Result = Execute_Statement(Statement, Params)
-            If Result IsNot Nothing Then Results.Add(Result)
-        Next
-    End Sub
-
-    Private Function Execute_Statement(ByVal Tokens As List(Of Tok), ByVal Params As Dictionary(Of String, Object)) As Statement_Result
+    Public Function Execute_Statement(ByVal Tokens As List(Of Tok), ByVal Params As Dictionary(Of String, Object)) As Statement_Result
         Dim Verb As String = First_Word(Tokens)
         If Verb = "set" Then Return Nothing
         Dim Sql As String = Translate(Tokens, Scope_Identity)
@@ -105,7 +101,7 @@ Public Class Database
             For i As Integer = 0 To Count - 1
                 Declared(i) = Utf16(sqlite3_column_decltype16(Stmt, i))
             Next
-            Dim Rc As Integer = sqlite3_step(Stmt)
+            Dim Rc As Integer = If(Fmt_Only, SQLITE_DONE, sqlite3_step(Stmt))
             While Rc = SQLITE_ROW
                 Dim Row(Count - 1) As Object
                 For i As Integer = 0 To Count - 1

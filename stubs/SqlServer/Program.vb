@@ -30,25 +30,47 @@ Public Class Program
         Loop
     End Function
 
-    ''' <summary>The SQLite file of a database (names compare without case), Nothing when it doesn't exist.</summary>
+    ''' <summary>The SQLite file of a database (names compare without case; an attached one's .attach file names it), Nothing when it doesn't exist.</summary>
     Public Function File_Of(ByVal Name As String) As String
-        For Each F In Directory.GetFiles(Data_Folder, "*.mdf")
-            If String.Equals(Path.GetFileNameWithoutExtension(F), Name, StringComparison.OrdinalIgnoreCase) Then Return F
+        For Each F In Directory.GetFiles(Data_Folder)
+            If Not String.Equals(Path.GetFileNameWithoutExtension(F), Name, StringComparison.OrdinalIgnoreCase) Then Continue For
+            If F.EndsWith(".mdf") Then Return F
+            If F.EndsWith(".attach") Then Return File.ReadAllText(F)
         Next
         Return Nothing
     End Function
 
     Public Function Open(ByVal Name As String) As Database
-        If Name.ToLower = "master" Then Return New Database("master", ":memory:")
+        If Name.ToLower = "master" Then Return New Database("master", ":memory:", Me)
         Dim F As String = File_Of(Name)
         If F Is Nothing Then Throw New SqlError(4060, "Cannot open database """ & Name & """ requested by the login. The login failed.")
-        Return New Database(Name, F)
+        Return New Database(Name, F, Me)
     End Function
+
+    ''' <summary>BACKUP DATABASE ... TO DISK = file WITH INIT: the database written to that file (replacing it).</summary>
+    Public Sub Backup(ByVal Name As String, ByVal Target As String)
+        Dim F As String = File_Of(Name)
+        If F Is Nothing Then Throw New SqlError(911, "Database '" & Name & "' does not exist. Make sure that the name is entered correctly.")
+        If File.Exists(Target) Then File.Delete(Target)
+        Dim Db As New Database(Name, F, Me)
+        Try
+            Db.Run_Plain("VACUUM INTO '" & Target.Replace("'", "''") & "'")
+        Finally
+            Db.Close()
+        End Try
+    End Sub
+
+    ''' <summary>sp_attach_db: the data file becomes the named database, where it lies.</summary>
+    Public Sub Attach(ByVal Name As String, ByVal Data_File As String)
+        If File_Of(Name) IsNot Nothing Then Throw New SqlError(1801, "Database '" & Name & "' already exists. Choose a different database name.")
+        If Not File.Exists(Data_File) Then Throw New SqlError(5120, "Unable to open the physical file """ & Data_File & """. Operating system error 2: ""2(The system cannot find the file specified.)"".")
+        File.WriteAllText(Path.Combine(Data_Folder, Name & ".attach"), Path.GetFullPath(Data_File))
+    End Sub
 
     ''' <summary>A new database: its file, then each batch of the schema script (batches end at GO lines).</summary>
     Public Sub Create(ByVal Name As String, ByVal Schema As String)
         Dim F As String = Path.Combine(Data_Folder, Name & ".mdf")
-        Dim Db As New Database(Name, F)
+        Dim Db As New Database(Name, F, Me)
         Try
             For Each Batch In Regex.Split(Schema, "^\s*GO\s*$", RegexOptions.Multiline Or RegexOptions.IgnoreCase)
                 Db.Execute(Batch, Nothing, New List(Of Statement_Result))

@@ -90,6 +90,62 @@ Friend Module Sqlite
     Public Function sqlite3_bind_blob(ByVal Stmt As IntPtr, ByVal I As Integer, ByVal Value As Byte(), ByVal NByte As Integer, ByVal Destructor As IntPtr) As Integer
     End Function
 
+    <UnmanagedFunctionPointer(CallingConvention.Cdecl)>
+    Public Delegate Sub Sqlite_Function(ByVal Context As IntPtr, ByVal Count As Integer, ByVal Args As IntPtr)
+    <DllImport("sqlite3", CallingConvention:=CallingConvention.Cdecl, CharSet:=CharSet.Unicode)>
+    Public Function sqlite3_create_function16(ByVal Db As IntPtr, ByVal Name As String, ByVal NArg As Integer, ByVal TextRep As Integer, ByVal App As IntPtr, ByVal Func As Sqlite_Function, ByVal [Step] As IntPtr, ByVal Final As IntPtr) As Integer
+    End Function
+    <DllImport("sqlite3", CallingConvention:=CallingConvention.Cdecl)>
+    Public Function sqlite3_value_type(ByVal Value As IntPtr) As Integer
+    End Function
+    <DllImport("sqlite3", CallingConvention:=CallingConvention.Cdecl)>
+    Public Function sqlite3_value_int64(ByVal Value As IntPtr) As Long
+    End Function
+    <DllImport("sqlite3", CallingConvention:=CallingConvention.Cdecl)>
+    Public Function sqlite3_value_double(ByVal Value As IntPtr) As Double
+    End Function
+    <DllImport("sqlite3", CallingConvention:=CallingConvention.Cdecl)>
+    Public Function sqlite3_value_text16(ByVal Value As IntPtr) As IntPtr
+    End Function
+    <DllImport("sqlite3", CallingConvention:=CallingConvention.Cdecl)>
+    Public Function sqlite3_value_bytes16(ByVal Value As IntPtr) As Integer
+    End Function
+    <DllImport("sqlite3", CallingConvention:=CallingConvention.Cdecl)>
+    Public Sub sqlite3_result_null(ByVal Context As IntPtr)
+    End Sub
+    <DllImport("sqlite3", CallingConvention:=CallingConvention.Cdecl)>
+    Public Sub sqlite3_result_int64(ByVal Context As IntPtr, ByVal Value As Long)
+    End Sub
+    <DllImport("sqlite3", CallingConvention:=CallingConvention.Cdecl)>
+    Public Sub sqlite3_result_double(ByVal Context As IntPtr, ByVal Value As Double)
+    End Sub
+    <DllImport("sqlite3", CallingConvention:=CallingConvention.Cdecl, CharSet:=CharSet.Unicode)>
+    Public Sub sqlite3_result_text16(ByVal Context As IntPtr, ByVal Value As String, ByVal NByte As Integer, ByVal Destructor As IntPtr)
+    End Sub
+    <DllImport("sqlite3", CallingConvention:=CallingConvention.Cdecl, CharSet:=CharSet.Unicode)>
+    Public Sub sqlite3_result_error16(ByVal Context As IntPtr, ByVal Message As String, ByVal NByte As Integer)
+    End Sub
+
+    ''' <summary>A SQLite function argument as a .NET value.</summary>
+    Public Function Value_Of(ByVal Value As IntPtr) As Object
+        Select Case sqlite3_value_type(Value)
+            Case 1 : Return sqlite3_value_int64(Value)
+            Case 2 : Return sqlite3_value_double(Value)
+            Case 3 : Return Marshal.PtrToStringUni(sqlite3_value_text16(Value), sqlite3_value_bytes16(Value) \ 2)
+            Case Else : Return Nothing
+        End Select
+    End Function
+
+    Public Sub Result_Of(ByVal Context As IntPtr, ByVal Value As Object)
+        Select Case True
+            Case Value Is Nothing : sqlite3_result_null(Context)
+            Case TypeOf Value Is Long, TypeOf Value Is Integer, TypeOf Value Is Short, TypeOf Value Is Byte, TypeOf Value Is Boolean : sqlite3_result_int64(Context, CLng(Value))
+            Case TypeOf Value Is Double, TypeOf Value Is Single, TypeOf Value Is Decimal : sqlite3_result_double(Context, CDbl(Value))
+            Case TypeOf Value Is Date : sqlite3_result_text16(Context, CDate(Value).ToString("yyyy-MM-dd HH:mm:ss.fff"), -1, TRANSIENT)
+            Case Else : sqlite3_result_text16(Context, Value.ToString, -1, TRANSIENT)
+        End Select
+    End Sub
+
     Public Function Utf16(ByVal P As IntPtr) As String
         If P = IntPtr.Zero Then Return Nothing
         Return Marshal.PtrToStringUni(P)

@@ -113,13 +113,24 @@ Public Module TSql
         Dim Groups As New Stack(Of String) ' the word before each open parenthesis
         Dim Limits As New Dictionary(Of Integer, String) ' TOP n waiting for the end of its SELECT, by depth
         Dim Last_Group_Is_String As Boolean = False
-        Dim Identity_Open As Boolean = False
+        Dim Identity_Open As Boolean = False, Identity_Made As Boolean = False
         Dim i As Integer = 0
         While i < Tokens.Count
             Dim T As Tok = Tokens(i)
             Dim N As Integer = Next_Index(Tokens, i)
             Dim NT As Tok = If(N < Tokens.Count, Tokens(N), New Tok("_"c, ""))
             Dim Prev As Tok = Out.FindLast(Function(X) X.Kind <> "_"c)
+            If T.Kind = "W"c AndAlso T.Text.StartsWith("#") Then T = New Tok("I"c, "[" & T.Text & "]")
+            If T.IsWord("@@trancount") Then T = New Tok("N"c, "0")
+            If (T.IsWord("sys") OrElse T.IsWord("information_schema")) AndAlso NT.Text = "." AndAlso Next_Index(Tokens, N) < Tokens.Count Then
+                Out.Add(New Tok("I"c, "[" & T.Text & "." & Tokens(Next_Index(Tokens, N)).Name & "]"))
+                i = Next_Index(Tokens, N) + 1 : Continue While
+            End If
+            If T.IsWord("constraint") AndAlso Identity_Made AndAlso Tokens.FindIndex(i, Function(X) X.IsWord("primary")) = Next_Index(Tokens, N) Then
+                ' the identity column is the key already
+                Out.RemoveAt(Out.FindLastIndex(Function(X) X.Text = ","))
+                i = Matching_Close(Tokens, Tokens.FindIndex(i, Function(X) X.Text = "(")) + 1 : Continue While
+            End If
             If T.IsWord("N") AndAlso i + 1 < Tokens.Count AndAlso Tokens(i + 1).Kind = "S"c Then
                 i += 1 : Continue While
             End If
@@ -130,6 +141,7 @@ Public Module TSql
                 Select Case T.Text.ToLower
                     Case "isnull" : T = New Tok("W"c, "ifnull")
                     Case "len" : T = New Tok("W"c, "length")
+                    Case "string_agg" : T = New Tok("W"c, "group_concat")
                     Case "getdate", "scope_identity"
                         If T.IsWord("getdate") Then
                             Out.Add(New Tok("W"c, "strftime('%Y-%m-%d %H:%M:%f','now','localtime')"))
@@ -149,6 +161,7 @@ Public Module TSql
                         Out.RemoveRange(K, Out.Count - K)
                         Out.Add(New Tok("W"c, "INTEGER"))
                         Identity_Open = True
+                        Identity_Made = True
                         i = Matching_Close(Tokens, N) + 1 : Continue While
                 End Select
             End If

@@ -28,6 +28,7 @@ Public Class Tds_Session
                     Case &H10 : If Not Login(Data) Then Exit Do
                     Case &H1 : Send(Run_Batch(Encoding.Unicode.GetString(Data, Headers_Length(Data), Data.Length - Headers_Length(Data)), Nothing, False))
                     Case &H3 : Send(Run_Rpc(Data))
+                    Case &H7 : Send(Bulk_Load(Data))
                     Case &H6 : Send(Done(&HFD, &H20, 0, 0))
                     Case Else : Send(Done(&HFD, 0, 0, 0))
                 End Select
@@ -193,7 +194,7 @@ Public Class Tds_Session
         While R.BaseStream.Position < Data.Length
             Dim Param_Name As String = Encoding.Unicode.GetString(R.ReadBytes(R.ReadByte * 2))
             R.ReadByte()
-            Values.Add(New KeyValuePair(Of String, Object)(Param_Name, Read_Value(R)))
+            Values.Add(New KeyValuePair(Of String, Object)(Param_Name, Read_Data(R, Read_Type(R))))
         End While
         If Proc <> "10" AndAlso Proc.ToLower <> "sp_executesql" Then
             Dim W As New Token_Writer
@@ -219,16 +220,35 @@ Public Class Tds_Session
         Return M.ToArray
     End Function
 
-    ''' <summary>One typed RPC parameter value: TYPE_INFO then the value.</summary>
-    Private Function Read_Value(ByVal R As BinaryReader) As Object
-        Dim Type As Integer = R.ReadByte
-        Select Case Type
+    ''' <summary>A TYPE_INFO: the type byte, its length or maximum length (&HFFFF: PLP) and scale.</summary>
+    Private Structure Type_Info
+        Dim Type As Integer
+        Dim Size As Integer
+        Dim Scale As Integer
+    End Structure
+
+    Private Shared Function Read_Type(ByVal R As BinaryReader) As Type_Info
+        Dim T As New Type_Info With {.Type = R.ReadByte}
+        Select Case T.Type
+            Case &H26, &H68, &H6D, &H6E, &H6F, &H24 : T.Size = R.ReadByte
+            Case &H6A, &H6C : T.Size = R.ReadByte : R.ReadByte() : T.Scale = R.ReadByte
+            Case &HA7, &HAF, &HE7, &HEF : T.Size = R.ReadUInt16 : R.ReadBytes(5)
+            Case &HA5, &HAD : T.Size = R.ReadUInt16
+            Case &H22 : T.Size = R.ReadInt32
+            Case &H23, &H63 : T.Size = R.ReadInt32 : R.ReadBytes(5)
+            Case Else : Throw New SqlError(8016, "The incoming TDS protocol stream is incorrect: type 0x" & Hex(T.Type) & " is not supported.")
+        End Select
+        Return T
+    End Function
+
+    ''' <summary>One value of the given TYPE_INFO (an RPC parameter or a bulk-load column).</summary>
+    Private Function Read_Data(ByVal R As BinaryReader, ByVal T As Type_Info) As Object
+        Select Case T.Type
             Case &H26, &H68, &H6D, &H6E, &H6F, &H24
-                R.ReadByte()
                 Dim N As Integer = R.ReadByte
                 If N = 0 Then Return Nothing
                 Dim B As Byte() = R.ReadBytes(N)
-                Select Case Type
+                Select Case T.Type
                     Case &H26
                         Select Case N
                             Case 1 : Return B(0)
@@ -247,8 +267,6 @@ Public Class Tds_Session
                     Case Else : Return New Guid(B)
                 End Select
             Case &H6A, &H6C
-                R.ReadByte() : R.ReadByte()
-                Dim Scale As Integer = R.ReadByte
                 Dim N As Integer = R.ReadByte
                 If N = 0 Then Return Nothing
                 Dim Sign As Byte = R.ReadByte
@@ -257,34 +275,61 @@ Public Class Tds_Session
                 For i As Integer = 0 To Math.Min(B.Length, 12) \ 4 - 1
                     Bits(i) = BitConverter.ToInt32(B, i * 4)
                 Next
-                Return New Decimal(Bits(0), Bits(1), Bits(2), Sign = 0, CByte(Scale))
+                Return New Decimal(Bits(0), Bits(1), Bits(2), Sign = 0, CByte(T.Scale))
             Case &HA7, &HAF, &HE7, &HEF, &HA5, &HAD
-                Dim Max As Integer = R.ReadUInt16
-                Dim Code_Page As Encoding = Encoding.Unicode
-                If Type = &HA7 OrElse Type = &HAF Then Code_Page = Ansi
-                If Type <> &HA5 AndAlso Type <> &HAD Then R.ReadBytes(5)
                 Dim B As Byte()
-                If Max = &HFFFF Then
+                If T.Size = &HFFFF Then
                     B = Read_Plp(R)
                 Else
                     Dim N As Integer = R.ReadUInt16
                     B = If(N = &HFFFF, Nothing, R.ReadBytes(N))
                 End If
-                If B Is Nothing OrElse Type = &HA5 OrElse Type = &HAD Then Return B
-                Return Code_Page.GetString(B)
-            Case &H22, &H23, &H63
-                R.ReadInt32()
-                If Type <> &H22 Then R.ReadBytes(5)
+                If B Is Nothing OrElse T.Type = &HA5 OrElse T.Type = &HAD Then Return B
+                Return If(T.Type = &HA7 OrElse T.Type = &HAF, Ansi, Encoding.Unicode).GetString(B)
+            Case Else
                 Dim N As Integer = R.ReadInt32
                 If N = -1 Then Return Nothing
                 Dim B As Byte() = R.ReadBytes(N)
-                Select Case Type
+                Select Case T.Type
                     Case &H22 : Return B
                     Case &H23 : Return Ansi.GetString(B)
                     Case Else : Return Encoding.Unicode.GetString(B)
                 End Select
         End Select
-        Throw New SqlError(8016, "The incoming TDS RPC protocol stream is incorrect: type 0x" & Hex(Type) & " is not supported.")
+    End Function
+
+    ''' <summary>A bulk load (after INSERT BULK): COLMETADATA, then a ROW token for each row, then DONE.</summary>
+    Private Function Bulk_Load(ByVal Data As Byte()) As Byte()
+        Dim R As New BinaryReader(New MemoryStream(Data))
+        Dim Names As New List(Of String)
+        Dim Types As New List(Of Type_Info)
+        Dim Rows As New List(Of Object())
+        Dim W As New Token_Writer
+        Try
+            Do While R.BaseStream.Position < Data.Length
+                Dim Token As Integer = R.ReadByte
+                If Token = &H81 Then
+                    For i As Integer = 1 To R.ReadUInt16
+                        R.ReadUInt32() : R.ReadUInt16()
+                        Types.Add(Read_Type(R))
+                        Names.Add(Encoding.Unicode.GetString(R.ReadBytes(R.ReadByte * 2)))
+                    Next
+                ElseIf Token = &HD1 Then
+                    Rows.Add(Types.ConvertAll(Function(T) Read_Data(R, T)).ToArray)
+                Else
+                    Exit Do
+                End If
+            Loop
+            Dim Result As Statement_Result
+            SyncLock Server
+                Result = Db.Bulk_Insert(Names, Rows)
+            End SyncLock
+            W.Done(&HFD, &H10, 0, Result.Count)
+        Catch ex As SqlError
+            W.Error_Token(ex.Number, 16, ex.Message)
+            W.Done(&HFD, 2, 0, 0)
+        End Try
+        Return W.ToArray
     End Function
 #End Region
 End Class

@@ -1001,3 +1001,49 @@ CREATE TABLE dbo.WS_Input_Items (
     CONSTRAINT FK_WS_Input_Items_Code_WS_Input FOREIGN KEY (Code_WS_Input) REFERENCES dbo.WS_Input (Code_WS_Input)
 )
 GO
+-- The routines the code calls by name.
+-- Get_Child: the name of a Sub_Child row (SL_Code columns).
+CREATE FUNCTION dbo.Get_Child (@ID_SC bigint) RETURNS varchar(100)
+AS
+BEGIN
+    RETURN (SELECT Name_SC FROM dbo.Sub_Child WHERE ID_SC = @ID_SC)
+END
+GO
+-- Get_List_Full: the names of the Sub_Child rows whose ids a comma-separated list holds (SL_List_ columns).
+CREATE FUNCTION dbo.Get_List_Full (@List varchar(200)) RETURNS varchar(4000)
+AS
+BEGIN
+    RETURN (SELECT STRING_AGG(Name_SC, ',') FROM dbo.Sub_Child WHERE ',' + @List + ',' LIKE '%,' + LTRIM(ID_SC) + ',%')
+END
+GO
+-- HashCode: the code that stands for a key in place of the key itself (Update_SQL with IS_Encrypt).
+CREATE FUNCTION dbo.HashCode (@Name varchar(100), @Value bigint) RETURNS bigint
+AS
+BEGIN
+    RETURN CHECKSUM(@Name, @Value)
+END
+GO
+-- PR_Merg_Sync: merges the rows of a temporary copy (@Table_TMP) into a table by its key: newer rows only with @IS_Date,
+-- the copy's own keys with @IS_Ident, and with @IS_Delete the table's rows the copy lacks (of the branch @Code_Shobe when @Column2 names its column).
+CREATE PROCEDURE dbo.PR_Merg_Sync @Table_Name varchar(100), @Table_TMP varchar(100), @IS_Date bit, @IS_Ident bit, @IS_Delete bit, @Column2 varchar(100), @Code_Shobe int
+AS
+BEGIN
+    DECLARE @PK varchar(100), @Columns varchar(max), @Update varchar(max), @SQL varchar(max)
+    SELECT @PK = k.COLUMN_NAME FROM INFORMATION_SCHEMA.TABLE_CONSTRAINTS t INNER JOIN INFORMATION_SCHEMA.KEY_COLUMN_USAGE k ON k.CONSTRAINT_NAME = t.CONSTRAINT_NAME
+        WHERE t.TABLE_NAME = @Table_Name AND t.CONSTRAINT_TYPE = 'PRIMARY KEY'
+    SELECT @Columns = STRING_AGG(QUOTENAME(COLUMN_NAME), ','), @Update = STRING_AGG(QUOTENAME(COLUMN_NAME) + ' = F2.' + QUOTENAME(COLUMN_NAME), ',')
+        FROM INFORMATION_SCHEMA.COLUMNS WHERE TABLE_NAME = @Table_Name AND COLUMN_NAME <> @PK
+    IF @IS_Ident = 1 SET @Columns = QUOTENAME(@PK) + ',' + @Columns
+    SET @SQL = 'MERGE INTO ' + QUOTENAME(@Table_Name) + ' AS F1 USING ' + QUOTENAME(@Table_TMP) + ' AS F2 ON F1.' + QUOTENAME(@PK) + ' = F2.' + QUOTENAME(@PK)
+        + ' WHEN MATCHED' + CASE WHEN @IS_Date = 1 THEN ' AND F2.Date_Update > F1.Date_Update' ELSE '' END + ' THEN UPDATE SET ' + @Update
+        + ' WHEN NOT MATCHED THEN INSERT (' + @Columns + ') VALUES (F2.' + REPLACE(@Columns, ',', ',F2.') + ')'
+        + CASE WHEN @IS_Delete = 1 THEN ' WHEN NOT MATCHED BY SOURCE' + CASE WHEN ISNULL(@Column2, '') <> '' THEN ' AND F1.' + QUOTENAME(@Column2) + ' = ' + LTRIM(@Code_Shobe) ELSE '' END + ' THEN DELETE' ELSE '' END + ';'
+    IF @IS_Ident = 1 SET @SQL = 'SET IDENTITY_INSERT ' + QUOTENAME(@Table_Name) + ' ON; ' + @SQL + ' SET IDENTITY_INSERT ' + QUOTENAME(@Table_Name) + ' OFF;'
+    EXEC (@SQL)
+END
+GO
+-- PR_List_Tablet: the sync records changed since the tablet's last check.
+CREATE PROCEDURE dbo.PR_List_Tablet @Last_Check varchar(50)
+AS
+    SELECT * FROM dbo.S_Sync_Center WHERE Date_Update > @Last_Check ORDER BY Date_Update
+GO
