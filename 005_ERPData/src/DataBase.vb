@@ -93,7 +93,7 @@ L0:
             ";Integrated Security=False"
 
 
-            SQL_Connection = New SqlClient.SqlConnection("Data Source=" & db_ServerName & ";Initial Catalog=master " & strUserPass)
+            SQL_Connection = New SqlClient.SqlConnection("Data Source=" & Replace(db_ServerName, ":", ",") & ";Initial Catalog=master " & strUserPass)
             SQL_Connection.Open()
 
             Dim Sql_Command As New SqlClient.SqlCommand(SS, SQL_Connection)
@@ -106,7 +106,7 @@ L0:
 
             If SqlError.ErrorCode = &H80131904 And _
                    Left(SqlError.Message, 30) = Left("Unable to open the physical file ", 30) Then
-                SQL_Connection = New SqlClient.SqlConnection("Data Source=" & db_ServerName & "; Initial Catalog=master; Persist Security Info=True;Integrated Security=true ")
+                SQL_Connection = New SqlClient.SqlConnection("Data Source=" & Replace(db_ServerName, ":", ",") & "; Initial Catalog=master; Persist Security Info=True;Integrated Security=true ")
                 Try
                     SQL_Connection.Open()
                     Dim Sql_Command As New SqlClient.SqlCommand(SS, SQL_Connection)

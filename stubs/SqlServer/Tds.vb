@@ -204,7 +204,7 @@ Public Class Tds_Session
         End If
         Dim Params As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
         For i As Integer = 2 To Values.Count - 1
-            Params(Values(i).Key) = Values(i).Value
+            Params(Values(i).Key.TrimEnd) = Values(i).Value ' names compare as SQL Server compares them: without trailing spaces
         Next
         Return Run_Batch(CStr(Values(0).Value), Params, True)
     End Function

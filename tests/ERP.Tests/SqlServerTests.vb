@@ -11,7 +11,7 @@ Imports Xunit
 ''' </summary>
 Public Class SqlServerFixture
     Implements IDisposable
-    Public Const User As String = "erp", Password As String = "erp-pass", Database_Name As String = "ERP_Test"
+    Public Const User As String = "erp", Password As String = "erp-pass", Database_Name As String = "ERP_Test", Branch_Name As String = "ERP_Branch"
     Public ReadOnly Port As Integer
     Public ReadOnly Root As String = IO.Path.Combine(IO.Path.GetTempPath(), "erp_sql_" & Guid.NewGuid.ToString("N"))
     ReadOnly Server As Process
@@ -22,7 +22,7 @@ Public Class SqlServerFixture
         Port = CType(Listener.LocalEndpoint, Net.IPEndPoint).Port
         Listener.Stop()
         Dim Bin As String = AppDomain.CurrentDomain.BaseDirectory
-        Dim Args As String = String.Format("""{0}"" {1} ""{2}"" {3} {4} ""{5}"" {6}", IO.Path.Combine(Bin, "SqlServer.exe"), Port, IO.Path.Combine(Root, "Data"), User, Password, IO.Path.Combine(Bin, "ERP.sql"), Database_Name)
+        Dim Args As String = String.Format("""{0}"" {1} ""{2}"" {3} {4} ""{5}"" {6} {7}", IO.Path.Combine(Bin, "SqlServer.exe"), Port, IO.Path.Combine(Root, "Data"), User, Password, IO.Path.Combine(Bin, "ERP.sql"), Database_Name, Branch_Name)
         Server = Process.Start(New ProcessStartInfo("mono", Args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Server.StandardOutput.ReadLine()
     End Sub
@@ -35,8 +35,8 @@ Public Class SqlServerFixture
         Return Dir
     End Function
 
-    Public Function Open() As DataBase
-        Dim Data As New DataBase With {.Dir_Sys = Dir_Sys()}
+    Public Function Open(Optional ByVal DB As String = Database_Name) As DataBase
+        Dim Data As New DataBase With {.Dir_Sys = Dir_Sys(DB:=DB)}
         Assert.True(Data.Database_Open())
         Return Data
     End Function
@@ -70,9 +70,9 @@ Public Class SqlServerTests
         Return Country
     End Function
 
-    Private Function New_WS() As WS_Data_Class
+    Private Function New_WS(Optional ByVal DB As String = SqlServerFixture.Database_Name) As WS_Data_Class
         Dim WS As New WS_Data_Class
-        Assert.True(WS.WS_First_Load(Fixture.Dir_Sys()))
+        Assert.True(WS.WS_First_Load(Fixture.Dir_Sys(DB:=DB)))
         Return WS
     End Function
 
@@ -263,5 +263,171 @@ Public Class SqlServerTests
         Dim Report As New DataSet
         Assert.True(WS.WS_SQL_Fill_Adaptor("Test", Report, "Select Name_SC From Sub_Child Where ID_SC = 7101", "Child"))
         Assert.Equal("تهران", Report.Tables("Child").Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub Table_To_SQL_Merges_Into_A_Table_And_Copies_Into_A_Temporary_One()
+        Dim Data As DataBase = Fixture.Open()
+        Dim ID As Double
+        Assert.True(Data.SQL_ExecuteNonquery("Test", "Insert into S_Country (Name_S_Country, Name_EN, Status, Date_Update) Values ('مصر', 'EG', 1, GETDATE())", Nothing, ID))
+        Dim Table As DataTable = Nothing
+        Dim xPA As New Data_ParametrCollection
+        xPA.Add("@ID", SqlDbType.BigInt, ID)
+        Assert.True(Data.Open_Data_Table("Test", Table, "Select * From S_Country Where Code_S_Country = @ID", xPA))
+        Table.Rows(0)("Name_EN") = "EGY"
+        Dim Err As String = Nothing
+        Assert.True(Data.Table_To_SQL("Test", "S_Country", Table, "MERGE INTO S_Country AS F1 USING @TMP@ AS F2 ON F1.Code_S_Country = F2.Code_S_Country WHEN MATCHED THEN UPDATE SET Name_EN = F2.Name_EN;", "", Err), Err)
+        Assert.Equal("EGY", Data.Find_Data("Test", "Select Name_EN From S_Country Where Code_S_Country = @ID", xPA))
+        Assert.True(Data.Table_To_SQL("Test", "S_Country", Table, "##Country_Copy", Err), Err)
+        Assert.Equal(1L, Data.Find_Data("Test", "Select Count(*) From ##Country_Copy Where Name_EN = 'EGY'", Nothing))
+    End Sub
+
+    <Fact>
+    Public Sub Sync_Center_Rows_Go_Into_Another_Database()
+        Dim WS As WS_Data_Class = New_WS()
+        Dim ID As Double
+        Assert.True(WS.WS_Data_Table_Save_Class(New_Country("کانادا", "CA"), 0, Nothing, ID))
+        Dim Country As New S_Country
+        Dim Rows As DataTable = WS.WS_Data_Get_Sync_Center(Country, New Date(2024, 1, 1), 1, " Where Date_Update >= @Date_Update AND Name_EN = 'CA'")
+        Assert.Equal(1, Rows.Rows.Count)
+        Dim Branch As WS_Data_Class = New_WS(SqlServerFixture.Branch_Name)
+        Assert.True(Branch.WS_Data_Table_To_SQL(Country, Rows, False))
+        Assert.Equal("CA", Branch.WS_Data_Find_Data(Country, ID, Country.Code_S_Country, Nothing, Nothing, Country.Name_EN))
+        Rows.Rows(0)("Name_EN") = "CAN"
+        Assert.True(Branch.WS_Data_Table_To_SQL(Country, Rows, True))
+        Assert.Equal("CA", Branch.WS_Data_Find_Data(Country, ID, Country.Code_S_Country, Nothing, Nothing, Country.Name_EN))
+        Dim Err As String = Nothing
+        Assert.True(Branch.WS_Data_Table_To_SQL("Test", "Country_Copy", Rows, Err), Err)
+        Assert.True(Branch.WS_Data_Table_To_SQL("Test", "Country_Copy", Rows, Err), Err)
+        Dim Copy As New DataTable
+        Assert.True(Branch.WS_Data_Table_List_SQL("Test", Copy, "Select Name_EN, Date_Update From Country_Copy"))
+        Assert.Equal(1, Copy.Rows.Count)
+        Assert.Equal("CAN", Copy.Rows(0)("Name_EN"))
+        Assert.Equal(GetType(Date), Copy.Columns("Date_Update").DataType)
+    End Sub
+
+    <Fact>
+    Public Sub WS_TMP_Jobs_Edit_Details_In_The_Working_Copy_And_Save_Them()
+        Dim WS As WS_Data_Class = New_WS()
+        Dim Master As New D_Discount
+        Master.Date_Start.Value = "1403/01/01"
+        Master.Date_End.Value = "1403/12/29"
+        Master.Status.Value = 1
+        Master.Date_Create.Value = Now
+        Master.Date_Update.Value = Now
+        Master.Code_User.Value = 1
+        Dim M As Double
+        Assert.True(WS.WS_Data_Table_Save_Class(Master, 0, Nothing, M))
+        For Each Product In {10, 20}
+            Dim Item As New D_Discount_Sub
+            Item.Code_D_Discount.Value = M
+            Item.Code_Product.Value = Product
+            Assert.True(WS.WS_Data_Table_Save_Class(Item, 0))
+        Next
+        Dim Items As New D_Discount_Sub
+        Dim Where As String = " Where Code_D_Discount = " & M
+        Assert.True(WS.WS_Data_TMP_Insert(Items, "NEWID_Faktor", "777", Nothing, Where))
+        Assert.True(WS.WS_Data_TMP_Delete(Items, 20, "Code_Product", SqlDbType.BigInt, " AND NEWID_Faktor = 777"))
+        Dim Working_Copy As New D_Discount_Sub With {.Z_Name_Table = Items.Z_Name_TMP}
+        Assert.True(WS.WS_Data_TMP_Save(Working_Copy, Items, M, "Code_D_Discount", Nothing, " AND F2.NEWID_Faktor = 777"))
+        Dim Table As New DataTable
+        Assert.True(WS.WS_Data_Table_List_SQL("Test", Table, "Select Code_Product, NEWID_Faktor From D_Discount_Sub" & Where))
+        Assert.Equal(1, Table.Rows.Count)
+        Assert.Equal(10L, Table.Rows(0)("Code_Product"))
+        Assert.Equal(777L, Table.Rows(0)("NEWID_Faktor"))
+
+        Assert.True(WS.WS_Data_TMP_Copy(Items, M, "Code_D_Discount", SqlDbType.BigInt, Nothing))
+        Dim xPA As New Data_ParametrCollection
+        xPA.Add("@Code_Brand", SqlDbType.BigInt, 5)
+        Assert.True(WS.WS_Data_TMP_Update(Items, "Code_Brand", Where, xPA))
+        Assert.True(WS.WS_Data_TMP_Update(Items, "Code_Brand", "Code_Brand + 1", Where & " AND Code_Product = 10"))
+        Table = New DataTable
+        Assert.True(WS.WS_Data_Table_List_SQL("Test", Table, "Select Code_Brand From D_Discount_Sub" & Where))
+        Assert.Equal({6L, 6L}, Table.Rows.Cast(Of DataRow).Select(Function(R) R(0)).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub Backup_Then_Attach_Makes_A_Database_Check_First_Opens()
+        Dim WS As WS_Data_Class = New_WS()
+        Dim Backup As String = IO.Path.Combine(Fixture.Root, Guid.NewGuid.ToString("N") & ".bak")
+        Assert.True(WS.WS_BackUp_Data(SqlServerFixture.Database_Name, Backup))
+        Assert.True(IO.File.Exists(Backup))
+        Dim Restored As New WS_Data_Class
+        Restored.E_Data.Dir_Sys = Fixture.Dir_Sys(DB:="ERP_Restored")
+        Assert.True(Restored.E_Data.Load_Server_Dir())
+        Assert.True(Restored.WS_AttachDatabase(Backup, Backup & ".ldf"))
+        Dim Key As String = Nothing
+        Assert.Equal(0, Restored.WS_Check_First(Nothing, Key))
+        Assert.False(Restored.WS_AttachDatabase(Backup, Backup & ".ldf"))
+    End Sub
+
+    ''' <summary>S_Country's table read through a model whose NumericIsoCode is an SL_Code column (a Sub_Child id).</summary>
+    Public Class Country_Region
+        Inherits EMVC
+        Public Property Code_S_Country As New V_Object("Code_S_Country", "کد", V_Object.DataType.BigInt_, 0, True, V_Object.List_View_Type.SMA_Report)
+        Public Property Name_EN As New V_Object("Name_EN", "نام لاتین", V_Object.DataType.Varchar_, 5, True, V_Object.List_View_Type.SMA_Report)
+        Public Property NumericIsoCode As New V_Object("NumericIsoCode", "منطقه", False, EMVC.Noe_Child.xNot, V_Object.List_View_Type.SMA_Report)
+        Public Sub New()
+            Z_Name_Table = "S_Country"
+            Z_Name_PK = "Code_S_Country"
+            Z_Name_Caption = "Name_EN"
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub SL_Code_Columns_Read_Names_Through_Get_Child()
+        Dim Data As DataBase = Fixture.Open()
+        Dim xPA As New Data_ParametrCollection
+        xPA.Add("@ID", SqlDbType.BigInt, 7201)
+        xPA.Add("@Name", SqlDbType.VarChar, "اروپا")
+        Assert.True(Data.SQL_ExecuteNonquery("Test", "Insert into Sub_Child (ID_SC, Name_SC) Values (@ID, @Name); Insert into S_Country (Name_S_Country, Name_EN, NumericIsoCode, Status, Date_Update) Values ('پرتغال', 'PT', @ID, 1, GETDATE())", xPA))
+        Dim Region As New Country_Region
+        Dim xType As SqlDbType
+        Dim Filter As String = Region.Find_SQL("منطقه", xType)
+        Assert.Equal(SqlDbType.VarChar, xType)
+        Dim xPA_Find As New Data_ParametrCollection
+        xPA_Find.Add("@STID", xType, "اروپا")
+        Dim Table As DataTable = Nothing
+        Assert.True(Data.Open_Data_Table("Test", Table, Region.SMA_Report(Filter), xPA_Find))
+        Assert.Equal("PT", Table.Rows(0)("نام لاتین"))
+        Assert.Equal("اروپا", Table.Rows(0)("منطقه"))
+        Table = Nothing
+        Assert.True(Data.Open_Data_Table("Test", Table, Region.SMA_SQL(Nothing, False, Nothing, " AND NumericIsoCode = 7201"), Nothing))
+        Assert.Equal("اروپا", Table.Rows(0)("منطقه"))
+    End Sub
+
+    <Fact>
+    Public Sub Update_SQL_With_Encrypted_Key_Finds_The_Row_By_HashCode()
+        Dim WS As WS_Data_Class = New_WS()
+        Dim ID As Double
+        Dim Country As S_Country = New_Country("مالت", "GR")
+        Assert.True(WS.WS_Data_Table_Save_Class(Country, 0, Nothing, ID))
+        Dim xPA_Hash As New Data_ParametrCollection
+        xPA_Hash.Add("@ID", SqlDbType.BigInt, ID)
+        Dim Hash As Object = WS.E_Data.Find_Data("Test", "Select dbo.HashCode('Code_S_Country', Code_S_Country) From S_Country Where Code_S_Country = @ID", xPA_Hash)
+        Assert.NotEqual(CLng(ID), Hash)
+        Country.Name_EN.Value = "GRC"
+        Dim xPA As New Data_ParametrCollection
+        Country.Save_To_Db(xPA, Country.Z_Name_PK)
+        xPA.Add("@STID", SqlDbType.BigInt, Hash)
+        Assert.True(WS.E_Data.SQL_ExecuteNonquery("Test", Country.Data_Save_SQL(CLng(ID), Nothing, True), xPA))
+        Assert.Equal("GRC", WS.WS_Data_Find_Data(Country, ID, Country.Code_S_Country, Nothing, Nothing, Country.Name_EN))
+    End Sub
+
+    <Fact>
+    Public Sub PR_List_Tablet_And_Find_Data_PR_Read_Sync_Records()
+        Dim WS As WS_Data_Class = New_WS()
+        Dim xPA As New Data_ParametrCollection
+        xPA.Add("@Guid", SqlDbType.UniqueIdentifier, Guid.NewGuid)
+        Assert.True(WS.E_Data.SQL_ExecuteNonquery("Test", "Insert into S_Sync_Center (Description, Code_Store, Status, Date_Update, IP_Client, GUID_Sync, Date_Last_Sync) Values ('tablet', 3, 1, GETDATE(), '127.0.0.1', @Guid, GETDATE())", xPA))
+        Dim Table As New DataTable
+        Assert.True(WS.WS_Data_PR_List_Tablet("2000-01-01", Table))
+        Assert.Equal(xPA.Params(0).Value, Table.Rows(Table.Rows.Count - 1)("GUID_Sync"))
+        Assert.False(WS.WS_Data_PR_List_Tablet("2999-01-01", New DataTable))
+        Dim Find As New Data_ParametrCollection
+        Find.Add("@Last_Check", SqlDbType.VarChar, "2000-01-01")
+        Dim Results As New List(Of Object)
+        Assert.NotNull(WS.WS_Data_Find_Data_PR("PR_List_Tablet @Last_Check", Find, Results))
+        Assert.Contains("tablet", Results)
     End Sub
 End Class

@@ -1001,6 +1001,87 @@ CREATE TABLE dbo.WS_Input_Items (
     CONSTRAINT FK_WS_Input_Items_Code_WS_Input FOREIGN KEY (Code_WS_Input) REFERENCES dbo.WS_Input (Code_WS_Input)
 )
 GO
+-- The working copies (Z_Name_TMP) that the item models edit before WS_Data_TMP_Save merges them back: the item table's columns,
+-- the key a plain column (WS_Data_TMP_Insert copies the rows without it), no references.
+CREATE TABLE dbo.D_Discount_Sub_TMP (
+    ID_Discount bigint NULL,
+    Code_D_Discount bigint NOT NULL,
+    Code_Product bigint NULL,
+    Code_P_Category bigint NULL,
+    Code_Brand bigint NULL,
+    NEWID_Faktor bigint NULL
+)
+GO
+CREATE TABLE dbo.SH_NewPrice_Items_TMP (
+    ID_NewPrice bigint NULL,
+    Code_NewPrice bigint NOT NULL,
+    Code_Product bigint NOT NULL,
+    NewPrice bigint NULL,
+    NEWID_Faktor bigint NULL
+)
+GO
+CREATE TABLE dbo.SH_Order_Items_TMP (
+    ID_Order bigint NULL,
+    Code_Order bigint NOT NULL,
+    Code_Product bigint NOT NULL,
+    Quantity bigint NOT NULL,
+    UnitPrice money NOT NULL,
+    Discount money NOT NULL,
+    ExtraDiscount real NOT NULL,
+    Discount_Description varchar(100) NULL,
+    PriceAmount money NOT NULL,
+    Serial varchar(50) NULL,
+    Code_P_Color bigint NULL,
+    Code_Size real NULL,
+    NEWID_Faktor uniqueidentifier NULL,
+    Code_S_DiscountFaulty bigint NULL,
+    Code_Picture bigint NULL
+)
+GO
+CREATE TABLE dbo.W_Input_Items_TMP (
+    ID_Input bigint NULL,
+    Code_W_Input bigint NOT NULL,
+    Code_Product bigint NOT NULL,
+    Num_Factor bigint NOT NULL,
+    Num_Recive bigint NOT NULL,
+    Serial varchar(50) NULL,
+    Code_P_Color bigint NULL,
+    Code_Size smallint NULL,
+    NEWID_Faktor uniqueidentifier NULL
+)
+GO
+CREATE TABLE dbo.W_Output_Items_TMP (
+    ID_Output bigint NULL,
+    Code_W_Output bigint NOT NULL,
+    Code_Product bigint NOT NULL,
+    Num_Factor bigint NOT NULL,
+    Serial varchar(50) NULL,
+    Code_P_Color bigint NULL,
+    Code_Size smallint NULL,
+    NEWID_Faktor uniqueidentifier NULL
+)
+GO
+CREATE TABLE dbo.W_RequestPrice_Items_TMP (
+    ID_RequestPrice bigint NULL,
+    Code_W_RequestPrice bigint NOT NULL,
+    Code_Product bigint NOT NULL,
+    PriceReq money NOT NULL,
+    PriceOK money NULL,
+    NEWID_Faktor image NULL
+)
+GO
+CREATE TABLE dbo.W_Return_Items_TMP (
+    ID_Return bigint NULL,
+    Code_W_Return bigint NOT NULL,
+    Code_Product bigint NOT NULL,
+    Num_Factor bigint NOT NULL,
+    Num_Recive bigint NOT NULL,
+    Serial varchar(50) NULL,
+    Code_P_Color bigint NULL,
+    Code_Size smallint NULL,
+    NEWID_Faktor image NULL
+)
+GO
 -- The routines the code calls by name.
 -- Get_Child: the name of a Sub_Child row (SL_Code columns).
 CREATE FUNCTION dbo.Get_Child (@ID_SC bigint) RETURNS varchar(100)
