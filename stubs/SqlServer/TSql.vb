@@ -16,6 +16,7 @@ Public Class Tok
 End Class
 
 Public Module TSql
+    ReadOnly Text_Types As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {"char", "varchar", "nchar", "nvarchar", "text", "ntext"}
     ReadOnly String_Functions As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {"ltrim", "rtrim", "quotename", "substring", "left", "right", "replace", "upper", "lower", "char", "space"}
 
     Public Function Tokenize(ByVal Sql As String) As List(Of Tok)
@@ -63,26 +64,6 @@ Public Module TSql
         Return L
     End Function
 
-    ''' <summary>The statements of a batch: split at ; outside brackets, strings and BEGIN..END blocks.</summary>
-    Public Function Split_Statements(ByVal Tokens As List(Of Tok)) As List(Of List(Of Tok))
-        Dim Result As New List(Of List(Of Tok))
-        Dim Cur As New List(Of Tok)
-        Dim Depth As Integer = 0
-        For Each T In Tokens
-            If T.Text = "(" OrElse T.IsWord("begin") OrElse T.IsWord("case") Then Depth += 1
-            If T.Text = ")" OrElse T.IsWord("end") Then Depth -= 1
-            If T.Text = ";" AndAlso Depth <= 0 Then
-                Result.Add(Cur)
-                Cur = New List(Of Tok)
-            Else
-                Cur.Add(T)
-            End If
-        Next
-        Result.Add(Cur)
-        Result.RemoveAll(Function(S) S.TrueForAll(Function(T) T.Kind = "_"c))
-        Return Result
-    End Function
-
     Public Function Next_Index(ByVal Tokens As List(Of Tok), ByVal i As Integer) As Integer
         i += 1
         While i < Tokens.Count AndAlso Tokens(i).Kind = "_"c : i += 1 : End While
@@ -114,6 +95,8 @@ Public Module TSql
         Dim Limits As New Dictionary(Of Integer, String) ' TOP n waiting for the end of its SELECT, by depth
         Dim Last_Group_Is_String As Boolean = False
         Dim Identity_Open As Boolean = False, Identity_Made As Boolean = False
+        ' text columns compare without case, as the server's collation does
+        Dim Is_Create As Boolean = First_Word(Tokens) = "create", Collate As Boolean = False
         Dim i As Integer = 0
         While i < Tokens.Count
             Dim T As Tok = Tokens(i)
@@ -193,13 +176,17 @@ Public Module TSql
                 End If
                 Dim Word As String = If(Groups.Count > 0, Groups.Pop, "")
                 Last_Group_Is_String = String_Functions.Contains(Word)
+                Collate = Is_Create AndAlso Text_Types.Contains(Word)
             End If
             If T.Text = "+" Then
                 Dim Left_Is_String As Boolean = Prev IsNot Nothing AndAlso (Prev.Kind = "S"c OrElse (Prev.Text = ")" AndAlso Last_Group_Is_String))
                 Dim Right_Is_String As Boolean = NT.Kind = "S"c OrElse (NT.Kind = "W"c AndAlso String_Functions.Contains(NT.Text) AndAlso Next_Index(Tokens, N) < Tokens.Count AndAlso Tokens(Next_Index(Tokens, N)).Text = "(")
                 If Left_Is_String OrElse Right_Is_String Then T = New Tok("P"c, "||")
             End If
+            If Is_Create AndAlso T.Kind = "W"c AndAlso Text_Types.Contains(T.Text) AndAlso NT.Text <> "(" AndAlso Prev IsNot Nothing AndAlso (Prev.Kind = "I"c OrElse Prev.Kind = "W"c) Then Collate = True
             Out.Add(T)
+            If Collate Then Out.Add(New Tok("W"c, " COLLATE NOCASE"))
+            Collate = False
             i += 1
         End While
         If Limits.ContainsKey(0) Then Out.Add(New Tok("W"c, " LIMIT " & Limits(0)))
