@@ -592,7 +592,7 @@ CREATE TABLE dbo.SH_NewPrice_Items (
     ID_NewPrice bigint IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Code_NewPrice bigint NOT NULL,
     Code_Product bigint NOT NULL,
-    NewPrice bigint NULL,
+    NewPrice money NULL,
     NEWID_Faktor bigint NULL
 )
 GO
@@ -1016,7 +1016,7 @@ CREATE TABLE dbo.SH_NewPrice_Items_TMP (
     ID_NewPrice bigint NULL,
     Code_NewPrice bigint NOT NULL,
     Code_Product bigint NOT NULL,
-    NewPrice bigint NULL,
+    NewPrice money NULL,
     NEWID_Faktor bigint NULL
 )
 GO
