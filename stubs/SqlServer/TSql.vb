@@ -1,4 +1,4 @@
-' Stands in for Microsoft SQL Server's T-SQL: splits a batch into statements and writes each in SQLite's dialect.
+' Stands in for Microsoft SQL Server's T-SQL: reads a statement into tokens and writes it in SQLite's dialect.
 Public Class Tok
     Public Kind As Char ' W word, S string, I [identifier], N number, P punctuation, _ white space
     Public Text As String

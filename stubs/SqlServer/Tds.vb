@@ -1,4 +1,4 @@
-' Stands in for Microsoft SQL Server's TDS 7.4 endpoint: prelogin, login, SQL batches and sp_executesql for one client connection.
+' Stands in for Microsoft SQL Server's TDS 7.4 endpoint: prelogin, login, SQL batches, sp_executesql and bulk loads for one client connection.
 Imports System.Net.Sockets
 
 Public Class Tds_Session

@@ -394,6 +394,7 @@ Public Class SqlServerTests
         Table = Nothing
         Assert.True(Data.Open_Data_Table("Test", Table, Region.SMA_SQL(Nothing, False, Nothing, " AND NumericIsoCode = 7201"), Nothing))
         Assert.Equal("اروپا", Table.Rows(0)("منطقه"))
+        Assert.Equal("اروپا", Data.Find_Data("Test", "Select dbo.Get_List_Full('0,7201')", Nothing))
     End Sub
 
     <Fact>
