@@ -72,7 +72,6 @@ Partial Public Class Database
 
     Public Function Execute_Statement(ByVal Tokens As List(Of Tok), ByVal Params As Dictionary(Of String, Object)) As Statement_Result
         Dim Verb As String = First_Word(Tokens)
-        If Verb = "set" Then Return Nothing
         Dim Sql As String = Translate(Tokens, Scope_Identity)
         Dim Stmt As IntPtr, Tail As IntPtr
         If sqlite3_prepare16_v2(Db, Sql, -1, Stmt, Tail) <> 0 Then Throw Last_Error(Verb)

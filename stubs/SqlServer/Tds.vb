@@ -33,7 +33,7 @@ Public Class Tds_Session
                     Case Else : Send(Done(&HFD, 0, 0, 0))
                 End Select
             Loop
-        Catch ex As IOException
+        Catch ex As Exception ' a broken or unreadable connection ends this session only
         Finally
             If Db IsNot Nothing Then Db.Close()
             Client.Close()
