@@ -7,7 +7,7 @@ Module Program
             Case "public" : Example_Public.Run()
             Case "models" : Example_Models.Run()
             Case "pos" : Example_Pos.Run()
-            Case "data" : Example_Data.Run()
+            Case "data" : Example_Data.Run(args.Skip(1).ToArray())
             Case "sms" : Example_Sms.Run()
             Case "tools" : Example_Tools.Run()
             Case Else
