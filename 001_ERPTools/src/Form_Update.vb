@@ -80,7 +80,7 @@ Public Class Form_Update
       Return False
     End If
     _Downloader = New Downloader
-    Down_File = File_Dir + TXT_Server.Text.Replace(".", "_") + "__" + _Downloader.GetFileNameFromURL(URL)
+    Down_File = File_Dir + TXT_Server.Value.Replace(".", "_") + "__" + _Downloader.GetFileNameFromURL(URL)
     If My.Computer.FileSystem.DirectoryExists(File_Dir) = False Then
       My.Computer.FileSystem.CreateDirectory(File_Dir)
     End If

@@ -9,8 +9,9 @@ Module Program
             Case "pos" : Example_Pos.Run()
             Case "data" : Example_Data.Run()
             Case "sms" : Example_Sms.Run()
+            Case "update" : Example_Update.Run()
             Case Else
-                Console.WriteLine("usage: ERP.Examples.exe public|models|pos|data|sms|...")
+                Console.WriteLine("usage: ERP.Examples.exe public|models|pos|data|sms|update|...")
                 Return 1
         End Select
         Return 0
