@@ -4,4 +4,4 @@ set -euo pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
 dotnet build ERP.sln
-xvfb-run -a mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe tests/ERP.Tests/bin/Debug/net48/ERP.Tests.dll
+xvfb-run -a mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe tests/ERP.Tests/bin/Debug/net48/ERP.Tests.dll -parallel none

@@ -10,8 +10,9 @@ Module Program
             Case "data" : Example_Data.Run(args.Skip(1).ToArray())
             Case "sms" : Example_Sms.Run()
             Case "tools" : Example_Tools.Run()
+            Case "update" : Example_Update.Run()
             Case Else
-                Console.WriteLine("usage: ERP.Examples.exe public|models|pos|data|sms|tools|...")
+                Console.WriteLine("usage: ERP.Examples.exe public|models|pos|data|sms|tools|update")
                 Return 1
         End Select
         Return 0

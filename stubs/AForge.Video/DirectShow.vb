@@ -31,7 +31,7 @@ Namespace DirectShow
     End Class
 
     ''' <summary>
-    ''' Delivers generated frames (a moving bar, the frame number and time) through NewFrame on its
+    ''' Delivers generated frames (a bar that moves with each frame) through NewFrame on its
     ''' own thread from Start until SignalToStop; an unknown device, or one another capture holds, raises VideoSourceError.
     ''' </summary>
     Public Class VideoCaptureDevice
@@ -98,7 +98,6 @@ Namespace DirectShow
                     g.FillRectangle(back, 0, 0, w, h)
                 End Using
                 g.FillRectangle(Brushes.Orange, CInt(number * 4 Mod w), 0, Math.Max(1, w \ 16), h)
-                g.DrawString(number & "  " & Now.ToString("HH:mm:ss.fff"), SystemFonts.DefaultFont, Brushes.White, 4, 4)
             End Using
             Return bmp
         End Function
