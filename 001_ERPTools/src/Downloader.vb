@@ -1,6 +1,3 @@
-Imports System.IO
-Imports System.Net
-
 ''' <summary>
 ''' Downloads a file over HTTP on the calling thread, raising its size, the progress after each
 ''' block, and completion or failure. Setting Download_Cancel (e.g. from a progress handler that

@@ -1,5 +1,3 @@
-Imports System.Security.Cryptography
-
 ''' <summary>
 ''' Encrypts and decrypts text with a key word; the result is kept in Content as hex text (DES).
 ''' </summary>

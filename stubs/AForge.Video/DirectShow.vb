@@ -1,7 +1,4 @@
 ' Stand-in for AForge.Video.DirectShow: the device list with one stand-in camera, and a capture device whose frames are generated images.
-Imports System.Collections.ObjectModel
-Imports System.Drawing.Drawing2D
-Imports System.Threading
 
 Namespace DirectShow
 

@@ -1,5 +1,4 @@
 ' Stand-in for DevExpress.XtraScheduler.SchedulerControl and its options: a list of the storage's appointments from the start date, grouped by resource, that opens an appointment on double click or Enter and builds its context menu through PopupMenuShowing.
-Imports System.ComponentModel
 
 Namespace XtraScheduler
 

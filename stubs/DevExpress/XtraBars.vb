@@ -1,5 +1,4 @@
 ' Stand-in for DevExpress.XtraBars and XtraBars.Ribbon: bar items as plain components, and a ribbon control that shows the captions of its pages' items.
-Imports System.ComponentModel
 
 Namespace XtraBars
 

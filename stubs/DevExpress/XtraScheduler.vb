@@ -1,6 +1,4 @@
 ' Stand-in for DevExpress.XtraScheduler's data side: the storage of resources and appointments with its events, the enums and event arguments of the scheduler.
-Imports System.Collections.ObjectModel
-Imports System.ComponentModel
 
 Namespace XtraScheduler
 

@@ -1,5 +1,4 @@
 ' Stand-in for DevExpress.XtraScheduler.UI: the scheduler's ribbon items, pages and groups, and the bar controller that links them to a scheduler, as plain components.
-Imports System.ComponentModel
 Imports DevExpress.XtraBars
 Imports DevExpress.XtraBars.Ribbon
 

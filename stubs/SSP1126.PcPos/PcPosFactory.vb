@@ -1,5 +1,4 @@
 ' Stands in for the Saman PC-POS SDK (SSP1126.PcPos): the card terminal, answering each purchase from its input.
-Imports System.Threading
 Imports SSP1126.PcPos.Infrastructure
 
 Namespace BaseClasses

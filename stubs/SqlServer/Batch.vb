@@ -1,5 +1,4 @@
 ' Stands in for Microsoft SQL Server's batch language: DECLARE, SET, SELECT @x =, IF/ELSE, BEGIN..END, EXEC, procedures and functions, MERGE, SELECT INTO, BACKUP and sp_attach_db, run on SQLite.
-Imports System.Runtime.InteropServices
 
 Partial Public Class Database
     Shared ReadOnly Starters As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {"select", "insert", "update", "delete", "set", "declare", "if", "else", "begin", "exec", "execute", "create", "alter", "drop", "merge", "backup", "return", "print", "truncate"}

@@ -1,7 +1,4 @@
 ' Stands in for Microsoft SQL Server: a TDS server on 127.0.0.1 that keeps each database as a SQLite file in a data folder.
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Text.RegularExpressions
 
 Public Class Program
     Public Data_Folder As String

@@ -1,5 +1,4 @@
 ' Stands in for Microsoft SQL Server's storage: the calls into Debian's libsqlite3 that keep each database as a SQLite file.
-Imports System.Runtime.InteropServices
 
 Friend Module Sqlite
     Public Const SQLITE_ROW As Integer = 100, SQLITE_DONE As Integer = 101

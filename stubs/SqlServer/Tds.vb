@@ -1,5 +1,4 @@
 ' Stands in for Microsoft SQL Server's TDS 7.4 endpoint: prelogin, login, SQL batches, sp_executesql and bulk loads for one client connection.
-Imports System.Net.Sockets
 
 Public Class Tds_Session
     ' the server's collation: Persian (LCID 0x0429), case and accent insensitive; varchar data travels in its code page 1256

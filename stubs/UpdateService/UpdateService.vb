@@ -1,8 +1,4 @@
 ' Stands in for the update SOAP web service (Check_Update: Get_Version, SayHello) and the download of its release files.
-Imports System.IO
-Imports System.Net
-Imports System.Text.RegularExpressions
-Imports System.Xml.Linq
 
 ''' <summary>
 ''' UpdateService.exe port folder: answers SOAP on http://127.0.0.1:port/ and serves the folder's files under /files/.

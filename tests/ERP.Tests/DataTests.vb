@@ -1,4 +1,3 @@
-Imports System.IO
 Imports ERP.Data
 Imports ERP.Public
 Imports ERP.WebService

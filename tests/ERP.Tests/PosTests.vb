@@ -1,4 +1,3 @@
-Imports System.Collections.Concurrent
 Imports RALVELIN.POS
 Imports Xunit
 

@@ -1,4 +1,3 @@
-Imports System.IO
 Imports ERP.Public
 Imports Xunit
 
