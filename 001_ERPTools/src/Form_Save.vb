@@ -24,10 +24,13 @@ Public Class Form_Save
     Private Sub CmdSave2_Click(sender As Object, e As EventArgs) Handles CmdSave2.Click, TM_Save2.Click
         Set_Enable_Save()
         If sender.Enabled = False Then Exit Sub
+        ' The balloon tells of this save only; IS_Save keeps telling the caller of any save.
+        Dim Saved_Before As Boolean = IS_Save : IS_Save = False
         RaiseEvent Z_Save(False)
         If IS_Save = True Then
             Call PM_EmptyError(CmdSave2, "", "ذخیره با موفقیت انجام شد", 2500, ToolTipIcon.Info)
         End If
+        IS_Save = IS_Save Or Saved_Before
     End Sub
     Function S_Data_Public(ByVal IS_Close As Boolean) As Boolean
         Dim ID_IDENTITY As Double, Result As Boolean

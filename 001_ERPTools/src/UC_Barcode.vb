@@ -6,8 +6,6 @@ Imports System.Drawing.Imaging
 
 Public Class UC_Barcode
     Inherits UC_Object
-    Private xIS_Validate As Boolean = False
-    Private xIS_NextFocus As Boolean = True
     Private xCaption_Visible As Boolean = True
     Private xText_Auto_Size As UC_Object.Noe_Size = UC_Object.Noe_Size.Auto
     Private xLabel_Size As Int32
@@ -159,11 +157,11 @@ Public Class UC_Barcode
             Cmd_Select_Click(Cmd_Select, Nothing)
             Exit Sub
         End If
-        If xIS_Validate Then
+        If IS_Validate Then
             If Not Check_Validate() Then Exit Sub
         End If
         ' Focus moves on before Z_Keylost is raised.
-        If xIS_NextFocus Then Me.FindForm.SelectNextControl(Me.FindForm.ActiveControl, True, True, True, True)
+        If IS_NextFocus Then Me.FindForm.SelectNextControl(Me.FindForm.ActiveControl, True, True, True, True)
         RaiseEvent Z_Keylost(Me, e)
     End Sub
     Private Sub TextBox_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_Code.GotFocus
@@ -343,7 +341,7 @@ Public Class UC_Barcode
             txt_Code.Text = xCode
         End If
         zChange()
-        If xIS_NextFocus Then Me.FindForm.SelectNextControl(Me.FindForm.ActiveControl, True, True, True, True)
+        If IS_NextFocus Then Me.FindForm.SelectNextControl(Me.FindForm.ActiveControl, True, True, True, True)
         RaiseEvent Z_Keylost(Me, New KeyPressEventArgs(Chr(13)))
     End Sub
     Private Sub txtName_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txt.KeyPress
@@ -403,7 +401,7 @@ Public Class UC_Barcode
         ListBox1.Items.Clear()
         RaiseEvent Z_Keylost(Me, New KeyPressEventArgs(Chr(13)))
         zChange()
-        If xIS_NextFocus Then Me.FindForm.SelectNextControl(Me, True, True, True, True)
+        If IS_NextFocus Then Me.FindForm.SelectNextControl(Me, True, True, True, True)
     End Sub
     Private Sub Me_Leave(sender As Object, e As EventArgs) Handles Me.Leave
         ' Focusing the list counts as leaving this control because the list belongs to the parent

@@ -78,7 +78,9 @@ Public Class UC_Date_Time
     ''' </summary>
     Property Value() As String
         Get
-            ' Joins the box texts exactly as they stand, in the form year/month/day-hour:minute.
+            ' Joins the box texts exactly as they stand, in the form year/month/day-hour:minute; with
+            ' no year it is "".
+            If txt_Sal.Text = "" Then Return ""
             Value = txt_Sal.Text & "/" & txt_Mah.Text & "/" & txt_Roz.Text & "-" & txt_H.Text & ":" & txt_M.Text
         End Get
 

@@ -90,7 +90,16 @@ Public Class UC_List_Multi_MSH
 
                 Dim T As String() = value.Split(","c)
                 If value <> Nothing Then
-
+                    ' The host's list gives the names of the codes in the value.
+                    Dim IS_OK As Boolean, All_Code As New List(Of Long), All_Name As New List(Of String)
+                    RaiseEvent Z_Get_List_Data(Me, IS_OK, All_Code, All_Name, Col_2)
+                    If Not IS_OK Then Exit Property
+                    List_Code.Clear() : List_Name.Clear()
+                    For Each S As String In T
+                        Dim I As Integer = All_Code.IndexOf(CLng(Val(S)))
+                        If I >= 0 Then List_Code.Add(All_Code(I)) : List_Name.Add(All_Name(I))
+                    Next
+                    L_Data()
                 End If
             End If
         End Set
@@ -154,8 +163,8 @@ Public Class UC_List_Multi_MSH
     End Function
 
     Public Sub Clear()
-        ' Only the text is emptied; List_Code and List_Name keep their items.
         txt.Text = Nothing
+        List_Code.Clear() : List_Name.Clear()
         zChange()
     End Sub
 

@@ -77,9 +77,6 @@ Public Class UC_Lists
     ''' <remarks></remarks>
     Event Z_Get_List_Name(ByVal sender As Object, ByRef Data_Table As DataTable, ByVal Name_Data As String, ByRef IS_OK As Boolean)
 
-    Private xIS_Validate As Boolean = False
-    Private xIS_NextFocus As Boolean = True
-
     Public Property IS_Validate As Boolean = False
 
     Public Property IS_NextFocus As Boolean = True
@@ -238,10 +235,10 @@ Public Class UC_Lists
                         If txt_Code.Text = "" Then
                             Cmd_Select_Click(Cmd_Select, Nothing)
                         Else
-                            If xIS_Validate Then
+                            If IS_Validate Then
                                 If Check_Validate() = False Then Exit Sub
                             End If
-                            If xIS_NextFocus Then Me.FindForm.SelectNextControl(Me.FindForm.ActiveControl, True, True, True, True)
+                            If IS_NextFocus Then Me.FindForm.SelectNextControl(Me.FindForm.ActiveControl, True, True, True, True)
                             RaiseEvent Z_Keylost(Me, e)
                         End If
                     End If
@@ -455,7 +452,7 @@ Public Class UC_Lists
         End If
         zChange()
 
-        If xIS_NextFocus Then Me.FindForm.SelectNextControl(Me.FindForm.ActiveControl, True, True, True, True)
+        If IS_NextFocus Then Me.FindForm.SelectNextControl(Me.FindForm.ActiveControl, True, True, True, True)
         RaiseEvent Z_Keylost(Me, New KeyPressEventArgs(ChrW(13)))
     End Sub
 
@@ -522,7 +519,7 @@ Public Class UC_Lists
             RaiseEvent Z_Keylost(Me, New KeyPressEventArgs(ChrW(13)))
             zChange()
             ' The next control is searched from this control, not from the list that holds focus.
-            If xIS_NextFocus Then Me.FindForm.SelectNextControl(Me, True, True, True, True)
+            If IS_NextFocus Then Me.FindForm.SelectNextControl(Me, True, True, True, True)
         End If
     End Sub
 

@@ -370,9 +370,8 @@ Public Class UC_TextBox
     End Sub
     Public Function Clear_Text() As String
         Dim txtt As String
-        ' Reads the control's own Text, not the inner box. Null or whitespace-only text returns
-        ' "".
-        Dim Str_Text As String = Text
+        ' Null or whitespace-only text returns "".
+        Dim Str_Text As String = txt.Text
         If Str_Text = Nothing Then
             Return ""
         ElseIf Str_Text.Trim = "" Then
