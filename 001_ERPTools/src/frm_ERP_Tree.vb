@@ -51,7 +51,8 @@ Public Class frm_ERP_Tree
         End If
     End Sub
     Private Function SearchTheTreeView(TV As TreeView, TextToFind As String) As TreeNode
-
+        ' The text is matched in the same letter forms as the node texts in RecursiveSearch.
+        TextToFind = TextToFind.Replace("ي", "ی").Replace("ك", "ک").Replace("آ", "ا")
 
         NodesThatMatch.Clear()
         ' Search the primary nodes i.e the root nodes
@@ -161,7 +162,7 @@ Public Class frm_ERP_Tree
         ' A Child_Code of zero after the dialog means no node is added.
         If Child_Code = 0 Then Return
         Dim trn As New TreeNode(Name_N)
-        trn.Tag = TRV.SelectedNode.Tag & "-" & Child_Code
+        trn.Tag = Child_Code
         TRV.SelectedNode.Nodes.Add(trn)
     End Sub
     Private Sub TMI_Edit_Click(sender As Object, e As EventArgs) Handles TMI_Edit.Click

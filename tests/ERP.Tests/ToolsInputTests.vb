@@ -181,4 +181,181 @@ Public Class ToolsInputTests
             F.Dispose()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Runs Act once on the first shown form of type T, from the message loop of a modal dialog.
+    ''' </summary>
+    Private Shared Sub When_Open(Of T As System.Windows.Forms.Form)(ByVal Act As Action(Of T))
+        Dim Tm As New Timer With {.Interval = 50}
+        AddHandler Tm.Tick, Sub()
+                                For Each Open As System.Windows.Forms.Form In Application.OpenForms
+                                    If TypeOf Open Is T AndAlso Open.Visible Then
+                                        Tm.Dispose()
+                                        Act(CType(Open, T))
+                                        Exit For
+                                    End If
+                                Next
+                            End Sub
+        Tm.Start()
+    End Sub
+
+    Private Shared Function Open_Form(Of T As System.Windows.Forms.Form)() As T
+        Application.DoEvents()
+        Return Application.OpenForms.OfType(Of T)().Single()
+    End Function
+
+    ''' <summary>
+    ''' A calling program's form with a product-category field: it answers the field's events from
+    ''' its own table of categories and opens the tree picker from the field's button.
+    ''' </summary>
+    Private Class Category_Host
+        Inherits System.Windows.Forms.Form
+        Public WithEvents Category As New UC_Lists With {.Caption = "دسته:", .MVC_Classes = New ERP.Z_Models.P_Category()}
+        Public Next_Box As New UC_TextBox With {.Caption = "شرح:"}
+        Public Table As New DataTable
+        Public Lost As Integer
+
+        Public Sub New()
+            Table.Columns.Add("کد", GetType(Long))
+            Table.Columns.Add("نام دسته", GetType(String))
+            Table.Columns.Add("دسته پدر", GetType(Long))
+            Table.Rows.Add(1, "لبنیات", DBNull.Value)
+            Table.Rows.Add(2, "شیر", 1)
+            Table.Rows.Add(3, "پنیر", 1)
+            Table.Rows.Add(4, "نوشیدنی", DBNull.Value)
+            Table.Rows.Add(5, "آب معدنی", 4)
+            ClientSize = New Size(700, 300)
+            Category.SetBounds(10, 10, 600, 38)
+            Next_Box.SetBounds(10, 60, 600, 38)
+            Controls.AddRange({Category, Next_Box})
+        End Sub
+
+        Public Function Row(ByVal Code As Long) As DataRow
+            Return Table.Select("[کد] = " & Code).FirstOrDefault()
+        End Function
+
+        Private Sub Category_Z_Get_Data_Name(sender As Object, ByRef Name_Data As String) Handles Category.Z_Get_Data_Name
+            Dim R = Row(CLng(sender.Value))
+            If R IsNot Nothing Then Name_Data = R(1)
+        End Sub
+
+        Private Sub Category_Z_Get_List_Name(sender As Object, ByRef Data_Table As DataTable, Name_Data As String, ByRef IS_OK As Boolean) Handles Category.Z_Get_List_Name
+            Data_Table.Columns.Add("نام")
+            For Each R As DataRow In Table.Rows
+                If CStr(R(1)).StartsWith(Name_Data) Then Data_Table.Rows.Add(R(1))
+            Next
+            IS_OK = True
+        End Sub
+
+        Private Sub Category_Z_Get_Data_Code_By_Name(sender As Object, ByRef Code_Data As Long, ByRef Name_Data As String) Handles Category.Z_Get_Data_Code_By_Name
+            For Each R As DataRow In Table.Rows
+                If R(1) = Name_Data Then Code_Data = R(0)
+            Next
+        End Sub
+
+        Private Sub Category_Z_Get_Data_Set(sender As Object, ByRef Data_Table As DataTable) Handles Category.Z_Get_Data_Set
+            Data_Table = Table.Copy()
+        End Sub
+
+        Private Sub Category_Z_Get_Max_Code(sender As Object, ByRef Code_Max As Long) Handles Category.Z_Get_Max_Code
+            Code_Max = CLng(Table.Compute("Max([کد])", "")) + 1
+        End Sub
+
+        Private Sub Category_Z_Save_Data(sender As Object, Code_Data As Long, Name_Data As String, Code_GH As Long, ByRef IS_OK As Boolean) Handles Category.Z_Save_Data
+            Dim R = Row(Code_Data)
+            If R Is Nothing Then
+                Table.Rows.Add(Code_Data, Name_Data, If(Code_GH = 0, DBNull.Value, CObj(Code_GH)))
+            Else
+                R(1) = Name_Data
+            End If
+            IS_OK = True
+        End Sub
+
+        Private Sub Category_Z_Click(Sender As Object, ByRef xCode As Long) Handles Category.Z_Click
+            Category.Enabled = False
+            Dim Tree As New frm_ERP_Tree(Category, xCode, CLng(Category.Value))
+        End Sub
+
+        Private Sub Category_Z_Keylost(Sender As Object, e As KeyPressEventArgs) Handles Category.Z_Keylost
+            Lost += 1
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub Lists_Shows_Names_Suggests_And_Picks_Adds_And_Renames_In_The_Tree()
+        Dim F As New Category_Host
+        F.Show()
+        Application.DoEvents()
+        Try
+            Dim Code = Inner(Of TextBox)(F.Category, "txt_Code"), Name = Inner(Of TextBox)(F.Category, "txt")
+            Type(Code, "2")
+            Press(Code, ChrW(13))
+            Assert.Equal("شیر", Name.Text)
+            Assert.Equal(2.0, F.Category.Value)
+            Assert.Equal(1, F.Lost)
+            Assert.True(Inner(Of TextBox)(F.Next_Box, "txt").Focused)
+
+            ' A letter typed in the code box goes on in the name box, with the host's suggestions.
+            Code.Focus()
+            Press(Code, "پ"c)
+            Dim List = Inner(Of ListBox)(F, "ListBox1")
+            Assert.Equal({"پنیر"}, List.Items.Cast(Of String)())
+            Key_Down(Name, Keys.Down)
+            Press(List, ChrW(13))
+            Assert.Equal(3.0, F.Category.Value)
+            Assert.Equal("پنیر", Name.Text)
+            Assert.Equal(2, F.Lost)
+
+            ' The tree shows the host's table, finds a name typed in its search box and picks it.
+            Inner(Of Button)(F.Category, "Cmd_Select").PerformClick()
+            Dim Tree = Open_Form(Of frm_ERP_Tree)()
+            Dim TRV = Inner(Of TreeView)(Tree, "TRV")
+            Assert.False(F.Category.Enabled)
+            Assert.Equal("پنیر", TRV.SelectedNode.Text)
+            Dim Root = TRV.Nodes(0)
+            Assert.Equal({"لبنیات", "نوشیدنی"}, Root.Nodes.Cast(Of TreeNode)().Select(Function(N) N.Text))
+            Assert.Equal({"شیر", "پنیر"}, Root.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(N) N.Text))
+            Inner(Of TextBox)(Tree, "TextBox1").Text = "آب"
+            Assert.Equal("آب معدنی", TRV.SelectedNode.Text)
+            Inner(Of Button)(Tree, "cmd_Select").PerformClick()
+            Application.DoEvents()
+            Assert.True(Tree.IsDisposed)
+            Assert.True(F.Category.Enabled)
+            Assert.Equal(5.0, F.Category.Value)
+            Assert.Equal("آب معدنی", Name.Text)
+
+            ' A new node under the first group takes the host's next code; it is renamed and picked.
+            Inner(Of Button)(F.Category, "Cmd_Select").PerformClick()
+            Tree = Open_Form(Of frm_ERP_Tree)()
+            TRV = Inner(Of TreeView)(Tree, "TRV")
+            TRV.SelectedNode = TRV.Nodes(0).Nodes(0)
+            Dim Proposed As String = Nothing
+            When_Open(Of frm_ERP_Tree_DTL)(Sub(D)
+                                               Proposed = D.Controls.OfType(Of UC_TextBox)()(0).Value
+                                               Type(Inner(Of TextBox)(D.Controls.OfType(Of UC_TextBox)()(1), "txt"), "ماست")
+                                               CType(D.AcceptButton, Button).PerformClick()
+                                           End Sub)
+            TRV.ContextMenuStrip.Items("TMI_New").PerformClick()
+            Assert.Equal("6", Proposed)
+            Assert.Equal({"ماست", "1"}, {F.Row(6)(1), F.Row(6)(2).ToString()})
+            Dim Added = TRV.Nodes(0).Nodes(0).Nodes(2)
+            Assert.Equal("ماست", Added.Text)
+            TRV.SelectedNode = Added
+            When_Open(Of frm_ERP_Tree_DTL)(Sub(D)
+                                               Dim Box = Inner(Of TextBox)(D.Controls.OfType(Of UC_TextBox)()(1), "txt")
+                                               Box.Focus()
+                                               Box.SelectAll()
+                                               Type(Box, "ماست محلی")
+                                               CType(D.AcceptButton, Button).PerformClick()
+                                           End Sub)
+            TRV.ContextMenuStrip.Items("TMI_Edit").PerformClick()
+            Assert.Equal("ماست محلی", Added.Text)
+            Assert.Equal("ماست محلی", F.Row(6)(1))
+            Inner(Of Button)(Tree, "cmd_Select").PerformClick()
+            Assert.Equal(6.0, F.Category.Value)
+            Assert.Equal("ماست محلی", Name.Text)
+        Finally
+            F.Dispose()
+        End Try
+    End Sub
 End Class
