@@ -157,11 +157,11 @@ Public Class UC_Barcode
             Cmd_Select_Click(Cmd_Select, Nothing)
             Exit Sub
         End If
+        ' Focus moves on first: leaving the box loads the product, which the check needs.
+        If IS_NextFocus Then Me.FindForm.SelectNextControl(Me.FindForm.ActiveControl, True, True, True, True)
         If IS_Validate Then
             If Not Check_Validate() Then Exit Sub
         End If
-        ' Focus moves on before Z_Keylost is raised.
-        If IS_NextFocus Then Me.FindForm.SelectNextControl(Me.FindForm.ActiveControl, True, True, True, True)
         RaiseEvent Z_Keylost(Me, e)
     End Sub
     Private Sub TextBox_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_Code.GotFocus

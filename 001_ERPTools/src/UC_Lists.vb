@@ -235,10 +235,11 @@ Public Class UC_Lists
                         If txt_Code.Text = "" Then
                             Cmd_Select_Click(Cmd_Select, Nothing)
                         Else
+                            ' Leaving the box loads the name of the typed code, which the check needs.
+                            If IS_NextFocus Then Me.FindForm.SelectNextControl(Me.FindForm.ActiveControl, True, True, True, True)
                             If IS_Validate Then
                                 If Check_Validate() = False Then Exit Sub
                             End If
-                            If IS_NextFocus Then Me.FindForm.SelectNextControl(Me.FindForm.ActiveControl, True, True, True, True)
                             RaiseEvent Z_Keylost(Me, e)
                         End If
                     End If

@@ -210,7 +210,7 @@ Public Class ToolsInputTests
     ''' </summary>
     Private Class Category_Host
         Inherits System.Windows.Forms.Form
-        Public WithEvents Category As New UC_Lists With {.Caption = "دسته:", .MVC_Classes = New ERP.Z_Models.P_Category()}
+        Public WithEvents Category As New UC_Lists With {.Caption = "دسته:", .IS_Validate = True, .MVC_Classes = New ERP.Z_Models.P_Category()}
         Public Next_Box As New UC_TextBox With {.Caption = "شرح:"}
         Public Table As New DataTable
         Public Lost As Integer
@@ -288,6 +288,12 @@ Public Class ToolsInputTests
         Application.DoEvents()
         Try
             Dim Code = Inner(Of TextBox)(F.Category, "txt_Code"), Name = Inner(Of TextBox)(F.Category, "txt")
+            ' A code the host does not know is cleared and fails the required check.
+            Type(Code, "9")
+            Press(Code, ChrW(13))
+            Assert.Equal("", Code.Text)
+            Assert.Equal("دسته: خالی است", Balloon_Text())
+            Assert.Equal(0, F.Lost)
             Type(Code, "2")
             Press(Code, ChrW(13))
             Assert.Equal("شیر", Name.Text)
@@ -354,6 +360,72 @@ Public Class ToolsInputTests
             Inner(Of Button)(Tree, "cmd_Select").PerformClick()
             Assert.Equal(6.0, F.Category.Value)
             Assert.Equal("ماست محلی", Name.Text)
+        Finally
+            F.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A calling program's sales form with a barcode field, answering it from its product list.
+    ''' </summary>
+    Private Class Sale_Host
+        Inherits System.Windows.Forms.Form
+        Public WithEvents Product As New UC_Barcode With {.Caption = "کالا:", .IS_Validate = True}
+        Public Next_Box As New UC_TextBox With {.Caption = "تعداد:"}
+        Public Events As New List(Of String)
+
+        Public Sub New()
+            ClientSize = New Size(700, 300)
+            Product.SetBounds(10, 10, 600, 38)
+            Next_Box.SetBounds(10, 60, 600, 38)
+            Controls.AddRange({Product, Next_Box})
+        End Sub
+
+        Private Sub Product_Z_Get_Barcode(sender As Object, IS_Code As Boolean, ByRef Serial As String, ByRef Name_Data As String, ByRef Last_Price As Double, ByRef Code_Product As Double) Handles Product.Z_Get_Barcode
+            If Serial = "6260100" Then
+                Name_Data = "شیر پاکتی"
+                Last_Price = 45000
+                Code_Product = 12
+            End If
+        End Sub
+
+        Private Sub Product_Z_Not_Fount(sender As Object, ByRef Barcode As String) Handles Product.Z_Not_Fount
+            Events.Add("not found " & Barcode)
+        End Sub
+
+        Private Sub Product_Z_Full_Scan(sender As Object) Handles Product.Z_Full_Scan
+            Events.Add("scan " & Product.Value)
+        End Sub
+
+        Private Sub Product_Z_Keylost(Sender As Object, e As KeyPressEventArgs) Handles Product.Z_Keylost
+            Events.Add("enter")
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub Barcode_Asks_The_Host_For_A_Scanned_Code_And_Tells_Of_An_Unknown_One()
+        Dim F As New Sale_Host
+        F.Show()
+        Application.DoEvents()
+        Try
+            Dim Code = Inner(Of TextBox)(F.Product, "txt_Code")
+            Type(Code, "6260100")
+            Press(Code, ChrW(13))
+            Assert.Equal("شیر پاکتی", Inner(Of TextBox)(F.Product, "txt").Text)
+            Assert.Equal({45000.0, 12.0}, {F.Product.Last_Price, F.Product.Code_Product})
+            Assert.Equal({"scan 6260100", "enter"}, F.Events)
+            Assert.True(Inner(Of TextBox)(F.Next_Box, "txt").Focused)
+
+            F.Events.Clear()
+            Code.Focus()
+            Code.SelectAll()
+            Type(Code, "999")
+            Press(Code, ChrW(13))
+            Assert.Equal("", Inner(Of TextBox)(F.Product, "txt").Text)
+            Assert.Equal("999", F.Product.Value)
+            Assert.Equal("not found 999", F.Events(0))
+            Assert.DoesNotContain("enter", F.Events)
+            Assert.Equal("کالا: خالی است", Balloon_Text())
         Finally
             F.Dispose()
         End Try
