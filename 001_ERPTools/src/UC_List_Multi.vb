@@ -124,6 +124,8 @@ Public Class UC_List_Multi
             Dim xzlist = value.Split(","c)
             If value <> Nothing Then
                 If Load_From_DB() Then
+                    ' The value replaces the ticks there were.
+                    For I = 0 To ListBox1.Items.Count - 1 : ListBox1.SetItemChecked(I, False) : Next
                     For Each str As String In xzlist
                         ' Math.Min keeps the index inside both lists when the handler returns more
                         ' codes than names, or fewer.

@@ -430,4 +430,49 @@ Public Class ToolsInputTests
             F.Dispose()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub List_Multi_And_MSH_Show_The_Hosts_List_And_Give_The_Checked_Codes_And_Names()
+        Dim Multi As New UC_List_Multi With {.Caption = "انبارها:"}
+        Dim MSH As New UC_List_Multi_MSH With {.Caption = "شعبه‌ها:"}
+        Dim Codes As Long() = {5, 7, 12}, Names As String() = {"مرکزی", "شعبه", "فروشگاه"}
+        Dim Fill = Function(Data_Code As List(Of Long), Data_Name As List(Of String))
+                       Data_Code.AddRange(Codes)
+                       Data_Name.AddRange(Names)
+                       Return True
+                   End Function
+        AddHandler Multi.Z_Get_List_Data, Sub(s As Object, ByRef IS_OK As Boolean, ByRef C As List(Of Long), ByRef N As List(Of String), Col_2 As Integer) IS_OK = Fill(C, N)
+        AddHandler MSH.Z_Get_List_Data, Sub(s As Object, ByRef IS_OK As Boolean, ByRef C As List(Of Long), ByRef N As List(Of String), Col_2 As Integer) IS_OK = Fill(C, N)
+        ' The host's own dialog picks the second and third items.
+        AddHandler MSH.Z_Click, Sub(s As Object, ByRef xCode As Long, ByRef Data_Code As List(Of Long), ByRef Data_Name As List(Of String))
+                                    Data_Code = New List(Of Long) From {7, 12}
+                                    Data_Name = New List(Of String) From {"شعبه", "فروشگاه"}
+                                    xCode = 7
+                                End Sub
+        Dim F = Host(Multi, MSH)
+        Try
+            Inner(Of TextBox)(Multi, "txt").Focus()
+            Dim List = Inner(Of CheckedListBox)(F, "ListBox1")
+            Assert.True(List.Visible)
+            Assert.Equal(Names, List.Items.Cast(Of String)())
+            List.SetItemChecked(2, True)
+            List.SetItemChecked(0, True)
+            Assert.Equal("12,5", Multi.Value)
+            Assert.Equal("فروشگاه,مرکزی", Inner(Of TextBox)(Multi, "txt").Text)
+            Multi.Value = "7"
+            Assert.Equal("7", Multi.Value)
+            Assert.Equal("شعبه", Inner(Of TextBox)(Multi, "txt").Text)
+
+            Inner(Of Button)(MSH, "Cmd_Select").PerformClick()
+            Assert.Equal("7,12", MSH.Value)
+            Assert.Equal("شعبه,فروشگاه", Inner(Of TextBox)(MSH, "txt").Text)
+            MSH.Value = "12,5"
+            Assert.Equal("12,5", MSH.Value)
+            Assert.Equal("فروشگاه,مرکزی", Inner(Of TextBox)(MSH, "txt").Text)
+            MSH.Value = ""
+            Assert.Null(MSH.Value)
+        Finally
+            F.Dispose()
+        End Try
+    End Sub
 End Class
