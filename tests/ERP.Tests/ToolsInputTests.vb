@@ -185,11 +185,11 @@ Public Class ToolsInputTests
     ''' <summary>
     ''' Runs Act once on the first shown form of type T, from the message loop of a modal dialog.
     ''' </summary>
-    Private Shared Sub When_Open(Of T As System.Windows.Forms.Form)(ByVal Act As Action(Of T))
+    Private Shared Sub When_Open(Of T As System.Windows.Forms.Form)(ByVal Act As Action(Of T), Optional ByVal Which As Func(Of T, Boolean) = Nothing)
         Dim Tm As New Timer With {.Interval = 50}
         AddHandler Tm.Tick, Sub()
                                 For Each Open As System.Windows.Forms.Form In Application.OpenForms
-                                    If TypeOf Open Is T AndAlso Open.Visible Then
+                                    If TypeOf Open Is T AndAlso Open.Visible AndAlso (Which Is Nothing OrElse Which(Open)) Then
                                         Tm.Dispose()
                                         Act(CType(Open, T))
                                         Exit For
@@ -471,6 +471,103 @@ Public Class ToolsInputTests
             Assert.Equal("فروشگاه,مرکزی", Inner(Of TextBox)(MSH, "txt").Text)
             MSH.Value = ""
             Assert.Null(MSH.Value)
+        Finally
+            F.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Pic_Loads_A_File_Gives_Jpeg_Bytes_Shows_Bytes_Makes_A_Thumb_And_Deletes()
+        Dim Pic As New UC_Pic
+        Dim F = Host(Pic)
+        Dim File As String = IO.Path.Combine(IO.Path.GetTempPath(), "erp_pic_" & Guid.NewGuid().ToString("N") & ".bmp")
+        Using Photo As New Bitmap(800, 600)
+            Using G = Graphics.FromImage(Photo)
+                G.Clear(Color.Red)
+            End Using
+            Photo.Save(File, Imaging.ImageFormat.Bmp)
+        End Using
+        Try
+            ' The file is picked in the open dialog, as a user picks it.
+            When_Open(Of System.Windows.Forms.Form)(Sub(D)
+                                                        D.Controls.OfType(Of ComboBox)().First(Function(C) C.DropDownStyle = ComboBoxStyle.DropDown).Text = File
+                                                        CType(D.AcceptButton, Button).PerformClick()
+                                                    End Sub, Function(D) D.Text = "تصاویر")
+            Dim Tools = Inner(Of ToolStrip)(Pic, "ToolStrip1")
+            Tools.Items("TSB_Open").PerformClick()
+            Assert.Equal(New Size(800, 600), Pic.Image.Size)
+            Assert.True(Pic.IS_Changed)
+            Dim Bytes As Byte() = Pic.Value()
+            Assert.Equal({&HFF, &HD8}, Bytes.Take(2).Select(Function(B) CInt(B)))
+            Assert.Equal(Imaging.ImageFormat.Jpeg.Guid, Image.FromStream(New IO.MemoryStream(Bytes)).RawFormat.Guid)
+
+            Pic.Image = Nothing
+            Pic.Z_Load_Byte(Bytes)
+            Assert.Equal(New Size(800, 600), Pic.Image.Size)
+            Assert.False(Pic.IS_Changed)
+            Assert.Equal(New Size(200, 150), Pic.Save_Thumb(200).Size)
+
+            Tools.Items("TSB_Delete").PerformClick()
+            Assert.Null(Pic.Value())
+        Finally
+            F.Dispose()
+            IO.File.Delete(File)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A calling program's data-entry form built on Form_Save: it saves its one field into the
+    ''' program's table when Form_Save asks, and reloads the saved row.
+    ''' </summary>
+    Private Class Form_Unit
+        Inherits Form_Save
+        Public Name_Box As New UC_TextBox With {.Caption = "نام:"}
+        Public Table As New List(Of String)
+        Public Loaded As New List(Of Double)
+
+        Public Sub New()
+            Name_Box.SetBounds(10, 10, 440, 38)
+            Controls.Add(Name_Box)
+        End Sub
+
+        Private Sub Form_Unit_Z_Save(IS_Close As Boolean) Handles Me.Z_Save
+            If Name_Box.Check_Validate() Then S_Data_Public(IS_Close)
+        End Sub
+
+        Private Sub Form_Unit_Z_S_Data(ByRef ID_IDENTITY As Double, ByRef Result As Boolean) Handles Me.Z_S_Data
+            Table.Add(Name_Box.Value)
+            ID_IDENTITY = Table.Count
+            Result = True
+        End Sub
+
+        Private Sub Form_Unit_Z_L_Data() Handles Me.Z_L_Data
+            Loaded.Add(Code_Data)
+            Name_Box.Value = Table(CInt(Code_Data) - 1)
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub Form_Save_Saves_Through_The_Host_Reloads_And_Tells_Of_Success()
+        Dim F As New Form_Unit
+        Dim Balloons As New List(Of String)
+        When_Open(Of Form_Unit)(Sub(D)
+                                    Dim Box = Inner(Of TextBox)(D.Name_Box, "txt")
+                                    Type(Box, "کیلوگرم")
+                                    Inner(Of Button)(D, "CmdSave2").PerformClick()
+                                    Balloons.Add(Balloon_Text())
+                                    Box.Text = ""
+                                    Inner(Of Button)(D, "CmdSave2").PerformClick()
+                                    Balloons.Add(Balloon_Text())
+                                    Type(Box, "گرم")
+                                    Inner(Of Button)(D, "CmdSave").PerformClick()
+                                End Sub)
+        Try
+            Assert.Equal(DialogResult.Yes, F.ShowDialog())
+            Assert.True(F.IS_Save)
+            Assert.Equal({"ذخیره با موفقیت انجام شد", "نام: خالی است"}, Balloons)
+            Assert.Equal({"کیلوگرم", "گرم"}, F.Table)
+            Assert.Equal({1.0}, F.Loaded)
+            Assert.Equal(1.0, F.Code_Data)
         Finally
             F.Dispose()
         End Try
