@@ -163,7 +163,7 @@ Public Class frm_ERP_Tree
         If Child_Code = 0 Then Return
         Dim trn As New TreeNode(Name_N)
         trn.Tag = Child_Code
-        TRV.SelectedNode.Nodes.Add(trn)
+        If TRV.SelectedNode Is Nothing Then TRV.Nodes.Add(trn) Else TRV.SelectedNode.Nodes.Add(trn)
     End Sub
     Private Sub TMI_Edit_Click(sender As Object, e As EventArgs) Handles TMI_Edit.Click
         Dim Code_D As Long

@@ -56,7 +56,10 @@ Public Class ToolsInputTests
     ''' window that the runtime's tool tip shows it in.
     ''' </summary>
     Private Shared Function Balloon_Text() As String
-        Dim Tip As ToolTip = GetType(Public_MDLS).GetField("Balloon", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Return Tip_Text(GetType(Public_MDLS).GetField("Balloon", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing))
+    End Function
+
+    Private Shared Function Tip_Text(ByVal Tip As ToolTip) As String
         For Each Field As FieldInfo In GetType(ToolTip).GetFields(BindingFlags.NonPublic Or BindingFlags.Instance)
             Dim Window As Control = TryCast(Field.GetValue(Tip), Control)
             If Window IsNot Nothing AndAlso Window.Visible Then Return Window.Text
@@ -77,7 +80,8 @@ Public Class ToolsInputTests
         Try
             Type(Inner(Of TextBox)(Money, "txt"), "12a50,000")
             Assert.Equal("1250000", Inner(Of TextBox)(Money, "txt").Text)
-            Assert.Equal("یک میلیون و دویست و پنجاه هزار ریال", Money.Z_Horof())
+            Dim Words = CType(GetType(UC_TextBox).GetProperty("ToltHelp", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Money), ToolTip)
+            Assert.Equal("یک میلیون و دویست و پنجاه هزار ریال", Tip_Text(Words))
             Type(Inner(Of TextBox)(Ratio, "txt"), "1.5a")
             Assert.Equal("1,250,000", Inner(Of TextBox)(Money, "txt").Text)
             Assert.Equal("1250000", Money.Value)
@@ -175,8 +179,9 @@ Public Class ToolsInputTests
             Assert.Equal("1403/01/05-09:30", Time.Value)
             Assert.Equal(New Date(2024, 3, 24, 9, 30, 0), Time.Miladi_Value)
             Assert.Equal({Day, Time}, Lost.ToArray())
+            Dim Before As Date = Now.AddDays(2).AddMinutes(-1)
             Time.Reset_Date(2)
-            Assert.Equal(Now.AddDays(2).ToString("yyyy-MM-dd HH:mm"), Time.Miladi_Value.ToString("yyyy-MM-dd HH:mm"))
+            Assert.InRange(Time.Miladi_Value, Before, Now.AddDays(2))
         Finally
             F.Dispose()
         End Try
@@ -357,6 +362,17 @@ Public Class ToolsInputTests
             TRV.ContextMenuStrip.Items("TMI_Edit").PerformClick()
             Assert.Equal("ماست محلی", Added.Text)
             Assert.Equal("ماست محلی", F.Row(6)(1))
+
+            ' With no node selected, the new node is a top-level one.
+            TRV.SelectedNode = Nothing
+            When_Open(Of frm_ERP_Tree_DTL)(Sub(D)
+                                               Type(Inner(Of TextBox)(D.Controls.OfType(Of UC_TextBox)()(1), "txt"), "خشکبار")
+                                               CType(D.AcceptButton, Button).PerformClick()
+                                           End Sub)
+            TRV.ContextMenuStrip.Items("TMI_New").PerformClick()
+            Assert.Equal({"خشکبار", ""}, {F.Row(7)(1), F.Row(7)(2).ToString()})
+            Assert.Equal("خشکبار", TRV.Nodes(1).Text)
+            TRV.SelectedNode = Added
             Inner(Of Button)(Tree, "cmd_Select").PerformClick()
             Assert.Equal(6.0, F.Category.Value)
             Assert.Equal("ماست محلی", Name.Text)
