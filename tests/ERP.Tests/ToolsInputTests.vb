@@ -6,7 +6,9 @@ Imports Xunit
 ''' <summary>
 ''' The input controls of 001_ERPTools on a form, as a calling program hosts them: values are typed
 ''' into their inner boxes through the boxes' real key handlers, and the host answers their events.
+''' Forms share the display and its focus, so they run one test at a time with the other forms tests.
 ''' </summary>
+<Collection("Forms")>
 Public Class ToolsInputTests
     ''' <summary>
     ''' A shown host form holding the given controls, one under the other.
