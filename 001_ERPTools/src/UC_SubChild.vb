@@ -31,9 +31,6 @@ Public Class UC_SubChild : Inherits UC_Object
         End Set
     End Property
 
-    Dim xIS_Validate As Boolean = False
-    Dim xIS_NextFocus As Boolean = True
-
     Dim xCaption_Visible As Boolean = True
     Private xLabel_Size As Integer
     Private xText_Auto_Size As Noe_Size = Noe_Size.Auto
@@ -167,8 +164,8 @@ Public Class UC_SubChild : Inherits UC_Object
             If txt_Code.Text = "" Then
                 Cmd_Select_Click(Cmd_Select, Nothing)
             Else
-                If xIS_Validate = True Then If Check_Validate() = False Then Exit Sub
-                If xIS_NextFocus Then Me.FindForm.SelectNextControl(Me.FindForm.ActiveControl, True, True, True, True)
+                If IS_Validate = True Then If Check_Validate() = False Then Exit Sub
+                If IS_NextFocus Then Me.FindForm.SelectNextControl(Me.FindForm.ActiveControl, True, True, True, True)
                 RaiseEvent Z_Keylost(Me, e)
             End If
         End If
@@ -270,9 +267,9 @@ Public Class UC_SubChild : Inherits UC_Object
         zChange()
     End Sub
     Private Sub Cmd_Select_Click(sender As Object, e As EventArgs) Handles Cmd_Select.Click
-        Dim c_code As Long = Val(txt_Code.Text)
         Dim frm As Form_ChildList = New Form_ChildList(Me)
         If frm.ShowDialog = Windows.Forms.DialogResult.Yes Then
+            Dim c_code As Long = Val(txt_Code.Text)
             If c_code > 0 Then
                 txt_Code.Text = c_code
                 L_Data()
@@ -350,7 +347,7 @@ Public Class UC_SubChild : Inherits UC_Object
                     txt_Code.Text = Code_Data
                 End If
                 zChange()
-                If xIS_NextFocus Then Me.FindForm.SelectNextControl(Me.FindForm.ActiveControl, True, True, True, True)
+                If IS_NextFocus Then Me.FindForm.SelectNextControl(Me.FindForm.ActiveControl, True, True, True, True)
                 RaiseEvent Z_Keylost(Me, New KeyPressEventArgs(Chr(13)))
             End If
         End If
@@ -424,7 +421,7 @@ Public Class UC_SubChild : Inherits UC_Object
 
             zChange()
 
-            If xIS_NextFocus Then Me.FindForm.SelectNextControl(Me, True, True, True, True)
+            If IS_NextFocus Then Me.FindForm.SelectNextControl(Me, True, True, True, True)
         End If
 
 
