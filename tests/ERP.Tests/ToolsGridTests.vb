@@ -6,12 +6,14 @@ Imports Janus.Windows.GridEX
 Imports Xunit
 Imports WinForm = System.Windows.Forms.Form
 
+' Forms of tests run at once share Application.OpenForms and the X display: the tests run one by one.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' UC_Grid and the child lists of 001_ERPTools, hosted on a form of the calling program that
 ''' answers their events from in-memory tables. Open dialogs are worked through their real
 ''' controls from the message loop, as a user would.
 ''' </summary>
-<Collection("Forms")>
 Public Class ToolsGridTests
     Implements IDisposable
 
