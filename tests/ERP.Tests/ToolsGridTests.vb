@@ -367,10 +367,15 @@ Public Class ToolsGridTests
         Dim S As UC_SubChild = Host_SubChild()
         Dim Code_Box As TextBox = Ctl(Of TextBox)(S, "txt_Code"), Name_Box As TextBox = Ctl(Of TextBox)(S, "txt")
 
-        ' Enter on a typed code: IS_NextFocus = False keeps the focus, True moves on and shows the name.
-        S.IS_NextFocus = False
+        ' Enter on a typed code: IS_Validate = True stops at the empty name, IS_NextFocus = False
+        ' keeps the focus, True moves on and shows the name.
+        S.IS_Validate = True
         Code_Box.Focus()
         Type_Text(Code_Box, "3")
+        Raise(Code_Box, "OnKeyPress", New KeyPressEventArgs(ChrW(Keys.Enter)))
+        Assert.Equal(0, Keylost)
+        S.IS_Validate = False
+        S.IS_NextFocus = False
         Raise(Code_Box, "OnKeyPress", New KeyPressEventArgs(ChrW(Keys.Enter)))
         Application.DoEvents()
         Assert.True(Code_Box.Focused)
