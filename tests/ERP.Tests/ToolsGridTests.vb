@@ -23,6 +23,7 @@ Public Class ToolsGridTests
     ''' <summary>The host's child list: code and name of each item.</summary>
     Private ReadOnly Store As New DataTable
     Private Keylost As Integer
+    Private Player As Timer
 
     Public Sub New()
         Store.Columns.Add("Code", GetType(Long))
@@ -40,37 +41,36 @@ Public Class ToolsGridTests
     End Sub
 
     ''' <summary>
-    ''' Runs the queued actions from the message loop of the dialogs. After a failure or 20 s it
-    ''' closes every dialog, so the modal call of the test returns.
+    ''' Runs the queued actions from the message loop of the dialogs. After a failure, or when a
+    ''' dialog is still open after 20 s, it closes every dialog, so the modal call of the test returns.
     ''' </summary>
     Private Sub Play()
         Dim Busy As Boolean, Deadline As Date = Now.AddSeconds(20)
-        Dim Tm As New Timer With {.Interval = 50}
-        AddHandler Tm.Tick, Sub()
-                                Dim Top As WinForm = Application.OpenForms.Cast(Of WinForm)().LastOrDefault(Function(x) x.Visible AndAlso x IsNot Host)
-                                If Errors.Count = 0 AndAlso Now > Deadline AndAlso Steps.Count > 0 Then Errors.Add(New TimeoutException("no " & Steps.Peek().Item1))
-                                If Errors.Count > 0 Then
-                                    If Top Is Nothing Then Tm.Dispose() Else Top.Close()
-                                ElseIf Steps.Count = 0 Then
-                                    Tm.Dispose()
-                                ElseIf Not Busy AndAlso Top IsNot Nothing AndAlso Top.GetType().Name = Steps.Peek().Item1 Then
-                                    Dim Act As Action(Of WinForm) = Steps.Dequeue().Item2
-                                    Busy = True
-                                    Top.BeginInvoke(New MethodInvoker(Sub()
-                                                                          Busy = False
-                                                                          Try
-                                                                              Act(Top)
-                                                                          Catch ex As Exception
-                                                                              Errors.Add(ex)
-                                                                          End Try
-                                                                      End Sub))
-                                End If
-                            End Sub
-        Tm.Start()
+        Player = New Timer With {.Interval = 50}
+        AddHandler Player.Tick, Sub()
+                                    Dim Top As WinForm = Application.OpenForms.Cast(Of WinForm)().LastOrDefault(Function(x) x.Visible AndAlso x IsNot Host)
+                                    If Errors.Count = 0 AndAlso Now > Deadline AndAlso Top IsNot Nothing Then Errors.Add(New TimeoutException("still open: " & Top.GetType().Name))
+                                    If Errors.Count > 0 AndAlso Top IsNot Nothing Then
+                                        Top.Close()
+                                    ElseIf Steps.Count > 0 AndAlso Not Busy AndAlso Top IsNot Nothing AndAlso Top.GetType().Name = Steps.Peek().Item1 Then
+                                        Dim Act As Action(Of WinForm) = Steps.Dequeue().Item2
+                                        Busy = True
+                                        Top.BeginInvoke(New MethodInvoker(Sub()
+                                                                              Busy = False
+                                                                              Try
+                                                                                  Act(Top)
+                                                                              Catch ex As Exception
+                                                                                  Errors.Add(ex)
+                                                                              End Try
+                                                                          End Sub))
+                                    End If
+                                End Sub
+        Player.Start()
     End Sub
 
     Private Sub Assert_Played()
         Application.DoEvents()
+        Player.Dispose()
         If Errors.Count > 0 Then Throw New Exception("dialog step failed", Errors(0))
         Assert.Empty(Steps)
     End Sub
