@@ -1,7 +1,4 @@
 ' Stands in for the Janus GridEX grid control (Janus.Windows.GridEX.GridEX), built on a WinForms DataGridView.
-Imports System.ComponentModel
-Imports System.Drawing
-Imports System.Globalization
 
 ''' <summary>
 ''' A grid showing its DataSource (a DataTable) through RootTable's columns, with a filter row above it

@@ -1,7 +1,4 @@
 ' Stands in for GridEXExporter of the Janus GridEX control: writes the grid's rows as an Excel XML spreadsheet.
-Imports System.Globalization
-Imports System.IO
-Imports System.Xml
 
 Namespace Export
     Public Class GridEXExporter

@@ -1,6 +1,4 @@
 ' Stands in for GridEXPrintDocument of the Janus GridEX control: prints the grid's rows under a page header.
-Imports System.Drawing
-Imports System.Drawing.Printing
 
 Public Class GridEXPrintDocument
     Inherits PrintDocument

@@ -1,5 +1,4 @@
 ' Stands in for GridEXTable, GridEXColumnCollection, GridEXColumn, GridEXFormatStyle and GridEXFormatCondition of the Janus GridEX control.
-Imports System.Drawing
 
 ''' <summary>The column layout of the grid: columns, totals row, row header width, tooltips and row colours.</summary>
 Public Class GridEXTable

@@ -1,6 +1,3 @@
-Imports System.IO
-Imports System.Reflection
-Imports System.Xml.Linq
 Imports ERP.Tools
 Imports Janus.Windows.GridEX
 Imports Xunit

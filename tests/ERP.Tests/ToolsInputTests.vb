@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports ERP.Public
 Imports ERP.Tools
 Imports Xunit
