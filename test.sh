@@ -4,4 +4,7 @@ set -euo pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
 dotnet build ERP.sln
+# The print test needs a printer: where no init system did, start CUPS and add its PDF printer.
+lpstat -r | grep -q not && /usr/sbin/cupsd
+lpstat -v 2>/dev/null | grep -q cups-pdf: || lpadmin -p PDF -E -v cups-pdf:/ -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd
 xvfb-run -a mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe tests/ERP.Tests/bin/Debug/net48/ERP.Tests.dll -parallel none

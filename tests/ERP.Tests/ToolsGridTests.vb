@@ -284,6 +284,42 @@ Public Class ToolsGridTests
         Assert.Equal({"Code|نام", "1|Apple", "2|Pear"}, Rows)
         File.Delete(File_Name)
     End Sub
+
+    <Fact>
+    Public Sub Grid_Toolbar_Prints_The_Rows()
+        Dim G As New UC_Grid With {.Dock = DockStyle.Fill}
+        Host.Controls.Add(G)
+        Host.Text = "Fruits"
+        Host.Show()
+        For I As Integer = 1 To 100
+            Store.Rows.Add(I, "Item " & I)
+        Next
+        G.Z_L_Data(Store)
+        Dim Shown As Object = Nothing, Pages As Integer
+
+        When_Open("PrintPreviewDialog", Sub(D)
+                                            Dim P As PrintPreviewControl = D.Controls.OfType(Of PrintPreviewControl)().Single()
+                                            Dim Doc As GridEXPrintDocument = CType(P.Document, GridEXPrintDocument)
+                                            Shown = (Doc.GridEX Is G.Grid, Doc.PageHeaderCenter, Doc.DefaultPageSettings.Landscape, Doc.DefaultPageSettings.Margins.ToString())
+                                            ' The pages as the dialog draws them.
+                                            AddHandler Doc.PrintPage, Sub() Pages += 1
+                                            P.InvalidatePreview()
+                                            P.Refresh()
+                                            D.Close()
+                                        End Sub)
+        Play()
+        ' A click on the toolbar's print button.
+        Dim B As ToolStripItem = G._ToolBar.Items("toolStripItemPrint")
+        Dim At As New MouseEventArgs(MouseButtons.Left, 1, B.Bounds.X + B.Width \ 2, B.Bounds.Y + B.Height \ 2, 0)
+        Raise(G._ToolBar, "OnMouseMove", At)
+        Raise(G._ToolBar, "OnMouseDown", At)
+        Raise(G._ToolBar, "OnMouseUp", At)
+        Assert_Played()
+
+        Assert.Equal((True, "Fruits", True, "[Margins Left=20 Right=20 Top=20 Bottom=30]"), Shown)
+        ' 100 rows, about 30 on each landscape page.
+        Assert.Equal(4, Pages)
+    End Sub
 #End Region
 
 #Region "Child lists"
