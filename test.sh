@@ -7,4 +7,6 @@ dotnet build ERP.sln
 # The print test needs a printer: where no init system did, start CUPS and add its PDF printer.
 lpstat -r | grep -q not && /usr/sbin/cupsd
 lpstat -v 2>/dev/null | grep -q cups-pdf: || lpadmin -p PDF -E -v cups-pdf:/ -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd
-xvfb-run -a mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe tests/ERP.Tests/bin/Debug/net48/ERP.Tests.dll -parallel none
+# Mono's file dialogs reopen the last folder kept in ~/.mono: the tests run with a home of their own.
+runner=~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe
+HOME=$(mktemp -d) xvfb-run -a mono "$runner" tests/ERP.Tests/bin/Debug/net48/ERP.Tests.dll -parallel none
