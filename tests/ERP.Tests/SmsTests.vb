@@ -11,25 +11,16 @@ Public Class SmsServiceFixture
     Private ReadOnly Service As Process
 
     Public Sub New()
-        Dim Free As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        Free.Start()
-        Dim Port As Integer = CType(Free.LocalEndpoint, Net.IPEndPoint).Port
-        Free.Stop()
+        Dim Port As Integer = Free_Port()
         IO.File.WriteAllLines(Inbox, {"09121234567" & vbTab & "3000" & vbTab & "2024-03-01 10:30:00" & vbTab & " Hello shop "})
-        Dim Exe As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SmsService.exe")
-        Service = Process.Start(New ProcessStartInfo("mono", $"""{Exe}"" {Port} {User} {Pass} 50 ""{Inbox}""") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Service.StandardOutput.ReadLine()
+        Service = Start("SmsService.exe", $"{Port} {User} {Pass} 50 ""{Inbox}""")
         Url = $"http://127.0.0.1:{Port}/almassms.asmx"
         Point_Setting(Url)
     End Sub
 
-    ''' <summary>
-    ''' Mono reads no applicationSettings from a config file for a library loaded in xunit's AppDomain, so the
-    ''' URL setting gets its value at run time; each Cls_Negin created afterwards calls that address.
-    ''' </summary>
+    ''' <summary>Each Cls_Negin created afterwards calls that address.</summary>
     Public Sub Point_Setting(Url As String)
-        Dim Settings As Configuration.ApplicationSettingsBase = GetType(Cls_Negin).Assembly.GetType("ERP.SMS.My.MySettings").GetProperty("Default").GetValue(Nothing)
-        Settings("ERP_SMS_WS_Negin_AlmasSms") = Url
+        Set_Setting(GetType(Cls_Negin), "ERP_SMS_WS_Negin_AlmasSms", Url)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -133,11 +124,7 @@ Public Class SmsTests
         Fx.Point_Setting("http://sms.invalid/almassms.asmx")
         Dim Negin As New Cls_Negin
         Fx.Point_Setting(Fx.Url)
-        Dim Closed As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        Closed.Start()
-        Dim Port As Integer = CType(Closed.LocalEndpoint, Net.IPEndPoint).Port
-        Closed.Stop()
-        Assert.True(Negin.Proxy_Set("127.0.0.1", Port, "u", "p"))
+        Assert.True(Negin.Proxy_Set("127.0.0.1", Free_Port(), "u", "p"))
         Assert.Equal(Net.WebExceptionStatus.ConnectFailure, Assert.Throws(Of Net.WebException)(Function() Negin.GET_Cradit()).Status)
     End Sub
 

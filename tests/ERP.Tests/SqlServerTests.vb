@@ -17,14 +17,9 @@ Public Class SqlServerFixture
     ReadOnly Server As Process
 
     Public Sub New()
-        Dim Listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        Listener.Start()
-        Port = CType(Listener.LocalEndpoint, Net.IPEndPoint).Port
-        Listener.Stop()
-        Dim Bin As String = AppDomain.CurrentDomain.BaseDirectory
-        Dim Args As String = String.Format("""{0}"" {1} ""{2}"" {3} {4} ""{5}"" {6} {7}", IO.Path.Combine(Bin, "SqlServer.exe"), Port, IO.Path.Combine(Root, "Data"), User, Password, IO.Path.Combine(Bin, "ERP.sql"), Database_Name, Branch_Name)
-        Server = Process.Start(New ProcessStartInfo("mono", Args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Server.StandardOutput.ReadLine()
+        Port = Free_Port()
+        Dim Schema As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ERP.sql")
+        Server = Start("SqlServer.exe", String.Format("{0} ""{1}"" {2} {3} ""{4}"" {5} {6}", Port, IO.Path.Combine(Root, "Data"), User, Password, Schema, Database_Name, Branch_Name))
     End Sub
 
     Public Function Dir_Sys(Optional ByVal Server_Port As Integer = 0, Optional ByVal DB As String = Database_Name, Optional ByVal Pass As String = Password) As String
@@ -81,11 +76,7 @@ Public Class SqlServerTests
         Assert.Equal(0, New DataBase With {.Dir_Sys = Fixture.Dir_Sys()}.Check_First(Nothing))
         Assert.Equal(-4, New DataBase With {.Dir_Sys = Fixture.Dir_Sys(DB:="No_Such_DB")}.Check_First(Nothing))
         Assert.Equal(-3, New DataBase With {.Dir_Sys = Fixture.Dir_Sys(Pass:="wrong")}.Check_First(Nothing))
-        Dim Free As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        Free.Start()
-        Dim Free_Port As Integer = CType(Free.LocalEndpoint, Net.IPEndPoint).Port
-        Free.Stop()
-        Assert.Equal(-3, New DataBase With {.Dir_Sys = Fixture.Dir_Sys(Free_Port), .ConectionTimeOut = 2}.Check_First(Nothing))
+        Assert.Equal(-3, New DataBase With {.Dir_Sys = Fixture.Dir_Sys(Free_Port()), .ConectionTimeOut = 2}.Check_First(Nothing))
         Dim Encript_DB_Pass As String = Nothing
         Assert.Equal(0, New WS_Data_Class With {.E_Data = New DataBase With {.Dir_Sys = Fixture.Dir_Sys()}}.WS_Check_First(Nothing, Encript_DB_Pass))
         Assert.Equal(New DataBase().Encript_DB_Pass, Encript_DB_Pass)

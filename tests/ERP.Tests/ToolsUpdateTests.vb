@@ -10,23 +10,14 @@ Public Class UpdateServiceFixture
 
     Public Sub New()
         IO.Directory.CreateDirectory(Releases)
-        Dim Free As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        Free.Start()
-        Port = CType(Free.LocalEndpoint, Net.IPEndPoint).Port
-        Free.Stop()
-        Dim Exe As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "UpdateService.exe")
-        Service = Process.Start(New ProcessStartInfo("mono", $"""{Exe}"" {Port} ""{Releases}""") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Service.StandardOutput.ReadLine()
+        Port = Free_Port()
+        Service = Start("UpdateService.exe", $"{Port} ""{Releases}""")
         Point_Setting("127.0.0.1")
     End Sub
 
-    ''' <summary>
-    ''' Mono reads no applicationSettings for a library loaded in xunit's AppDomain, so the URL setting gets its value
-    ''' at run time; each Update_Sytetia and Form_Update created afterwards calls that host on the stand-in's port.
-    ''' </summary>
+    ''' <summary>Each Update_Sytetia and Form_Update created afterwards calls that host on the stand-in's port.</summary>
     Public Sub Point_Setting(Host As String)
-        Dim Settings As Configuration.ApplicationSettingsBase = GetType(Update_Sytetia).Assembly.GetType("ERP.Tools.My.MySettings").GetProperty("Default").GetValue(Nothing)
-        Settings("ERP_Tools_WSDL_Update_Check_Update") = $"http://{Host}:{Port}/check_update.asmx"
+        Set_Setting(GetType(Update_Sytetia), "ERP_Tools_WSDL_Update_Check_Update", $"http://{Host}:{Port}/check_update.asmx")
     End Sub
 
     ''' <summary>Writes a release file of the given size into the stand-in's folder and returns its path.</summary>
