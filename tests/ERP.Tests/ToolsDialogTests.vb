@@ -13,23 +13,6 @@ Public Class ToolsDialogTests
         Application.SetUnhandledExceptionMode(UnhandledExceptionMode.ThrowException)
     End Sub
 
-    ''' <summary>
-    ''' Runs Act once on the first shown dialog of type T, from the message loop of ShowDialog.
-    ''' </summary>
-    Private Shared Sub When_Open(Of T As System.Windows.Forms.Form)(ByVal Act As Action(Of T))
-        Dim Tm As New Timer With {.Interval = 50}
-        AddHandler Tm.Tick, Sub()
-                                For Each F As System.Windows.Forms.Form In Application.OpenForms
-                                    If TypeOf F Is T AndAlso F.Visible Then
-                                        Tm.Dispose()
-                                        Act(CType(F, T))
-                                        Exit For
-                                    End If
-                                Next
-                            End Sub
-        Tm.Start()
-    End Sub
-
     Private Shared Function Ctl(Of C As Control)(ByVal F As Control, ByVal Name As String) As C
         Return CType(F.Controls.Find(Name, True)(0), C)
     End Function

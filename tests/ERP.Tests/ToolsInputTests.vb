@@ -188,23 +188,6 @@ Public Class ToolsInputTests
         End Try
     End Sub
 
-    ''' <summary>
-    ''' Runs Act once on the first shown form of type T, from the message loop of a modal dialog.
-    ''' </summary>
-    Private Shared Sub When_Open(Of T As System.Windows.Forms.Form)(ByVal Act As Action(Of T), Optional ByVal Which As Func(Of T, Boolean) = Nothing)
-        Dim Tm As New Timer With {.Interval = 50}
-        AddHandler Tm.Tick, Sub()
-                                For Each Open As System.Windows.Forms.Form In Application.OpenForms
-                                    If TypeOf Open Is T AndAlso Open.Visible AndAlso (Which Is Nothing OrElse Which(Open)) Then
-                                        Tm.Dispose()
-                                        Act(CType(Open, T))
-                                        Exit For
-                                    End If
-                                Next
-                            End Sub
-        Tm.Start()
-    End Sub
-
     Private Shared Function Open_Form(Of T As System.Windows.Forms.Form)() As T
         Application.DoEvents()
         Return Application.OpenForms.OfType(Of T)().Single()
