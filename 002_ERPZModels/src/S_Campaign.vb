@@ -5,8 +5,8 @@ Public Class S_Campaign : Inherits MVC_Classes
         Z_Type = Table_Type.S_Campaign
         Z_Caption = "کمپین"
         Z_Name_Table = "S_Campaign"
-        Z_Name_PK = "Code_S_Campaign"
-        Z_Name_Caption = "Name_S_Campaign"
+        Z_Name_PK = "Code_Campaign"
+        Z_Name_Caption = "Name_Campaign"
         Z_Name_Form = "frm_S_Campaign"
         IS_Identity = True
         IS_Editable = True

@@ -526,7 +526,7 @@ Public Class EMVC
         For Each oField As Reflection.PropertyInfo In Me.GetType().GetProperties()
 
             xObj = oField.GetValue(Me, Nothing)
-            xObj.Value = vVar(i)
+            xObj.Value = vVar(i).Value
             If (Not xObj.Obj Is Nothing) And IS_Obj_Value Then
                 Select Case xObj.Obj.ToString
                     Case "System.Web.UI.WebControls.DropDownList"

@@ -16,7 +16,7 @@ Public Module Public_Main
     End Function
 
     Public Function PM_Date_Horof(Optional thisDate As DateTime = Nothing, Optional Date_Fa As String = "") As String
-        If thisDate = Nothing Then thisDate = Now()
+        If thisDate = Nothing AndAlso Date_Fa = "" Then thisDate = Now()
         Return E_Date.Mdl_Date_sale(thisDate, Date_Fa)
     End Function
     Public Function PM_Date_To_Miladi(xDate As String, xTime As String) As DateTime

@@ -145,7 +145,9 @@ Public Class SMS
         tmp.Mobile = Mobile
         tmp.Message = Message
         tmp.Send_GUID = Guid.NewGuid
-        TMP_SMS.Add(tmp)
+        SyncLock TMP_SMS
+            TMP_SMS.Add(tmp)
+        End SyncLock
         BE_SMS_Send.RunWorkerAsync()
         ' Delivery results arrive only through SMS_Send_OK and SMS_Send_Error.
         Return True
@@ -155,8 +157,10 @@ Public Class SMS
         Dim Identity As Double
         Dim Error_Number As Long
         Dim TMP_S As SMS_Object
-        TMP_S = TMP_SMS(0)
-        TMP_SMS.Remove(TMP_S)
+        SyncLock TMP_SMS
+            TMP_S = TMP_SMS(0)
+            TMP_SMS.Remove(TMP_S)
+        End SyncLock
         Try
             If Z_SMS.SMS_Send(TMP_S.Mobile, TMP_S.Message, Identity, Error_Number) = -1 Then
                 RaiseEvent SMS_Send_OK(Identity, TMP_S.Mobile, TMP_S.Message)

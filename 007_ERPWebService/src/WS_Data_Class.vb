@@ -195,7 +195,7 @@ Public Class WS_Data_Class
     End Function
     Public Function WS_Data_TMP_Copy(ByVal xCls_Object As EMVC, ByVal Value As Object, ByVal Column_Name As String, ByVal Type_Column As SqlDbType, ByVal Optional_SQL As String) As Boolean
         Dim Table_TMP As String = xCls_Object.Z_Name_TMP
-        Dim SQL_Main As String = String.Format("Insert into {0} ({1}) Select {2} From {3} Where {4} = @{5} ", xCls_Object.Z_Name_Table, xCls_Object.All_Filds, xCls_Object.All_Filds, xCls_Object.Z_Name_Table, Column_Name, Column_Name) & Optional_SQL
+        Dim SQL_Main As String = String.Format("Insert into {0} ({1}) Select {2} From {3} Where {4} = @{5} ", Table_TMP, xCls_Object.All_Filds, xCls_Object.All_Filds, xCls_Object.Z_Name_Table, Column_Name, Column_Name) & Optional_SQL
         Dim xPA As New Data_ParametrCollection
         xPA.Add("@" & Column_Name, Type_Column, Value)
 
@@ -257,9 +257,9 @@ Public Class WS_Data_Class
         xPA.Add("@Code_Store", SqlDbType.Int, Code_Store)
 
         Dim SQL_Main As String = "Select " & xCls_Object.ALL_Filds_Identity & " From " & xCls_Object.Z_Name_Table & Filter_SQL
-        Data_Table.TableName = CInt(xCls_Object.Z_Type) & "#" & xCls_Object.Z_Name_Table
 
         If Not E_Data.Open_Data_Table(xCls_Object.Z_Name_Caption, Data_Table, SQL_Main, xPA) Then Return Nothing
+        Data_Table.TableName = CInt(xCls_Object.Z_Type) & "#" & xCls_Object.Z_Name_Table
 
         Return Data_Table
     End Function

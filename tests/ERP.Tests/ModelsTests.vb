@@ -186,6 +186,7 @@ Public Class ModelsTests
         Assert.Equal(7, CInt(Back.Code_S_City.Value))
         Assert.Equal("تهران", CStr(Back.Name_S_City.Value))
         Assert.True(CBool(Back.Status.Value))
+        Assert.IsType(Of Long)(Back.Code_S_City.Value)
         Assert.Equal(Json, Back.Serialize())
         Assert.False(New S_City().L_Data(Nothing, False))
     End Sub
@@ -250,6 +251,7 @@ Public Class ModelsTests
         Assert.Equal(" WHERE Status =  @Status", Model.Status.DB_Name_Param("WHERE"))
         Assert.Equal("  Name_EN Like @Name_EN", Model.Name_EN.DB_Name_Param(, " Like"))
         Assert.Equal("S_City.Status", Model.Status.DB_Name_Table("S_City"))
+        Assert.Equal("دسته بندی اصلی", New D_Discount_Sub().Find_Caption_By_Name("Code_P_Category"))
     End Sub
 
     <Fact>

@@ -72,6 +72,22 @@ Public Class SmsTests
     End Sub
 
     <Fact>
+    Public Sub Sends_In_A_Row_Go_Out_Once_Each()
+        Dim Sms As New ERP.SMS.SMS, Sent As New ConcurrentBag(Of String), Done As New Threading.CountdownEvent(12)
+        Dim Texts As String() = Enumerable.Range(1, 12).Select(Function(i) "Order " & i).ToArray()
+        AddHandler Sms.SMS_Send_OK, Sub(Identity, M, T)
+                                        Sent.Add(T)
+                                        Done.Signal()
+                                    End Sub
+        Assert.True(Sms.Connect(0, User, Pass, "3000"))
+        For Each Text As String In Texts
+            Sms.Send("09121234567", Text)
+        Next
+        Assert.True(Done.Wait(20000))
+        Assert.Equal(Texts.OrderBy(Function(T) T), Sent.OrderBy(Function(T) T))
+    End Sub
+
+    <Fact>
     Public Sub Send_Errors_Wrong_Password_No_Credit_Unknown_Provider()
         Dim Negin As New Cls_Negin
         Assert.Equal({Negin.SMS_Error(18)}, Send(0, "wrong", "09121234567", "Hi"))

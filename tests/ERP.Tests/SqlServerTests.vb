@@ -230,6 +230,20 @@ Public Class SqlServerTests
     End Sub
 
     <Fact>
+    Public Sub Campaign_Saves_And_Finds_By_Its_Own_Key_And_Name()
+        Dim WS As WS_Data_Class = New_WS()
+        Dim Campaign As New S_Campaign, ID As Double
+        With Campaign
+            .Name_Campaign.Value = "Spring" : .Date_Campaign.Value = "1403/01/01" : .Hadaf_Campaign.Value = "New" : .Matn_Campaign.Value = "Sale"
+            .Status.Value = 1 : .Date_Create.Value = Now : .Date_Update.Value = Now : .Code_User.Value = 1 : .Save_Setting.Value = ""
+        End With
+        Assert.True(WS.WS_Data_Table_Save_Class(Campaign, 0, Nothing, ID))
+        Campaign.Name_Campaign.Value = "Autumn"
+        Assert.True(WS.WS_Data_Table_Save_Class(Campaign, ID))
+        Assert.Equal("Autumn", WS.WS_Data_Name_Find(Campaign, ID))
+    End Sub
+
+    <Fact>
     Public Sub WS_Data_PR_SP_Date_And_Fill_Adaptor()
         Dim WS As WS_Data_Class = New_WS()
         Dim xPA As New Data_ParametrCollection
@@ -281,6 +295,7 @@ Public Class SqlServerTests
         Dim Country As New S_Country
         Dim Rows As DataTable = WS.WS_Data_Get_Sync_Center(Country, New Date(2024, 1, 1), 1, " Where Date_Update >= @Date_Update AND Name_EN = 'CA'")
         Assert.Equal(1, Rows.Rows.Count)
+        Assert.Equal(CInt(Country.Z_Type) & "#S_Country", Rows.TableName)
         Dim Branch As WS_Data_Class = New_WS(SqlServerFixture.Branch_Name)
         Assert.True(Branch.WS_Data_Table_To_SQL(Country, Rows, False))
         Assert.Equal("CA", Branch.WS_Data_Find_Data(Country, ID, Country.Code_S_Country, Nothing, Nothing, Country.Name_EN))
@@ -328,13 +343,14 @@ Public Class SqlServerTests
         Assert.Equal(777L, Table.Rows(0)("NEWID_Faktor"))
 
         Assert.True(WS.WS_Data_TMP_Copy(Items, M, "Code_D_Discount", SqlDbType.BigInt, Nothing))
+        Assert.Equal(2L, WS.E_Data.Find_Data("Test", "Select Count(*) From D_Discount_Sub_TMP" & Where, Nothing))
         Dim xPA As New Data_ParametrCollection
         xPA.Add("@Code_Brand", SqlDbType.BigInt, 5)
         Assert.True(WS.WS_Data_TMP_Update(Items, "Code_Brand", Where, xPA))
         Assert.True(WS.WS_Data_TMP_Update(Items, "Code_Brand", "Code_Brand + 1", Where & " AND Code_Product = 10"))
         Table = New DataTable
         Assert.True(WS.WS_Data_Table_List_SQL("Test", Table, "Select Code_Brand From D_Discount_Sub" & Where))
-        Assert.Equal({6L, 6L}, Table.Rows.Cast(Of DataRow).Select(Function(R) R(0)).ToArray)
+        Assert.Equal({6L}, Table.Rows.Cast(Of DataRow).Select(Function(R) R(0)).ToArray)
     End Sub
 
     <Fact>

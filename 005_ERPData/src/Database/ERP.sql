@@ -223,7 +223,7 @@ CREATE TABLE dbo.S_Bank (
 )
 GO
 CREATE TABLE dbo.S_Campaign (
-    Code_Campaign bigint NOT NULL,
+    Code_Campaign bigint IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Name_Campaign varchar(50) NOT NULL,
     Date_Campaign char(10) NOT NULL,
     Hadaf_Campaign varchar(250) NOT NULL,
