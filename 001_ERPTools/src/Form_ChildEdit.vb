@@ -30,6 +30,8 @@ Public Class Form_ChildEdit
         txt_Code = New UC_TextBox()
         txt_Name = New UC_TextBox()
         CmdSave = New Button()
+        ' The size comes first: the right-anchored save button keeps its distance to the right edge.
+        ClientSize = New Size(470, 200)
         txt_Code.Noe_Text = ERP.Public.EMVC.V_Object.DataType.Z_Code
         For Each Box As UC_TextBox In {txt_Code, txt_Name}
             Box.Label_Size = 80
@@ -51,7 +53,6 @@ Public Class Form_ChildEdit
         CmdSave.Text = "ذخیره"
         GroupBox1.Controls.Add(CmdSave)
         Controls.AddRange({txt_Code, txt_Name})
-        ClientSize = New Size(470, 200)
         AcceptButton = CmdSave
         Text = Replace(Caption, ":", "")
         txt_Code.Value = Code_Data

@@ -164,7 +164,6 @@ Partial Class Form_DataAttach
         '
         Me.CmdSave.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.CmdSave.BackColor = System.Drawing.Color.SteelBlue
-        Me.CmdSave.DialogResult = System.Windows.Forms.DialogResult.Yes
         Me.CmdSave.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.CmdSave.Location = New System.Drawing.Point(648, 23)
         Me.CmdSave.Name = "CmdSave"

@@ -292,7 +292,7 @@ Partial Class UC_Grid
         '
         'UC_Grid
         '
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Inherit
         Me.Controls.Add(Me._JanusGrid)
         Me.Controls.Add(Me._GRP_Find)
         Me.Controls.Add(Me._ToolBar)

@@ -164,8 +164,9 @@ Public Class UC_SubChild : Inherits UC_Object
             If txt_Code.Text = "" Then
                 Cmd_Select_Click(Cmd_Select, Nothing)
             Else
-                If IS_Validate = True Then If Check_Validate() = False Then Exit Sub
+                ' Leaving the box loads the name of the typed code, which the check needs.
                 If IS_NextFocus Then Me.FindForm.SelectNextControl(Me.FindForm.ActiveControl, True, True, True, True)
+                If IS_Validate = True Then If Check_Validate() = False Then Exit Sub
                 RaiseEvent Z_Keylost(Me, e)
             End If
         End If

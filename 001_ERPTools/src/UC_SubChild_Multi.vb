@@ -178,6 +178,8 @@ Public Class UC_SubChild_Multi
 
     Public Sub Clear()
         Me.txt.Text = Nothing
+        List_Selected = New List(Of Long)
+        List_Name = New List(Of String)
         ZChange()
     End Sub
 

@@ -183,7 +183,7 @@ Public Class frm_ERP_Tree
         ' The node is removed only when the row delete reports success, so the tree stays in step
         ' with the table.
         If My_UC_Tree.Delete_Data_By_Code(Val(TRV.SelectedNode.Tag)) Then
-            TRV.Nodes.Remove(TRV.SelectedNode)
+            TRV.SelectedNode.Remove()
         End If
     End Sub
     Private Sub G_SMA()
@@ -204,7 +204,7 @@ Public Class frm_ERP_Tree
         dv.RowFilter = xName_PK_Tree & " IS Null "
         TRV.Nodes.Clear()
         If dv.Count > 0 Then
-            TRV.Nodes.Add(My_UC_Tree.MVC_Classes.Z_Caption)
+            TRV.Nodes.Add(My_UC_Tree.MVC_Classes.Z_Caption).Tag = "0-0"
             For I As Integer = 0 To dv.Count - 1
                 TRV.Nodes.Item(0).Nodes.Add(dv.Item(I).Row(xName_Caption.Replace("[", "").Replace("]", "")))
                 TRV.Nodes.Item(0).Nodes.Item(I).Tag = dv.Item(I).Row(0)

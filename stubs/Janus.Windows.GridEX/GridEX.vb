@@ -20,8 +20,8 @@ Public Class GridEX
     Private ReadOnly xBuiltInTexts As New Dictionary(Of GridEXBuiltInText, String)
     Private xRootTable As GridEXTable
     Private xDataSource As Object
-    ''' <summary>The table whose DefaultView.RowFilter the filter row has set.</summary>
-    Private FilteredTable As DataTable
+    ''' <summary>The grid's own view of its table (not its shared DefaultView), when the filter row has filtered it.</summary>
+    Private FilteredView As DataView
     Private xFilterMode As FilterMode = FilterMode.Automatic
     Private xTotalRow As InheritableBoolean
     Private xTotalRowPosition As TotalRowPosition
@@ -105,7 +105,7 @@ Public Class GridEX
             ElseIf xRootTable IsNot Nothing Then
                 RootTable = xRootTable
             End If
-            View.DataSource = value
+            View.DataSource = If(dt Is Nothing, value, New DataView(dt))
             LayoutChanged()
         End Set
     End Property
@@ -201,7 +201,7 @@ Public Class GridEX
     ''' <summary>Commits a pending cell edit to the data source and redraws the grid.</summary>
     Public Sub UpdateData()
         View.EndEdit()
-        If xDataSource IsNot Nothing AndAlso BindingContext IsNot Nothing Then BindingContext(xDataSource).EndCurrentEdit()
+        If xDataSource IsNot Nothing AndAlso BindingContext IsNot Nothing Then BindingContext(View.DataSource).EndCurrentEdit()
         View.Refresh()
         LayoutChanged()
     End Sub
@@ -331,9 +331,9 @@ Public Class GridEX
                 parts.Add("CONVERT(" & field & ", 'System.String') = '" & t & "'")
             End If
         Next
-        If parts.Count = 0 AndAlso FilteredTable Is Nothing Then Exit Sub
-        dt.DefaultView.RowFilter = String.Join(" AND ", parts)
-        FilteredTable = If(parts.Count = 0, Nothing, dt)
+        If parts.Count = 0 AndAlso FilteredView Is Nothing Then Exit Sub
+        DirectCast(View.DataSource, DataView).RowFilter = String.Join(" AND ", parts)
+        FilteredView = If(parts.Count = 0, Nothing, View.DataSource)
         LayoutChanged()
     End Sub
 
@@ -344,8 +344,8 @@ Public Class GridEX
             b.Text = ""
             AddHandler b.TextChanged, AddressOf FilterBox_TextChanged
         Next
-        If FilteredTable IsNot Nothing Then FilteredTable.DefaultView.RowFilter = ""
-        FilteredTable = Nothing
+        If FilteredView IsNot Nothing Then FilteredView.RowFilter = ""
+        FilteredView = Nothing
     End Sub
 
     Private Shared Function IsNumericType(t As Type) As Boolean

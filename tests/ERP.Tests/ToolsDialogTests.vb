@@ -109,6 +109,28 @@ Public Class ToolsDialogTests
     End Sub
 
     <Fact>
+    Public Sub DataAttach_Returns_The_Paths_After_The_Windows_Permission_Error_Box()
+        Dim Dir As String = Path.GetDirectoryName(GetType(Form_DataAttach).Assembly.Location)
+        Directory.CreateDirectory(Dir & "/Data")
+        File.WriteAllText(Dir & "/Data/ERP_DB_Data.MDF", "")
+        ' "Use Windows permissions" stays ticked; its error box (no Windows accounts here) is closed as a user would.
+        When_Open(Of Form_DataAttach)(Sub(D)
+                                          When_Open(Of System.Windows.Forms.Form)(Sub(M) M.Close(), Function(M) M.GetType().Name = "MessageBoxForm")
+                                          Click(D, "CmdSave")
+                                      End Sub)
+        ' A dialog that never returns fails the test.
+        Dim Watch As New Timer With {.Interval = 15000, .Enabled = True}
+        AddHandler Watch.Tick, Sub() Throw New TimeoutException("Form_DataAttach did not return")
+        Dim Data_File As String = Nothing, Log_File As String = Nothing
+        Try
+            Dim F As New Form_DataAttach("ERP_DB", Data_File, Log_File)
+        Finally
+            Watch.Dispose()
+        End Try
+        Assert.Equal({Dir & "\Data\ERP_DB_Data.MDF", Dir & "\Data\ERP_DB_Log.LDF"}, {Data_File, Log_File})
+    End Sub
+
+    <Fact>
     Public Sub MsgBox_Shows_Icon_And_Buttons_Of_Its_Type_And_Returns_The_Answer()
         Dim Seen As New List(Of String)
         Dim Ask = Function(Kind As Public_Error.Msg_Type, Buttons As Public_Error.MSG_Button_Type, Press As String) As DialogResult

@@ -320,6 +320,26 @@ Public Class ToolsGridTests
         ' 100 rows, about 30 on each landscape page.
         Assert.Equal(4, Pages)
     End Sub
+
+    <Fact>
+    Public Sub Grids_On_One_Table_Filter_And_Sort_Each_Its_Own_View()
+        Store.Rows.Add(1, "Apple")
+        Store.Rows.Add(2, "Pear")
+        Store.Rows.Add(3, "Fig")
+        Dim A As New UC_Grid, B As New UC_Grid With {.Left = 500}
+        Host.Controls.AddRange({A, B})
+        Host.Show()
+        A.Z_L_Data(Store)
+        B.Z_L_Data(Store)
+        View(A).Sort(View(A).Columns(1), ComponentModel.ListSortDirection.Descending)
+        Dim Filter As TextBox = Ctl(Of TextBox)(A, "Filter_Code")
+        Filter.Text = "3"
+        Raise(Filter, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+        Assert.Equal({"3"}, Column_Values(A, 0))
+        Assert.Equal({"1", "2", "3"}, Column_Values(B, 0))
+        A.Z_L_Data(Store)
+        Assert.Equal({"1", "2", "3"}, Column_Values(A, 0))
+    End Sub
 #End Region
 
 #Region "Child lists"
@@ -400,15 +420,16 @@ Public Class ToolsGridTests
         Dim S As UC_SubChild = Host_SubChild()
         Dim Code_Box As TextBox = Ctl(Of TextBox)(S, "txt_Code"), Name_Box As TextBox = Ctl(Of TextBox)(S, "txt")
 
-        ' Enter on a typed code: IS_Validate = True stops at the empty name, IS_NextFocus = False
-        ' keeps the focus, True moves on and shows the name.
+        ' Enter on a typed code: IS_Validate = True checks the name loaded on leaving the box,
+        ' IS_NextFocus = False keeps the focus, True moves on and shows the name.
         S.IS_Validate = True
         Code_Box.Focus()
         Type_Text(Code_Box, "3")
         Raise(Code_Box, "OnKeyPress", New KeyPressEventArgs(ChrW(Keys.Enter)))
-        Assert.Equal(0, Keylost)
+        Assert.Equal(("Fig", 1), (Name_Box.Text, Keylost))
         S.IS_Validate = False
         S.IS_NextFocus = False
+        Code_Box.Focus()
         Raise(Code_Box, "OnKeyPress", New KeyPressEventArgs(ChrW(Keys.Enter)))
         Application.DoEvents()
         Assert.True(Code_Box.Focused)
@@ -416,7 +437,7 @@ Public Class ToolsGridTests
         Raise(Code_Box, "OnKeyPress", New KeyPressEventArgs(ChrW(Keys.Enter)))
         Application.DoEvents()
         Assert.False(S.ContainsFocus)
-        Assert.Equal((3.0, "Fig", 2), (S.Code, Name_Box.Text, Keylost))
+        Assert.Equal((3.0, "Fig", 3), (S.Code, Name_Box.Text, Keylost))
 
         ' A typed name lists the suggestions; Down and Enter pick the first.
         Name_Box.Focus()
@@ -424,7 +445,7 @@ Public Class ToolsGridTests
         Type_Text(Name_Box, "Pe")
         Raise(Name_Box, "OnKeyDown", New KeyEventArgs(Keys.Down))
         Raise(Ctl(Of ListBox)(Host, "ListBox1"), "OnKeyPress", New KeyPressEventArgs(ChrW(Keys.Enter)))
-        Assert.Equal((2.0, 1012.0, "Pear", 3), (S.Code, S.Value, Name_Box.Text, Keylost))
+        Assert.Equal((2.0, 1012.0, "Pear", 4), (S.Code, S.Value, Name_Box.Text, Keylost))
     End Sub
 
     <Fact>
@@ -455,6 +476,43 @@ Public Class ToolsGridTests
         Assert_Played()
 
         Assert.Equal(("1,2,3", "Red,Green,Blue", 1), (M.Value, Ctl(Of TextBox)(M, "txt").Text, Keylost))
+        M.Clear()
+        Assert.Null(M.Value)
+    End Sub
+
+    ''' <summary>The name of the control that a click on the middle of button Name reaches.</summary>
+    Private Shared Function Hit(ByVal D As WinForm, ByVal Name As String) As String
+        Dim B As Button = Ctl(Of Button)(D, Name), At As Point = B.PointToScreen(New Point(B.Width \ 2, B.Height \ 2))
+        Dim C As Control = D
+        Do While C.GetChildAtPoint(C.PointToClient(At)) IsNot Nothing
+            C = C.GetChildAtPoint(C.PointToClient(At))
+        Loop
+        Return C.Name
+    End Function
+
+    <Fact>
+    Public Sub Child_Lists_And_Their_Edit_Dialog_Show_Their_Buttons()
+        Dim S As UC_SubChild = Host_SubChild()
+        Dim M As New UC_SubChild_Multi With {.Top = 50}
+        Host.Controls.Add(M)
+        AddHandler M.Z_SMA, AddressOf On_SMA
+        Dim Hits As New List(Of String)
+        Dialogs.When_Open(Of Form_ChildList)(Sub(D)
+                                                 Dialogs.When_Open(Of Form_ChildEdit)(Sub(E)
+                                                                                          Hits.Add(Hit(E, "CmdSave"))
+                                                                                          E.Close()
+                                                                                      End Sub)
+                                                 Ctl(Of Button)(D, "cmdNew").PerformClick()
+                                                 Hits.Add(Hit(D, "cmdSelect"))
+                                                 D.Close()
+                                             End Sub)
+        Ctl(Of Button)(S, "Cmd_Select").PerformClick()
+        Dialogs.When_Open(Of Form_ChildList_Multi)(Sub(D)
+                                                       Hits.Add(Hit(D, "cmdSelect"))
+                                                       D.Close()
+                                                   End Sub)
+        Ctl(Of Button)(M, "Cmd_Select").PerformClick()
+        Assert.Equal({"CmdSave", "cmdSelect", "cmdSelect"}, Hits)
     End Sub
 #End Region
 End Class

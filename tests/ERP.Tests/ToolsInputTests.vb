@@ -365,6 +365,33 @@ Public Class ToolsInputTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Tree_Passes_Over_Its_Caption_Root_And_Deletes_A_Nested_Node()
+        Dim F As New Category_Host
+        AddHandler F.Category.Z_Delete_Data_By_Code, Sub(sender As Object, Code_Data As Long, ByRef IS_OK As Boolean)
+                                                         F.Row(Code_Data).Delete()
+                                                         IS_OK = True
+                                                     End Sub
+        F.Show()
+        Try
+            CType(F.Category.Controls("Cmd_Select"), Button).PerformClick()
+            Dim Tree = Open_Form(Of frm_ERP_Tree)()
+            Dim TRV = CType(Tree.Controls("TRV"), TreeView)
+            ' Enter, Edit and Delete on the caption root do nothing.
+            TRV.SelectedNode = TRV.Nodes(0)
+            Press(TRV, ChrW(13))
+            TRV.ContextMenuStrip.Items("TMI_Edit").PerformClick()
+            TRV.ContextMenuStrip.Items("TMI_Delete").PerformClick()
+            Assert.Equal((False, 1, 2), (Tree.IsDisposed, TRV.Nodes.Count, TRV.Nodes(0).Nodes.Count))
+            TRV.SelectedNode = TRV.Nodes(0).Nodes(0).Nodes(1)
+            TRV.ContextMenuStrip.Items("TMI_Delete").PerformClick()
+            Assert.Equal({"شیر"}, TRV.Nodes(0).Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(N) N.Text))
+            Assert.Null(F.Row(3))
+        Finally
+            F.Dispose()
+        End Try
+    End Sub
+
     ''' <summary>
     ''' A calling program's sales form with a barcode field, answering it from its product list.
     ''' </summary>
