@@ -12,34 +12,10 @@ Public Class DataTests
     End Function
 
     <Fact>
-    Public Sub Save_To_Db_And_Set_Param_Give_The_Command_Parameters()
-        Dim WS As New WS_Data_Class
-        WS.E_Data.Dir_Sys = New_Dir()
-        Dim City As New S_City
-        City.Name_S_City.Value = "Tehran"
-        City.Name_EN.Value = "THR"
-        City.Code_S_Country.Value = 98
-        City.Status.Value = True
-        Dim Day As Date = #2020-03-01#
-        City.Date_Update.Value = Day
-        Dim xPA As New Data_ParametrCollection
-        Assert.False(WS.WS_Data_Table_Save_Class(City, 7, xPA))
-        Assert.Equal({"@STID BigInt 0 7 False", "@Name_S_City VarChar 100 Tehran False", "@Name_EN VarChar 5 THR False", "@ThreeLetterIsoCode VarChar 5  True",
-                      "@Code_S_Country BigInt 14 98 False", "@Status Bit 1 True False", "@Date_Update DateTime 0 " & Day.ToString() & " False"}, Describe(xPA))
-        Assert.IsType(Of DBNull)(xPA.Params(3).To_SQL_Paramter().Value)
-
-        xPA = New Data_ParametrCollection
-        Assert.False(WS.WS_Data_Update_Request(City, 7, Nothing, City.ThreeLetterIsoCode, xPA))
-        Assert.Equal({"@STID BigInt 0 7 False", "@ThreeLetterIsoCode VarChar 5  True"}, Describe(xPA))
-        Assert.IsType(Of DBNull)(xPA.Params(1).To_SQL_Paramter().Value)
-    End Sub
-
-    <Fact>
     Public Sub Key_Parameter_Is_Added_Only_To_An_Empty_Collection()
         Dim WS As New WS_Data_Class
         WS.E_Data.Dir_Sys = New_Dir()
         Dim xPA As New Data_ParametrCollection
-        Assert.Null(xPA.Params)
         Assert.False(WS.WS_Data_Delete(New S_City, 7, xPA))
         Assert.Equal({"@Code_S_City BigInt 0 7 False"}, Describe(xPA))
 

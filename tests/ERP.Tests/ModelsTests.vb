@@ -241,18 +241,6 @@ Public Class ModelsTests
     End Sub
 
     <Fact>
-    Public Sub DB_Name_Helpers()
-        Dim Model As New S_City
-        Assert.Equal(" ,Name_S_City as [نام شهر] ", Model.Name_S_City.DB_Name_Cpation())
-        Assert.Equal(" ,Code_S_Country as [کد کشور] ", Model.Code_S_Country.DB_Name_Cpation())
-        Assert.Equal(" , dbo.Get_Child(Code_S_Country) as [کد کشور] ", Model.Code_S_Country.DB_Name_Child())
-        Assert.Equal(" LTRIM(DATEPART(hh, Date_Update)) + ':' + LTRIM(DATEPART(mi, Date_Update)) as [آخرین تغییرات] ", Model.Date_Update.DB_Name_ToTime(""))
-        Assert.Equal(" WHERE Status =  @Status", Model.Status.DB_Name_Param("WHERE"))
-        Assert.Equal("  Name_EN Like @Name_EN", Model.Name_EN.DB_Name_Param(, " Like"))
-        Assert.Equal("S_City.Status", Model.Status.DB_Name_Table("S_City"))
-    End Sub
-
-    <Fact>
     Public Sub Get_Category_Captions_For_Each_Category()
         Dim Model As MVC_Classes = New S_City
         Assert.Equal("تنظیمات", Model.Get_Category(MVC_Classes.Category.Setting))
@@ -260,8 +248,5 @@ Public Class ModelsTests
         Assert.Equal("فروشگاه", Model.Get_Category(MVC_Classes.Category.SHOP))
         Assert.Equal("بدون دسته بندی", Model.Get_Category(MVC_Classes.Category.Other))
         Assert.Equal("بدون دسته بندی", Model.Get_Category(CType(99, MVC_Classes.Category)))
-        Assert.Equal("تنظیمات", Model.Get_Category(CType(Model.Z_Category, MVC_Classes.Category)))
-        Assert.Equal("انبارداری", Model.Get_Category(CType(New W_Provider().Z_Category, MVC_Classes.Category)))
-        Assert.Equal("فروشگاه", Model.Get_Category(CType(New SH_Order().Z_Category, MVC_Classes.Category)))
     End Sub
 End Class

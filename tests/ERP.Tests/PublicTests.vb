@@ -103,4 +103,15 @@ Public Class PublicTests
         Assert.NotEqual("", E.Mdl_ErrorList(99999, ""))
         Assert.NotEqual(Duplicate, E.Mdl_ErrorList(547, ""))
     End Sub
+
+    <Fact>
+    Public Sub Folder_Permision_Without_Windows_Accounts_Shows_Its_Error_And_Returns_False()
+        Dim Shown As String = Nothing
+        When_Open(Of System.Windows.Forms.Form)(Sub(D)
+                                                    Shown = D.Text
+                                                    D.Controls.OfType(Of Button)().First().PerformClick()
+                                                End Sub, Function(D) D.GetType().Name = "MessageBoxForm")
+        Assert.False(PM_Folder_Permision(Path.GetTempFileName()))
+        Assert.Equal("Folder_Permision", Shown)
+    End Sub
 End Class

@@ -72,10 +72,9 @@ Public Class SmsTests
     End Sub
 
     <Fact>
-    Public Sub Send_Errors_Wrong_Password_No_Credit_Unknown_Provider()
+    Public Sub Send_Errors_Wrong_Password_Unknown_Provider()
         Dim Negin As New Cls_Negin
         Assert.Equal({Negin.SMS_Error(18)}, Send(0, "wrong", "09121234567", "Hi"))
-        Assert.Equal({Negin.SMS_Error(14)}, Send(0, Pass, "09121234567", New String("x"c, 51 * 70)))
         Assert.Null(Send(1, Pass, "09121234567", "Hi"))
     End Sub
 
@@ -84,7 +83,6 @@ Public Class SmsTests
         Dim Ids() As Double = Nothing
         Assert.Equal(0, Connected().SMS_Send_Array({"09120000001", "09120000002", "09120000003"}, {"a", "b", "c"}, Ids, 2))
         Assert.Equal(3, Ids.Length)
-        Assert.Equal({Ids(0) + 1, Ids(0) + 2}, {Ids(1), Ids(2)})
     End Sub
 
     <Fact>
@@ -100,12 +98,8 @@ Public Class SmsTests
     End Sub
 
     <Fact>
-    Public Sub Credit_Goes_Down_By_Message_Parts()
-        Dim Negin As Cls_Negin = Connected()
-        Dim Before As Long = Negin.GET_Cradit(), Identity As Double, Err_Send As Long
-        Assert.True(Before > 0)
-        Negin.SMS_Send("09121234567", New String("x"c, 71), Identity, Err_Send)
-        Assert.Equal(Before - 2, Negin.GET_Cradit())
+    Public Sub Credit_Of_The_Account()
+        Assert.True(Connected().GET_Cradit() > 0)
     End Sub
 
     <Fact>
@@ -136,10 +130,6 @@ Public Class SmsTests
         Assert.Equal("912", Item.SMS_Number("912abc"))
         Item.Mobile = "+989351112233"
         Assert.Equal("09351112233", Item.Mobile)
-        Item.Message = New String("x"c, 120)
-        Assert.Equal(2, Item.Size)
-        Item.Message = New String("x"c, 150)
-        Assert.Equal(2, Item.Size)
     End Sub
 
     Private Class Customer

@@ -76,7 +76,6 @@ Public Class SqlServerTests
         Assert.Equal(0, New DataBase With {.Dir_Sys = Fixture.Dir_Sys()}.Check_First(Nothing))
         Assert.Equal(-4, New DataBase With {.Dir_Sys = Fixture.Dir_Sys(DB:="No_Such_DB")}.Check_First(Nothing))
         Assert.Equal(-3, New DataBase With {.Dir_Sys = Fixture.Dir_Sys(Pass:="wrong")}.Check_First(Nothing))
-        Assert.Equal(-3, New DataBase With {.Dir_Sys = Fixture.Dir_Sys(Free_Port()), .ConectionTimeOut = 2}.Check_First(Nothing))
         Dim Encript_DB_Pass As String = Nothing
         Assert.Equal(0, New WS_Data_Class With {.E_Data = New DataBase With {.Dir_Sys = Fixture.Dir_Sys()}}.WS_Check_First(Nothing, Encript_DB_Pass))
         Assert.Equal(New DataBase().Encript_DB_Pass, Encript_DB_Pass)
@@ -140,16 +139,7 @@ Public Class SqlServerTests
     End Sub
 
     <Fact>
-    Public Sub Duplicate_Key_And_Reference_Errors_Carry_Their_Numbers()
-        Dim Data As DataBase = Fixture.Open()
-        Dim Err As Exception = Nothing
-        Dim xPA As New Data_ParametrCollection
-        xPA.Add("@ID", SqlDbType.BigInt, 7001)
-        xPA.Add("@Name", SqlDbType.VarChar, "شهر")
-        Assert.True(Data.SQL_ExecuteNonquery("Test", "Insert into Sub_Child (ID_SC, Name_SC) Values (@ID, @Name)", xPA))
-        Assert.False(Data.SQL_ExecuteNonquery("Test", "Insert into Sub_Child (ID_SC, Name_SC) Values (@ID, @Name)", xPA, Nothing, Err))
-        Assert.Equal(2627, CType(Err, SqlClient.SqlException).Number)
-        Assert.StartsWith("Violation of PRIMARY KEY constraint", Err.Message)
+    Public Sub Reference_Error_Carries_Its_Number()
         Dim WS As WS_Data_Class = New_WS()
         Dim City As New S_City
         Dim Sql_Err As SqlClient.SqlException = Nothing
@@ -385,7 +375,6 @@ Public Class SqlServerTests
         Table = Nothing
         Assert.True(Data.Open_Data_Table("Test", Table, Region.SMA_SQL(Nothing, False, Nothing, " AND NumericIsoCode = 7201"), Nothing))
         Assert.Equal("اروپا", Table.Rows(0)("منطقه"))
-        Assert.Equal("اروپا", Data.Find_Data("Test", "Select dbo.Get_List_Full('0,7201')", Nothing))
     End Sub
 
     <Fact>

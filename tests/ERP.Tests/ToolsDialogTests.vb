@@ -8,15 +8,6 @@ Imports Xunit
 ''' dialog through its real controls, as a user would.
 ''' </summary>
 Public Class ToolsDialogTests
-    Shared Sub New()
-        ' A fault inside a dialog fails the test instead of opening the error dialog.
-        Application.SetUnhandledExceptionMode(UnhandledExceptionMode.ThrowException)
-    End Sub
-
-    Private Shared Function Ctl(Of C As Control)(ByVal F As Control, ByVal Name As String) As C
-        Return CType(F.Controls.Find(Name, True)(0), C)
-    End Function
-
     Private Shared Sub Click(ByVal F As Control, ByVal Name As String)
         Ctl(Of Button)(F, Name).PerformClick()
     End Sub

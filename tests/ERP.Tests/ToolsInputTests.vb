@@ -24,10 +24,6 @@ Public Class ToolsInputTests
         Return F
     End Function
 
-    Private Shared Function Inner(Of C As Control)(ByVal Parent As Control, ByVal Name As String) As C
-        Return CType(Parent.Controls.Find(Name, True)(0), C)
-    End Function
-
     ''' <summary>
     ''' Raises a key press on the box through its handlers; a key they do not take is inserted at
     ''' the caret, as the box itself does. Returns whether the key was taken.
@@ -79,26 +75,26 @@ Public Class ToolsInputTests
         AddHandler Code.Z_Keylost, Sub(s, e) Lost.Add(s)
         AddHandler Name.Z_Keylost, Sub(s, e) Lost.Add(s)
         Try
-            Type(Inner(Of TextBox)(Money, "txt"), "12a50,000")
-            Assert.Equal("1250000", Inner(Of TextBox)(Money, "txt").Text)
+            Type(Ctl(Of TextBox)(Money, "txt"), "12a50,000")
+            Assert.Equal("1250000", Ctl(Of TextBox)(Money, "txt").Text)
             Dim Words = CType(GetType(UC_TextBox).GetProperty("ToltHelp", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Money), ToolTip)
             Assert.Equal("یک میلیون و دویست و پنجاه هزار ریال", Tip_Text(Words))
-            Type(Inner(Of TextBox)(Ratio, "txt"), "1.5a")
-            Assert.Equal("1,250,000", Inner(Of TextBox)(Money, "txt").Text)
+            Type(Ctl(Of TextBox)(Ratio, "txt"), "1.5a")
+            Assert.Equal("1,250,000", Ctl(Of TextBox)(Money, "txt").Text)
             Assert.Equal("1250000", Money.Value)
             Assert.Equal("1.5", Ratio.Value)
-            Type(Inner(Of TextBox)(Code, "txt"), "7.5x")
+            Type(Ctl(Of TextBox)(Code, "txt"), "7.5x")
             Assert.Equal("75", Code.Value)
 
-            Press(Inner(Of TextBox)(Code, "txt"), ChrW(13))
+            Press(Ctl(Of TextBox)(Code, "txt"), ChrW(13))
             Assert.Equal({Code}, Lost.ToArray())
-            Assert.True(Inner(Of TextBox)(Ratio, "txt").Focused)
+            Assert.True(Ctl(Of TextBox)(Ratio, "txt").Focused)
 
-            Type(Inner(Of TextBox)(Name, "txt"), " ")
-            Press(Inner(Of TextBox)(Name, "txt"), ChrW(13))
+            Type(Ctl(Of TextBox)(Name, "txt"), " ")
+            Press(Ctl(Of TextBox)(Name, "txt"), ChrW(13))
             Assert.Equal("نام: خالی است", Balloon_Text())
             Assert.Equal({Code}, Lost.ToArray())
-            Type(Inner(Of TextBox)(Name, "txt"), "O'Neil;")
+            Type(Ctl(Of TextBox)(Name, "txt"), "O'Neil;")
             Assert.Equal(" ONeil:", Name.Clear_Text())
         Finally
             F.Dispose()
@@ -116,7 +112,7 @@ Public Class ToolsInputTests
         AddHandler Pay.SelectedIndexChanged, Sub(s, e) Changed += 1
         AddHandler Pay.Z_Keylost, Sub(s, e) Lost += 1
         Try
-            Dim CBX = Inner(Of ComboBox)(Pay, "CBX")
+            Dim CBX = Ctl(Of ComboBox)(Pay, "CBX")
             CBX.Focus()
             Press(CBX, ChrW(13))
             Assert.Equal("پرداخت: خالی است", Balloon_Text())
@@ -130,7 +126,7 @@ Public Class ToolsInputTests
             Assert.Equal(2, Pay.Value)
             Press(CBX, ChrW(13))
             Assert.Equal(1, Lost)
-            Assert.True(Inner(Of TextBox)(Next_Box, "txt").Focused)
+            Assert.True(Ctl(Of TextBox)(Next_Box, "txt").Focused)
         Finally
             F.Dispose()
         End Try
@@ -148,7 +144,7 @@ Public Class ToolsInputTests
         ' The host's calendar gives the day picked in it.
         AddHandler Day.Z_Calend_Click, Sub(s, Curent) s.Value = Curent.Replace("/12/", "/11/")
         Try
-            Dim Sal = Inner(Of TextBox)(Day, "txt_Sal"), Mah = Inner(Of TextBox)(Day, "txt_Mah"), Roz = Inner(Of TextBox)(Day, "txt_Roz")
+            Dim Sal = Ctl(Of TextBox)(Day, "txt_Sal"), Mah = Ctl(Of TextBox)(Day, "txt_Mah"), Roz = Ctl(Of TextBox)(Day, "txt_Roz")
             Type(Sal, "1403")
             Assert.True(Mah.Focused)
             Type(Mah, "13")
@@ -161,17 +157,17 @@ Public Class ToolsInputTests
             Assert.Equal(New Date(2025, 3, 19), Day.Miladi_Value)
             Press(Roz, ChrW(13))
             Assert.Equal({Day}, Lost.ToArray())
-            Assert.True(Inner(Of TextBox)(Time, "txt_Sal").Focused)
-            Inner(Of Button)(Day, "Calend").PerformClick()
+            Assert.True(Ctl(Of TextBox)(Time, "txt_Sal").Focused)
+            Ctl(Of Button)(Day, "Calend").PerformClick()
             Assert.Equal("1403/11/29", Day.Value)
             Day.Reset_Date(-1, 1)
             Assert.Equal(Today.AddDays(-1).AddMonths(1), Day.Miladi_Value)
 
             Assert.Equal("", Time.Value)
-            Type(Inner(Of TextBox)(Time, "txt_Sal"), "1403")
-            Type(Inner(Of TextBox)(Time, "txt_Mah"), "1")
-            Type(Inner(Of TextBox)(Time, "txt_Roz"), "5")
-            Dim H = Inner(Of TextBox)(Time, "txt_H"), M = Inner(Of TextBox)(Time, "txt_M")
+            Type(Ctl(Of TextBox)(Time, "txt_Sal"), "1403")
+            Type(Ctl(Of TextBox)(Time, "txt_Mah"), "1")
+            Type(Ctl(Of TextBox)(Time, "txt_Roz"), "5")
+            Dim H = Ctl(Of TextBox)(Time, "txt_H"), M = Ctl(Of TextBox)(Time, "txt_M")
             Type(H, "25")
             Assert.Equal("00", H.Text)
             Type(H, "9")
@@ -276,7 +272,7 @@ Public Class ToolsInputTests
         F.Show()
         Application.DoEvents()
         Try
-            Dim Code = Inner(Of TextBox)(F.Category, "txt_Code"), Name = Inner(Of TextBox)(F.Category, "txt")
+            Dim Code = Ctl(Of TextBox)(F.Category, "txt_Code"), Name = Ctl(Of TextBox)(F.Category, "txt")
             ' A code the host does not know is cleared and fails the required check.
             Type(Code, "9")
             Press(Code, ChrW(13))
@@ -288,12 +284,12 @@ Public Class ToolsInputTests
             Assert.Equal("شیر", Name.Text)
             Assert.Equal(2.0, F.Category.Value)
             Assert.Equal(1, F.Lost)
-            Assert.True(Inner(Of TextBox)(F.Next_Box, "txt").Focused)
+            Assert.True(Ctl(Of TextBox)(F.Next_Box, "txt").Focused)
 
             ' A letter typed in the code box goes on in the name box, with the host's suggestions.
             Code.Focus()
             Press(Code, "پ"c)
-            Dim List = Inner(Of ListBox)(F, "ListBox1")
+            Dim List = Ctl(Of ListBox)(F, "ListBox1")
             Assert.Equal({"پنیر"}, List.Items.Cast(Of String)())
             Key_Down(Name, Keys.Down)
             Press(List, ChrW(13))
@@ -302,17 +298,17 @@ Public Class ToolsInputTests
             Assert.Equal(2, F.Lost)
 
             ' The tree shows the host's table, finds a name typed in its search box and picks it.
-            Inner(Of Button)(F.Category, "Cmd_Select").PerformClick()
+            Ctl(Of Button)(F.Category, "Cmd_Select").PerformClick()
             Dim Tree = Open_Form(Of frm_ERP_Tree)()
-            Dim TRV = Inner(Of TreeView)(Tree, "TRV")
+            Dim TRV = Ctl(Of TreeView)(Tree, "TRV")
             Assert.False(F.Category.Enabled)
             Assert.Equal("پنیر", TRV.SelectedNode.Text)
             Dim Root = TRV.Nodes(0)
             Assert.Equal({"لبنیات", "نوشیدنی"}, Root.Nodes.Cast(Of TreeNode)().Select(Function(N) N.Text))
             Assert.Equal({"شیر", "پنیر"}, Root.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(N) N.Text))
-            Inner(Of TextBox)(Tree, "TextBox1").Text = "آب"
+            Ctl(Of TextBox)(Tree, "TextBox1").Text = "آب"
             Assert.Equal("آب معدنی", TRV.SelectedNode.Text)
-            Inner(Of Button)(Tree, "cmd_Select").PerformClick()
+            Ctl(Of Button)(Tree, "cmd_Select").PerformClick()
             Application.DoEvents()
             Assert.True(Tree.IsDisposed)
             Assert.True(F.Category.Enabled)
@@ -320,14 +316,14 @@ Public Class ToolsInputTests
             Assert.Equal("آب معدنی", Name.Text)
 
             ' A new node under the first group takes the host's next code; it is renamed and picked.
-            Inner(Of Button)(F.Category, "Cmd_Select").PerformClick()
+            Ctl(Of Button)(F.Category, "Cmd_Select").PerformClick()
             Tree = Open_Form(Of frm_ERP_Tree)()
-            TRV = Inner(Of TreeView)(Tree, "TRV")
+            TRV = Ctl(Of TreeView)(Tree, "TRV")
             TRV.SelectedNode = TRV.Nodes(0).Nodes(0)
             Dim Proposed As String = Nothing
             When_Open(Of frm_ERP_Tree_DTL)(Sub(D)
                                                Proposed = D.Controls.OfType(Of UC_TextBox)()(0).Value
-                                               Type(Inner(Of TextBox)(D.Controls.OfType(Of UC_TextBox)()(1), "txt"), "ماست")
+                                               Type(Ctl(Of TextBox)(D.Controls.OfType(Of UC_TextBox)()(1), "txt"), "ماست")
                                                CType(D.AcceptButton, Button).PerformClick()
                                            End Sub)
             TRV.ContextMenuStrip.Items("TMI_New").PerformClick()
@@ -337,7 +333,7 @@ Public Class ToolsInputTests
             Assert.Equal("ماست", Added.Text)
             TRV.SelectedNode = Added
             When_Open(Of frm_ERP_Tree_DTL)(Sub(D)
-                                               Dim Box = Inner(Of TextBox)(D.Controls.OfType(Of UC_TextBox)()(1), "txt")
+                                               Dim Box = Ctl(Of TextBox)(D.Controls.OfType(Of UC_TextBox)()(1), "txt")
                                                Box.Focus()
                                                Box.SelectAll()
                                                Type(Box, "ماست محلی")
@@ -350,14 +346,14 @@ Public Class ToolsInputTests
             ' With no node selected, the new node is a top-level one.
             TRV.SelectedNode = Nothing
             When_Open(Of frm_ERP_Tree_DTL)(Sub(D)
-                                               Type(Inner(Of TextBox)(D.Controls.OfType(Of UC_TextBox)()(1), "txt"), "خشکبار")
+                                               Type(Ctl(Of TextBox)(D.Controls.OfType(Of UC_TextBox)()(1), "txt"), "خشکبار")
                                                CType(D.AcceptButton, Button).PerformClick()
                                            End Sub)
             TRV.ContextMenuStrip.Items("TMI_New").PerformClick()
             Assert.Equal({"خشکبار", ""}, {F.Row(7)(1), F.Row(7)(2).ToString()})
             Assert.Equal("خشکبار", TRV.Nodes(1).Text)
             TRV.SelectedNode = Added
-            Inner(Of Button)(Tree, "cmd_Select").PerformClick()
+            Ctl(Of Button)(Tree, "cmd_Select").PerformClick()
             Assert.Equal(6.0, F.Category.Value)
             Assert.Equal("ماست محلی", Name.Text)
         Finally
@@ -372,7 +368,7 @@ Public Class ToolsInputTests
         Inherits System.Windows.Forms.Form
         Public WithEvents Product As New UC_Barcode With {.Caption = "کالا:", .IS_Validate = True}
         Public Next_Box As New UC_TextBox With {.Caption = "تعداد:"}
-        Public Events As New List(Of String)
+        Public Heard As New List(Of String)
 
         Public Sub New()
             ClientSize = New Size(700, 300)
@@ -390,15 +386,15 @@ Public Class ToolsInputTests
         End Sub
 
         Private Sub Product_Z_Not_Fount(sender As Object, ByRef Barcode As String) Handles Product.Z_Not_Fount
-            Events.Add("not found " & Barcode)
+            Heard.Add("not found " & Barcode)
         End Sub
 
         Private Sub Product_Z_Full_Scan(sender As Object) Handles Product.Z_Full_Scan
-            Events.Add("scan " & Product.Value)
+            Heard.Add("scan " & Product.Value)
         End Sub
 
         Private Sub Product_Z_Keylost(Sender As Object, e As KeyPressEventArgs) Handles Product.Z_Keylost
-            Events.Add("enter")
+            Heard.Add("enter")
         End Sub
     End Class
 
@@ -408,23 +404,23 @@ Public Class ToolsInputTests
         F.Show()
         Application.DoEvents()
         Try
-            Dim Code = Inner(Of TextBox)(F.Product, "txt_Code")
+            Dim Code = Ctl(Of TextBox)(F.Product, "txt_Code")
             Type(Code, "6260100")
             Press(Code, ChrW(13))
-            Assert.Equal("شیر پاکتی", Inner(Of TextBox)(F.Product, "txt").Text)
+            Assert.Equal("شیر پاکتی", Ctl(Of TextBox)(F.Product, "txt").Text)
             Assert.Equal({45000.0, 12.0}, {F.Product.Last_Price, F.Product.Code_Product})
-            Assert.Equal({"scan 6260100", "enter"}, F.Events)
-            Assert.True(Inner(Of TextBox)(F.Next_Box, "txt").Focused)
+            Assert.Equal({"scan 6260100", "enter"}, F.Heard)
+            Assert.True(Ctl(Of TextBox)(F.Next_Box, "txt").Focused)
 
-            F.Events.Clear()
+            F.Heard.Clear()
             Code.Focus()
             Code.SelectAll()
             Type(Code, "999")
             Press(Code, ChrW(13))
-            Assert.Equal("", Inner(Of TextBox)(F.Product, "txt").Text)
+            Assert.Equal("", Ctl(Of TextBox)(F.Product, "txt").Text)
             Assert.Equal("999", F.Product.Value)
-            Assert.Equal("not found 999", F.Events(0))
-            Assert.DoesNotContain("enter", F.Events)
+            Assert.Equal("not found 999", F.Heard(0))
+            Assert.DoesNotContain("enter", F.Heard)
             Assert.Equal("کالا: خالی است", Balloon_Text())
         Finally
             F.Dispose()
@@ -451,24 +447,24 @@ Public Class ToolsInputTests
                                 End Sub
         Dim F = Host(Multi, MSH)
         Try
-            Inner(Of TextBox)(Multi, "txt").Focus()
-            Dim List = Inner(Of CheckedListBox)(F, "ListBox1")
+            Ctl(Of TextBox)(Multi, "txt").Focus()
+            Dim List = Ctl(Of CheckedListBox)(F, "ListBox1")
             Assert.True(List.Visible)
             Assert.Equal(Names, List.Items.Cast(Of String)())
             List.SetItemChecked(2, True)
             List.SetItemChecked(0, True)
             Assert.Equal("12,5", Multi.Value)
-            Assert.Equal("فروشگاه,مرکزی", Inner(Of TextBox)(Multi, "txt").Text)
+            Assert.Equal("فروشگاه,مرکزی", Ctl(Of TextBox)(Multi, "txt").Text)
             Multi.Value = "7"
             Assert.Equal("7", Multi.Value)
-            Assert.Equal("شعبه", Inner(Of TextBox)(Multi, "txt").Text)
+            Assert.Equal("شعبه", Ctl(Of TextBox)(Multi, "txt").Text)
 
-            Inner(Of Button)(MSH, "Cmd_Select").PerformClick()
+            Ctl(Of Button)(MSH, "Cmd_Select").PerformClick()
             Assert.Equal("7,12", MSH.Value)
-            Assert.Equal("شعبه,فروشگاه", Inner(Of TextBox)(MSH, "txt").Text)
+            Assert.Equal("شعبه,فروشگاه", Ctl(Of TextBox)(MSH, "txt").Text)
             MSH.Value = "12,5"
             Assert.Equal("12,5", MSH.Value)
-            Assert.Equal("فروشگاه,مرکزی", Inner(Of TextBox)(MSH, "txt").Text)
+            Assert.Equal("فروشگاه,مرکزی", Ctl(Of TextBox)(MSH, "txt").Text)
             MSH.Value = ""
             Assert.Null(MSH.Value)
         Finally
@@ -493,7 +489,7 @@ Public Class ToolsInputTests
                                                         D.Controls.OfType(Of ComboBox)().First(Function(C) C.DropDownStyle = ComboBoxStyle.DropDown).Text = File
                                                         CType(D.AcceptButton, Button).PerformClick()
                                                     End Sub, Function(D) D.Text = "تصاویر")
-            Dim Tools = Inner(Of ToolStrip)(Pic, "ToolStrip1")
+            Dim Tools = Ctl(Of ToolStrip)(Pic, "ToolStrip1")
             Tools.Items("TSB_Open").PerformClick()
             Assert.Equal(New Size(800, 600), Pic.Image.Size)
             Assert.True(Pic.IS_Changed)
@@ -551,15 +547,15 @@ Public Class ToolsInputTests
         Dim F As New Form_Unit
         Dim Balloons As New List(Of String)
         When_Open(Of Form_Unit)(Sub(D)
-                                    Dim Box = Inner(Of TextBox)(D.Name_Box, "txt")
+                                    Dim Box = Ctl(Of TextBox)(D.Name_Box, "txt")
                                     Type(Box, "کیلوگرم")
-                                    Inner(Of Button)(D, "CmdSave2").PerformClick()
+                                    Ctl(Of Button)(D, "CmdSave2").PerformClick()
                                     Balloons.Add(Balloon_Text())
                                     Box.Text = ""
-                                    Inner(Of Button)(D, "CmdSave2").PerformClick()
+                                    Ctl(Of Button)(D, "CmdSave2").PerformClick()
                                     Balloons.Add(Balloon_Text())
                                     Type(Box, "گرم")
-                                    Inner(Of Button)(D, "CmdSave").PerformClick()
+                                    Ctl(Of Button)(D, "CmdSave").PerformClick()
                                 End Sub)
         Try
             Assert.Equal(DialogResult.Yes, F.ShowDialog())

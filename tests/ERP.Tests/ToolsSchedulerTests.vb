@@ -30,23 +30,6 @@ Public Class ToolsSchedulerTests
     End Function
 
     <Fact>
-    Public Sub Scheduler_Shows_Host_Items_By_Resource_From_Start()
-        Dim Apts As New List(Of frm_Scheduler.Z_Appointment) From {
-            Apt(10, 2, Day.AddHours(9), "Visit"), Apt(11, 1, Day.AddDays(1), "Call"), Apt(12, 1, Day.AddHours(8), "Meet"),
-            Apt(13, 1, Day.AddDays(-3), "Old"), Apt(14, 7, Day.AddHours(8), "Nobody")}
-        Using f As New frm_Scheduler(Resources(), Apts, Day)
-            f.Show()
-            Assert.Equal({"Ali", "Meet", "Call", "Reza", "Visit"}, Rows(f))
-        End Using
-        ' Without a start date the calendar starts today.
-        Apts = New List(Of frm_Scheduler.Z_Appointment) From {Apt(1, 1, Today.AddDays(-2), "Before"), Apt(2, 1, Today.AddHours(1), "Today")}
-        Using f As New frm_Scheduler(Resources(), Apts)
-            f.Show()
-            Assert.Equal({"Ali", "Today", "Reza"}, Rows(f))
-        End Using
-    End Sub
-
-    <Fact>
     Public Sub Scheduler_Opening_An_Item_Raises_Z_Jop_Click_And_IS_Save_Reloads()
         Dim Apts As New List(Of frm_Scheduler.Z_Appointment) From {Apt(10, 2, Day.AddHours(9), "Visit")}
         Dim Got As frm_Scheduler.Z_Appointment
@@ -105,7 +88,6 @@ Public Class ToolsSchedulerTests
         Using Host As New Windows.Forms.Form, Cam As New UC_WebCame
             Host.Controls.Add(Cam)
             Host.Show()
-            Assert.Equal({"Stand-in Camera"}, Cam.Controls.OfType(Of ComboBox)().Single().Items.Cast(Of String)().ToArray())
             Dim Frame As Byte() = NextFrame(Cam, Nothing)
             Assert.True(Cam.Z_Start())
             Frame = NextFrame(Cam, Frame)

@@ -101,15 +101,11 @@ Public Class ToolsUpdateTests
     ''' <summary>Form_Update's download folder: Update beside ERP.Tools.dll (xunit runs a shadow copy of it).</summary>
     Private ReadOnly Update_Folder As String = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Form_Update).Assembly.Location), "Update")
 
-    Private Shared Function Find(Of T As Control)(Form As Windows.Forms.Form, Name As String) As T
-        Return CType(Form.Controls.Find(Name, True).Single(), T)
-    End Function
-
     ''' <summary>A Form_Update for the product, shown, that has asked the service for its version.</summary>
     Private Function Checked_Form(Product As String) As Form_Update
         Dim Form As New Form_Update(Product, "1.9.0.0", "1403/01/01")
         Form.Show()
-        Find(Of Button)(Form, "Cmd_Check").PerformClick()
+        Ctl(Of Button)(Form, "Cmd_Check").PerformClick()
         Return Form
     End Function
 
@@ -117,19 +113,19 @@ Public Class ToolsUpdateTests
     Public Sub Form_Update_Shows_The_Newer_Version_And_Downloads_It_With_Progress()
         Dim Release As String = Fx.Release("Till_2.0.0.1.bin", 100000)
         Dim Form As Form_Update = Checked_Form("Till")
-        Dim Server As UC_TextBox = Find(Of UC_TextBox)(Form, "TXT_Server")
+        Dim Server As UC_TextBox = Ctl(Of UC_TextBox)(Form, "TXT_Server")
         Assert.Equal("2.0.0.1", Server.Value)
         Assert.Equal(Drawing.Color.Red, Server.BackColor)
-        Dim Progress As New List(Of Integer), Bar As ProgressBar = Find(Of ProgressBar)(Form, "ProgressBar1")
-        AddHandler Find(Of Label)(Form, "lblProgress").TextChanged, Sub() Progress.Add(Bar.Value)
+        Dim Progress As New List(Of Integer), Bar As ProgressBar = Ctl(Of ProgressBar)(Form, "ProgressBar1")
+        AddHandler Ctl(Of Label)(Form, "lblProgress").TextChanged, Sub() Progress.Add(Bar.Value)
         Dim Local As String = IO.Path.Combine(Update_Folder, "2_0_0_1__Till_2.0.0.1.bin")
         IO.File.Delete(Local)
-        Assert.Equal({"دانلود فایل کامل شد"}, Answer_Boxes(Sub() Find(Of Button)(Form, "CmdUpdate").PerformClick()))
+        Assert.Equal({"دانلود فایل کامل شد"}, Answer_Boxes(Sub() Ctl(Of Button)(Form, "CmdUpdate").PerformClick()))
         Assert.Equal(100000, Bar.Maximum)
         Assert.True(Progress.Count > 2)
         Assert.Equal(100000, Progress.Last())
         Assert.Equal(IO.File.ReadAllBytes(Release), IO.File.ReadAllBytes(Local))
-        Assert.True(Find(Of Button)(Form, "cmd_Install").Visible)
+        Assert.True(Ctl(Of Button)(Form, "cmd_Install").Visible)
         Form.Dispose()
     End Sub
 
@@ -139,9 +135,9 @@ Public Class ToolsUpdateTests
         Dim Local As String = IO.Path.Combine(Update_Folder, "2_0_0_1__Kiosk_2.0.0.1.bin")
         IO.File.Delete(Local)
         Dim Form As Form_Update = Checked_Form("Kiosk")
-        Dim Exit_Button As Button = Find(Of Button)(Form, "CmdExit")
-        AddHandler Find(Of Label)(Form, "lblProgress").TextChanged, Sub() Exit_Button.PerformClick()
-        Assert.Empty(Answer_Boxes(Sub() Find(Of Button)(Form, "CmdUpdate").PerformClick()))
+        Dim Exit_Button As Button = Ctl(Of Button)(Form, "CmdExit")
+        AddHandler Ctl(Of Label)(Form, "lblProgress").TextChanged, Sub() Exit_Button.PerformClick()
+        Assert.Empty(Answer_Boxes(Sub() Ctl(Of Button)(Form, "CmdUpdate").PerformClick()))
         Assert.True(Form.IsDisposed)
         Assert.False(IO.File.Exists(Local))
     End Sub
@@ -151,8 +147,8 @@ Public Class ToolsUpdateTests
         Dim Release As String = Fx.Release("Desk_2.0.0.1.bin", 10)
         Dim Form As Form_Update = Checked_Form("Desk")
         IO.File.Delete(Release)
-        Assert.Contains("(404) Not Found", Assert.Single(Answer_Boxes(Sub() Find(Of Button)(Form, "CmdUpdate").PerformClick())))
-        Assert.False(Find(Of Button)(Form, "cmd_Install").Visible)
+        Assert.Contains("(404) Not Found", Assert.Single(Answer_Boxes(Sub() Ctl(Of Button)(Form, "CmdUpdate").PerformClick())))
+        Assert.False(Ctl(Of Button)(Form, "cmd_Install").Visible)
         Form.Dispose()
     End Sub
 End Class
