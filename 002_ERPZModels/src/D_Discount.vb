@@ -19,10 +19,6 @@ Public Class D_Discount
     End Sub
 
     Public Property Code_D_Discount As EMVC.V_Object = New EMVC.V_Object("Code_D_Discount", "کد تخفیف", EMVC.V_Object.DataType.Int, 0, True, EMVC.V_Object.List_View_Type.Show)
-    Public Property ShortDescription As EMVC.V_Object = New EMVC.V_Object("ShortDescription", "توضیحات", EMVC.V_Object.DataType.Str, 500, False, EMVC.V_Object.List_View_Type.Show)
-    Public Property Date_Start As EMVC.V_Object = New EMVC.V_Object("Date_Start", "از تاریخ", EMVC.V_Object.DataType.Date_, 10, True, EMVC.V_Object.List_View_Type.Show)
-    Public Property Date_End As EMVC.V_Object = New EMVC.V_Object("Date_End", "تا تاریخ", EMVC.V_Object.DataType.Date_, 10, True, EMVC.V_Object.List_View_Type.Show)
-    Public Property DiscountPercent As EMVC.V_Object = New EMVC.V_Object("DiscountPercent", "درصد تخفیف", EMVC.V_Object.DataType.Tiny_, 0, False, EMVC.V_Object.List_View_Type.Show)
     Public Property Status As EMVC.V_Object = New EMVC.V_Object("Status", "وضعیت", EMVC.V_Object.DataType.Status, 0, True, EMVC.V_Object.List_View_Type.Edit)
     Public Property Date_Create As EMVC.V_Object = New EMVC.V_Object("Date_Create", "تاریخ ثبت اولیه", EMVC.V_Object.DataType.DateTime, 0, True, EMVC.V_Object.List_View_Type.Edit)
     Public Property Date_Update As EMVC.V_Object = New EMVC.V_Object("Date_Update", "آخرین تغییرات", EMVC.V_Object.DataType.DateTime, 0, True, EMVC.V_Object.List_View_Type.Edit)

@@ -36,7 +36,7 @@ Namespace XtraScheduler
     Public Class SchedulerOptionsView
         Public Property FirstDayOfWeek As FirstDayOfWeek
         Public Property EnableAnimation As Boolean
-        ''' <summary>When set, appointments whose ResourceId names no shown resource are left out.</summary>
+        ''' <summary>The stand-in always leaves out appointments whose ResourceId names no shown resource, as frm_Scheduler sets it.</summary>
         Public Property ShowOnlyResourceAppointments As Boolean
         Public ReadOnly Property NavigationButtons As New NavigationButtonOptions
     End Class
@@ -65,7 +65,6 @@ Namespace XtraScheduler
         Private WithEvents PopupMenu As New ContextMenuStrip
         Private _DataStorage As SchedulerStorage
         Private _Start As Date = Today
-        Private _GroupType As SchedulerGroupType
         Private initializing As Boolean
 
         Public Sub New()
@@ -116,15 +115,8 @@ Namespace XtraScheduler
             End Set
         End Property
 
+        ''' <summary>The stand-in groups by resource only, as frm_Scheduler sets it.</summary>
         Public Property GroupType As SchedulerGroupType
-            Get
-                Return _GroupType
-            End Get
-            Set(value As SchedulerGroupType)
-                _GroupType = value
-                RefreshData()
-            End Set
-        End Property
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
             initializing = True
@@ -151,7 +143,7 @@ Namespace XtraScheduler
 
         ''' <summary>
         ''' Rebuilds the list from the storage: the appointments that end on or after Start, by start time,
-        ''' each group (a shown resource, or a date) under a header row that carries the resource or date.
+        ''' under a header row for each shown resource.
         ''' </summary>
         Public Sub RefreshData()
             If initializing Then Exit Sub
@@ -162,32 +154,18 @@ Namespace XtraScheduler
                 Dim shown As New List(Of Appointment)
                 For Each apt As Appointment In _DataStorage.Appointments
                     If apt.Start < _Start.Date AndAlso apt.End < _Start.Date Then Continue For
-                    If OptionsView.ShowOnlyResourceAppointments AndAlso Not resources.Exists(Function(r) Object.Equals(r.Id, apt.ResourceId)) Then Continue For
                     shown.Add(apt)
                 Next
                 shown.Sort(Function(a, b) a.Start.CompareTo(b.Start))
-                Select Case _GroupType
-                    Case SchedulerGroupType.Resource
-                        For Each res As Resource In resources
-                            AddGroup(res.Caption, res, shown.FindAll(Function(a) Object.Equals(a.ResourceId, res.Id)))
-                        Next
-                        Dim others As List(Of Appointment) = shown.FindAll(Function(a) Not resources.Exists(Function(r) Object.Equals(r.Id, a.ResourceId)))
-                        If others.Count > 0 Then AddGroup(EmptyResourceId.Id.ToString(), EmptyResourceId.Id, others)
-                    Case SchedulerGroupType.Date
-                        For Each day As Date In shown.Select(Function(a) a.Start.Date).Distinct()
-                            AddGroup(day.ToString("yyyy/MM/dd"), day, shown.FindAll(Function(a) a.Start.Date = day))
-                        Next
-                    Case Else
-                        AddGroup(Nothing, Nothing, shown)
-                End Select
+                For Each res As Resource In resources
+                    AddGroup(res.Caption, res, shown.FindAll(Function(a) Object.Equals(a.ResourceId, res.Id)))
+                Next
             End If
             AppointmentList.EndUpdate()
         End Sub
 
         Private Sub AddGroup(header As String, tag As Object, appointments As List(Of Appointment))
-            If header IsNot Nothing Then
-                AppointmentList.Items.Add(New ListViewItem(header) With {.Tag = tag, .BackColor = SystemColors.ControlLight, .Font = New Font(Font, FontStyle.Bold)})
-            End If
+            AppointmentList.Items.Add(New ListViewItem(header) With {.Tag = tag, .BackColor = SystemColors.ControlLight, .Font = New Font(Font, FontStyle.Bold)})
             For Each apt As Appointment In appointments
                 AppointmentList.Items.Add(New ListViewItem({apt.Start.ToString("yyyy/MM/dd HH:mm"), apt.End.ToString("yyyy/MM/dd HH:mm"), apt.Subject, apt.Location, apt.Description}) With {.Tag = apt})
             Next
@@ -250,7 +228,7 @@ Namespace XtraScheduler
 
         ''' <summary>
         ''' A new appointment, handed to the edit form: at the selected appointment's start and resource,
-        ''' or at Start for the selected resource or date header, else for the first shown resource.
+        ''' or at Start for the selected resource header, else for the first shown resource.
         ''' </summary>
         Private Sub NewAppointment(allDay As Boolean, recurring As Boolean)
             If _DataStorage Is Nothing Then Exit Sub
@@ -263,9 +241,7 @@ Namespace XtraScheduler
                 apt.Start = CType(selected, Appointment).Start
             ElseIf TypeOf selected Is Resource Then
                 apt.ResourceId = CType(selected, Resource).Id
-            ElseIf TypeOf selected Is Date Then
-                apt.Start = CDate(selected)
-            ElseIf resources.Count > 0 AndAlso _GroupType = SchedulerGroupType.Resource Then
+            ElseIf resources.Count > 0 Then
                 apt.ResourceId = resources(0).Id
             End If
             If allDay Then

@@ -16,13 +16,6 @@ Namespace Utils
 
     Public Class SuperToolTip
         Public ReadOnly Property Items As New List(Of BaseToolTipItem)
-        Public Overrides Function ToString() As String
-            Dim lines As New List(Of String)
-            For Each item As BaseToolTipItem In Items
-                lines.Add(New String(" "c, If(TypeOf item Is ToolTipItem, CType(item, ToolTipItem).LeftIndent, 0)) & item.Text)
-            Next
-            Return String.Join(Environment.NewLine, lines)
-        End Function
     End Class
 
 End Namespace

@@ -1,4 +1,4 @@
-' Stand-in for DevExpress.XtraBars and XtraBars.Ribbon: bar items as plain components, and a ribbon control that shows the captions of its pages' items.
+' Stand-in for DevExpress.XtraBars and XtraBars.Ribbon: bar items as plain components, and a ribbon control that holds its pages.
 
 Namespace XtraBars
 
@@ -35,7 +35,7 @@ Namespace XtraBars.Ribbon
         Public ReadOnly Property Groups As New List(Of RibbonPageGroup)
     End Class
 
-    ''' <summary>Docks at the top and draws the item captions of its visible pages, group by group.</summary>
+    ''' <summary>Docks at the top and holds its items and pages.</summary>
     Public Class RibbonControl
         Inherits Control
         Implements ISupportInitialize
@@ -46,33 +46,12 @@ Namespace XtraBars.Ribbon
 
         Public Sub New()
             Dock = DockStyle.Top
-            SetStyle(ControlStyles.ResizeRedraw Or ControlStyles.OptimizedDoubleBuffer, True)
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 
         Public Sub EndInit() Implements ISupportInitialize.EndInit
-            Invalidate()
-        End Sub
-
-        Protected Overrides Sub OnPaint(e As PaintEventArgs)
-            MyBase.OnPaint(e)
-            Dim x As Integer = 4
-            For Each page As RibbonPage In Pages
-                If Not page.Visible Then Continue For
-                For Each group As RibbonPageGroup In page.Groups
-                    Dim y As Integer = 4
-                    Dim width As Integer = 0
-                    For Each item As BarItem In group.ItemLinks
-                        e.Graphics.DrawString(item.Caption, Font, SystemBrushes.ControlText, x, y)
-                        width = Math.Max(width, CInt(e.Graphics.MeasureString(item.Caption, Font).Width))
-                        y += Font.Height + 2
-                    Next
-                    x += width + 12
-                    e.Graphics.DrawLine(SystemPens.ControlDark, x - 6, 2, x - 6, Height - 2)
-                Next
-            Next
         End Sub
     End Class
 

@@ -31,8 +31,6 @@ Namespace XtraScheduler
     End Enum
 
     Public Enum SchedulerGroupType
-        None
-        [Date]
         Resource
     End Enum
 
@@ -118,10 +116,6 @@ Namespace XtraScheduler
 
     Public Class PersistentObjectsEventArgs
         Inherits EventArgs
-        Public Sub New(objects As IList)
-            Me.Objects = objects
-        End Sub
-        Public ReadOnly Property Objects As IList
     End Class
 
     Public Class PersistentObjectCancelEventArgs
@@ -137,27 +131,26 @@ Namespace XtraScheduler
     ''' <summary>A list of the storage that tells its storage of every insert, replace and removal.</summary>
     Public Class PersistentObjectCollection(Of T)
         Inherits Collection(Of T)
-        Private ReadOnly changed As Action(Of String, IList)
-        Friend Sub New(changed As Action(Of String, IList))
+        Private ReadOnly changed As Action(Of String)
+        Friend Sub New(changed As Action(Of String))
             Me.changed = changed
         End Sub
         Protected Overrides Sub InsertItem(index As Integer, item As T)
             MyBase.InsertItem(index, item)
-            changed("Inserted", New T() {item})
+            changed("Inserted")
         End Sub
         Protected Overrides Sub SetItem(index As Integer, item As T)
             MyBase.SetItem(index, item)
-            changed("Changed", New T() {item})
+            changed("Changed")
         End Sub
         Protected Overrides Sub RemoveItem(index As Integer)
-            Dim item As T = Me(index)
             MyBase.RemoveItem(index)
-            changed("Deleted", New T() {item})
+            changed("Deleted")
         End Sub
         Protected Overrides Sub ClearItems()
-            Dim items As T() = Me.ToArray()
+            Dim had As Boolean = Count > 0
             MyBase.ClearItems()
-            If items.Length > 0 Then changed("Deleted", items)
+            If had Then changed("Deleted")
         End Sub
     End Class
 
@@ -174,7 +167,7 @@ Namespace XtraScheduler
         Public ReadOnly Property Appointments As PersistentObjectCollection(Of Appointment)
 
         Public Sub New()
-            Resources = New PersistentObjectCollection(Of Resource)(Sub(kind, items) RaiseEvent ResourcesChanged(Me, EventArgs.Empty))
+            Resources = New PersistentObjectCollection(Of Resource)(Sub(kind) RaiseEvent ResourcesChanged(Me, EventArgs.Empty))
             Appointments = New PersistentObjectCollection(Of Appointment)(AddressOf OnAppointments)
         End Sub
 
@@ -198,8 +191,8 @@ Namespace XtraScheduler
             Return Not e.Cancel
         End Function
 
-        Private Sub OnAppointments(kind As String, items As IList)
-            Dim e As New PersistentObjectsEventArgs(items)
+        Private Sub OnAppointments(kind As String)
+            Dim e As New PersistentObjectsEventArgs
             Select Case kind
                 Case "Inserted" : RaiseEvent AppointmentsInserted(Me, e)
                 Case "Changed" : RaiseEvent AppointmentsChanged(Me, e)

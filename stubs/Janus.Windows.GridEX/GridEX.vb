@@ -219,7 +219,7 @@ Public Class GridEX
     End Function
 
     ''' <summary>The total of a column over the rows shown: the sum of its numbers, or the count of its non-empty values.</summary>
-    Public Function GetTotal(column As GridEXColumn, aggregateFunction As AggregateFunction) As Object
+    Private Function GetTotal(column As GridEXColumn, aggregateFunction As AggregateFunction) As Object
         Dim values = GetRows().Select(Function(r) r.Cells(column.Index).Value).Where(Function(v) Not IsDBNull(v) AndAlso Convert.ToString(v) <> "")
         Select Case aggregateFunction
             Case AggregateFunction.Sum : Return values.Where(Function(v) IsNumeric(v)).Sum(Function(v) CDec(v))

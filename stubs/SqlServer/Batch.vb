@@ -1,7 +1,7 @@
-' Stands in for Microsoft SQL Server's batch language: DECLARE, SET, SELECT @x =, IF/ELSE, BEGIN..END, EXEC, procedures and functions, MERGE, SELECT INTO, BACKUP and sp_attach_db, run on SQLite.
+' Stands in for Microsoft SQL Server's batch language: DECLARE, SET, SELECT @x =, IF/ELSE, BEGIN..END, EXEC, procedures and functions, MERGE, SELECT INTO, BACKUP, sp_attach_db and sp_executesql, run on SQLite.
 
 Partial Public Class Database
-    Shared ReadOnly Starters As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {"select", "insert", "update", "delete", "set", "declare", "if", "else", "begin", "exec", "execute", "create", "alter", "drop", "merge", "backup", "return", "print", "truncate"}
+    Shared ReadOnly Starters As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {"select", "insert", "update", "delete", "set", "declare", "if", "else", "begin", "exec", "execute", "create", "alter", "drop", "merge", "backup", "return"}
     Const Text_Collation As String = "Persian_100_CI_AI"
     ReadOnly Functions As New List(Of Sqlite_Function)
     Public Bulk_Table As String
@@ -116,8 +116,7 @@ Partial Public Class Database
     End Function
 
     Private Function Run_One(ByVal T As List(Of Tok), ByVal i As Integer, ByVal Vars As Dictionary(Of String, Object), ByVal Results As List(Of Statement_Result)) As Integer
-        Dim N As Integer = Next_Index(T, i)
-        If T(i).IsWord("begin") AndAlso Not (N < T.Count AndAlso (T(N).IsWord("tran") OrElse T(N).IsWord("transaction"))) Then
+        If T(i).IsWord("begin") Then
             Return Run_Block(T, i + 1, Vars, Results, True)
         End If
         If T(i).IsWord("if") Then
@@ -125,7 +124,7 @@ Partial Public Class Database
             Dim Yes As Boolean = CLng(Eval(T.GetRange(i + 1, E - i - 1), Vars, "SELECT CASE WHEN ", " THEN 1 ELSE 0 END")) = 1
             i = Skip(T, E)
             i = If(Yes, Run_One(T, i, Vars, Results), Skip_One(T, i))
-            N = Skip(T, i)
+            Dim N As Integer = Skip(T, i)
             If N < T.Count AndAlso T(N).IsWord("else") Then
                 i = Skip(T, N + 1)
                 i = If(Yes, Skip_One(T, i), Run_One(T, i, Vars, Results))
@@ -247,7 +246,7 @@ Partial Public Class Database
                     Bulk_Table = W(2).Text
                     Return
                 End If
-            Case "return", "print", "commit", "rollback", "begin", "else"
+            Case "return", "else"
                 Return
         End Select
         If Not Starters.Contains(Verb) Then
@@ -372,7 +371,7 @@ Partial Public Class Database
         Dim R As Statement_Result = Execute_Statement(Tokenize("SELECT sql FROM sqlite_master WHERE type = 'table' AND name = @t"), New Dictionary(Of String, Object) From {{"@t", Table}})
         Dim T As List(Of Tok) = Tokenize(CStr(R.Rows(0)(0)))
         For K As Integer = 1 To T.Count - 1
-            Dim P As Tok = T.FindLast(Function(X) T.IndexOf(X) < K AndAlso X.Kind <> "_"c)
+            Dim P As Tok = T.Take(K).LastOrDefault(Function(X) X.Kind <> "_"c)
             If (T(K).Kind = "I"c OrElse T(K).Kind = "W"c) AndAlso String.Equals(T(K).Name, Column, StringComparison.OrdinalIgnoreCase) AndAlso P IsNot Nothing AndAlso (P.Text = "(" OrElse P.Text = ",") Then
                 Dim Type_At As Integer = Next_Index(T, K)
                 Dim After As Integer = Type_At + 1
@@ -463,6 +462,8 @@ Partial Public Class Database
                 Results.Add(R)
             Case "sp_attach_db"
                 Server.Attach(CStr(Named("@dbname")), CStr(Named("@filename1")))
+            Case "sp_executesql"
+                Execute(CStr(Positional(0)), Named, Results)
             Case Else
                 Dim R As Statement_Result = Execute_Statement(Tokenize("SELECT sql FROM __routines WHERE name = @n"), New Dictionary(Of String, Object) From {{"@n", Name}})
                 If R.Rows.Count = 0 Then Throw New SqlError(2812, "Could not find stored procedure '" & Name & "'.")

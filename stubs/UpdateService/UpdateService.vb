@@ -1,4 +1,4 @@
-' Stands in for the update SOAP web service (Check_Update: Get_Version, SayHello) and the download of its release files.
+' Stands in for the update SOAP web service (Check_Update: Get_Version) and the download of its release files.
 
 ''' <summary>
 ''' UpdateService.exe port folder: answers SOAP on http://127.0.0.1:port/ and serves the folder's files under /files/.
@@ -32,7 +32,6 @@ Module UpdateService
                 Dim Response As XElement
                 Select Case Request.Name.LocalName
                     Case "Get_Version" : Response = Get_Version(Request.Element(Tempuri + "Soft_Name")?.Value, Context.Request.Url)
-                    Case "SayHello" : Response = New XElement(Tempuri + "SayHelloResponse", New XElement(Tempuri + "SayHelloResult", "Hello World"))
                     Case Else : Throw New NotSupportedException("Unknown operation " & Request.Name.LocalName)
                 End Select
                 Send(Context, 200, Envelope(Response))

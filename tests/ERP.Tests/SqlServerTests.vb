@@ -291,8 +291,6 @@ Public Class SqlServerTests
     Public Sub WS_TMP_Jobs_Edit_Details_In_The_Working_Copy_And_Save_Them()
         Dim WS As WS_Data_Class = New_WS()
         Dim Master As New D_Discount
-        Master.Date_Start.Value = "1403/01/01"
-        Master.Date_End.Value = "1403/12/29"
         Master.Status.Value = 1
         Master.Date_Create.Value = Now
         Master.Date_Update.Value = Now

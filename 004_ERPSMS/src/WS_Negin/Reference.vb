@@ -8,48 +8,14 @@ Namespace WS_Negin
     Public Class AlmasSms
         Inherits System.Web.Services.Protocols.SoapHttpClientProtocol
         
-        Private GetAuthorizationTicketOperationCompleted As System.Threading.SendOrPostCallback
-        
-        Private useDefaultCredentialsSetExplicitly As Boolean
-        
         '''<remarks/>
         Public Sub New()
             MyBase.New
             Me.Url = Global.ERP.SMS.My.MySettings.Default.ERP_SMS_WS_Negin_AlmasSms
             If (Me.IsLocalFileSystemWebService(Me.Url) = true) Then
                 Me.UseDefaultCredentials = true
-                Me.useDefaultCredentialsSetExplicitly = false
-            Else
-                Me.useDefaultCredentialsSetExplicitly = true
             End If
         End Sub
-        
-        Public Shadows Property Url() As String
-            Get
-                Return MyBase.Url
-            End Get
-            Set
-                If (((Me.IsLocalFileSystemWebService(MyBase.Url) = true)  _
-                            AndAlso (Me.useDefaultCredentialsSetExplicitly = false))  _
-                            AndAlso (Me.IsLocalFileSystemWebService(value) = false)) Then
-                    MyBase.UseDefaultCredentials = false
-                End If
-                MyBase.Url = value
-            End Set
-        End Property
-        
-        Public Shadows Property UseDefaultCredentials() As Boolean
-            Get
-                Return MyBase.UseDefaultCredentials
-            End Get
-            Set
-                MyBase.UseDefaultCredentials = value
-                Me.useDefaultCredentialsSetExplicitly = true
-            End Set
-        End Property
-        
-        '''<remarks/>
-        Public Event GetAuthorizationTicketCompleted As GetAuthorizationTicketCompletedEventHandler
         
         '''<remarks/>
         <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/GetAuthorizationTicket", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
@@ -65,17 +31,11 @@ Namespace WS_Negin
         
         '''<remarks/>
         Public Overloads Sub GetAuthorizationTicketAsync(ByVal user As String, ByVal pass As String, ByVal userState As Object)
-            If (Me.GetAuthorizationTicketOperationCompleted Is Nothing) Then
-                Me.GetAuthorizationTicketOperationCompleted = AddressOf Me.OnGetAuthorizationTicketOperationCompleted
-            End If
-            Me.InvokeAsync("GetAuthorizationTicket", New Object() {user, pass}, Me.GetAuthorizationTicketOperationCompleted, userState)
+            Me.InvokeAsync("GetAuthorizationTicket", New Object() {user, pass}, AddressOf Me.OnGetAuthorizationTicketOperationCompleted, userState)
         End Sub
         
+        ' No caller takes the ticket of the asynchronous call.
         Private Sub OnGetAuthorizationTicketOperationCompleted(ByVal arg As Object)
-            If (Not (Me.GetAuthorizationTicketCompletedEvent) Is Nothing) Then
-                Dim invokeArgs As System.Web.Services.Protocols.InvokeCompletedEventArgs = CType(arg,System.Web.Services.Protocols.InvokeCompletedEventArgs)
-                RaiseEvent GetAuthorizationTicketCompleted(Me, New GetAuthorizationTicketCompletedEventArgs(invokeArgs.Results, invokeArgs.Error, invokeArgs.Cancelled, invokeArgs.UserState))
-            End If
         End Sub
                 '''<remarks/>
         <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/Send1Sms", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
@@ -129,11 +89,6 @@ Namespace WS_Negin
             Return CType(results(0),Integer)
         End Function
         
-        '''<remarks/>
-        Public Shadows Sub CancelAsync(ByVal userState As Object)
-            MyBase.CancelAsync(userState)
-        End Sub
-        
         Private Function IsLocalFileSystemWebService(ByVal url As String) As Boolean
             If ((url Is Nothing)  _
                         OrElse (url Is String.Empty)) Then
@@ -147,32 +102,5 @@ Namespace WS_Negin
             Return false
         End Function
     End Class
-    
-    '''<remarks/>
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.9037.0"),  _
-     System.Diagnostics.DebuggerStepThroughAttribute(),  _
-     System.ComponentModel.DesignerCategoryAttribute("code")>  _
-    Public Class GetAuthorizationTicketCompletedEventArgs
-        Inherits System.ComponentModel.AsyncCompletedEventArgs
-        
-        Private results() As Object
-        
-        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
-            MyBase.New(exception, cancelled, userState)
-            Me.results = results
-        End Sub
-        
-        '''<remarks/>
-        Public ReadOnly Property Result() As String
-            Get
-                Me.RaiseExceptionIfNecessary
-                Return CType(Me.results(0),String)
-            End Get
-        End Property
-    End Class
-    
-    '''<remarks/>
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.9037.0")>  _
-    Public Delegate Sub GetAuthorizationTicketCompletedEventHandler(ByVal sender As Object, ByVal e As GetAuthorizationTicketCompletedEventArgs)
     
 End Namespace

@@ -8,10 +8,6 @@ CREATE TABLE dbo.Sub_Child (
 GO
 CREATE TABLE dbo.D_Discount (
     Code_D_Discount bigint IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    ShortDescription varchar(500) NULL,
-    Date_Start char(10) NOT NULL,
-    Date_End char(10) NOT NULL,
-    DiscountPercent tinyint NULL,
     Status tinyint NOT NULL,
     Date_Create datetime NOT NULL,
     Date_Update datetime NOT NULL,
@@ -1109,7 +1105,7 @@ GO
 CREATE PROCEDURE dbo.PR_Merg_Sync @Table_Name varchar(100), @Table_TMP varchar(100), @IS_Date bit, @IS_Ident bit, @IS_Delete bit, @Column2 varchar(100), @Code_Shobe int
 AS
 BEGIN
-    DECLARE @PK varchar(100), @Columns varchar(max), @Update varchar(max), @SQL varchar(max)
+    DECLARE @PK varchar(100), @Columns varchar(max), @Update varchar(max), @SQL nvarchar(max)
     SELECT @PK = k.COLUMN_NAME FROM INFORMATION_SCHEMA.TABLE_CONSTRAINTS t INNER JOIN INFORMATION_SCHEMA.KEY_COLUMN_USAGE k ON k.CONSTRAINT_NAME = t.CONSTRAINT_NAME
         WHERE t.TABLE_NAME = @Table_Name AND t.CONSTRAINT_TYPE = 'PRIMARY KEY'
     SELECT @Columns = STRING_AGG(QUOTENAME(COLUMN_NAME), ','), @Update = STRING_AGG(QUOTENAME(COLUMN_NAME) + ' = F2.' + QUOTENAME(COLUMN_NAME), ',')
@@ -1118,9 +1114,9 @@ BEGIN
     SET @SQL = 'MERGE INTO ' + QUOTENAME(@Table_Name) + ' AS F1 USING ' + QUOTENAME(@Table_TMP) + ' AS F2 ON F1.' + QUOTENAME(@PK) + ' = F2.' + QUOTENAME(@PK)
         + ' WHEN MATCHED' + CASE WHEN @IS_Date = 1 THEN ' AND F2.Date_Update > F1.Date_Update' ELSE '' END + ' THEN UPDATE SET ' + @Update
         + ' WHEN NOT MATCHED THEN INSERT (' + @Columns + ') VALUES (F2.' + REPLACE(@Columns, ',', ',F2.') + ')'
-        + CASE WHEN @IS_Delete = 1 THEN ' WHEN NOT MATCHED BY SOURCE' + CASE WHEN ISNULL(@Column2, '') <> '' THEN ' AND F1.' + QUOTENAME(@Column2) + ' = ' + LTRIM(@Code_Shobe) ELSE '' END + ' THEN DELETE' ELSE '' END + ';'
+        + CASE WHEN @IS_Delete = 1 THEN ' WHEN NOT MATCHED BY SOURCE' + CASE WHEN ISNULL(@Column2, '') <> '' THEN ' AND F1.' + QUOTENAME(@Column2) + ' = @Code_Shobe' ELSE '' END + ' THEN DELETE' ELSE '' END + ';'
     IF @IS_Ident = 1 SET @SQL = 'SET IDENTITY_INSERT ' + QUOTENAME(@Table_Name) + ' ON; ' + @SQL + ' SET IDENTITY_INSERT ' + QUOTENAME(@Table_Name) + ' OFF;'
-    EXEC (@SQL)
+    EXEC sp_executesql @SQL, N'@Code_Shobe int', @Code_Shobe = @Code_Shobe
 END
 GO
 -- PR_List_Tablet: the sync records changed since the tablet's last check.
