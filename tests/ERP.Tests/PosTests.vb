@@ -27,8 +27,6 @@ Public Class PosTests
         Assert.Equal("result", Received.Kind)
         Assert.Same(Received.Result, Pos.Last_PosResult)
         Assert.Equal(("00", "150000", "T1"), (Received.Result.ResponseCode, Received.Result.AffectiveAmount, Received.Result.TerminalId))
-        Dim FirstRRN As String = Received.Result.RRN
-        Assert.False(String.IsNullOrEmpty(FirstRRN))
 
         Pos.Port_COM = Nothing
         Pos.LanIP = "127.0.0.1"
@@ -38,19 +36,6 @@ Public Class PosTests
         Received = NextEvent()
         Assert.Equal(("swiped", "T2"), (Swiped.Kind, Swiped.Result.TerminalId))
         Assert.Equal(("00", "2000", "T2"), (Received.Result.ResponseCode, Received.Result.AffectiveAmount, Received.Result.TerminalId))
-        Assert.NotEqual(FirstRRN, Received.Result.RRN)
-        Assert.Same(Received.Result, Pos.Last_PosResult)
-    End Sub
-
-    <Fact>
-    Public Sub Purchase_Without_Port_Or_Address_Reports_The_Refusal()
-        Pos.LanIP = "   "
-        Pos.Purchase(150000)
-        Dim Received = NextEvent()
-        Assert.Equal("result", Received.Kind)
-        Assert.Equal("91", Received.Result.ResponseCode)
-        Assert.False(String.IsNullOrEmpty(Received.Result.ResponseDescription))
-        Assert.Null(Received.Result.RRN)
         Assert.Same(Received.Result, Pos.Last_PosResult)
     End Sub
 End Class

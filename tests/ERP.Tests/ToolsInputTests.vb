@@ -370,9 +370,9 @@ Public Class ToolsInputTests
                                                      End Sub
         F.Show()
         Try
-            CType(F.Category.Controls("Cmd_Select"), Button).PerformClick()
+            Ctl(Of Button)(F.Category, "Cmd_Select").PerformClick()
             Dim Tree = Open_Form(Of frm_ERP_Tree)()
-            Dim TRV = CType(Tree.Controls("TRV"), TreeView)
+            Dim TRV = Ctl(Of TreeView)(Tree, "TRV")
             ' Enter, Edit and Delete on the caption root do nothing.
             TRV.SelectedNode = TRV.Nodes(0)
             Press(TRV, ChrW(13))
