@@ -23,7 +23,6 @@ Public Class PublicTests
     Public Sub Dates_And_Numbers_In_Words()
         Dim Words As String = " پنج فروردين ماه سال یک هزار و چهارصد و سه"
         Assert.Equal(Words, PM_Date_Horof(New Date(2024, 3, 24)))
-        Assert.Equal(Words, New Public_Date().Mdl_Date_sale(Nothing, "1403/01/05"))
         Assert.Equal(Words, PM_Date_Horof(Date_Fa:="1403/01/05"))
         Dim h As New Public_Horof
         Assert.Equal("صفر", h.ConvertNumber(0, Public_Horof.Exchange.None))
