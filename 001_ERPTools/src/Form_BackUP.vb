@@ -37,11 +37,11 @@ Public Class Form_BackUP
         Dim FName, Dir_Path As String
 
         FName = System.IO.Path.GetFileName(txt_Dir.Value)
-        Dir_Path = System.IO.Path.GetDirectoryName(txt_Dir.Value)
+        Dir_Path = If(String.IsNullOrEmpty(txt_Dir.Value), "", System.IO.Path.GetDirectoryName(txt_Dir.Value))
 
         ' The folder is created here so the backup written after the dialog closes has a place to
         ' go.
-        If Not My.Computer.FileSystem.DirectoryExists(Dir_Path) Then
+        If Not String.IsNullOrEmpty(Dir_Path) AndAlso Not My.Computer.FileSystem.DirectoryExists(Dir_Path) Then
             My.Computer.FileSystem.CreateDirectory(Dir_Path)
         End If
         IS_Save = True
