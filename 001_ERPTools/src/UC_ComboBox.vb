@@ -174,7 +174,7 @@ Public Class UC_ComboBox : Inherits UC_Object
         ' showing turns both on.
         If NewVlaue = True Then
         Else
-            SelectedIndex = 0
+            Value = 0
         End If
         Me.Visible = NewVlaue
         IS_Validate = NewVlaue
@@ -288,7 +288,7 @@ Public Class UC_ComboBox : Inherits UC_Object
     Public Sub Clear()
         ' Selects the first item, so a field that still has items passes Check_Validate after
         ' clearing.
-        CBX.SelectedIndex = 0
+        Value = 0
     End Sub
     Public Function Check_Validate(Optional Optinal_Caption As String = Nothing) As Boolean
         ' A disabled field always counts as valid.
