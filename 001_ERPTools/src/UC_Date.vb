@@ -111,7 +111,7 @@ Public Class UC_Date
         ' The box texts are converted to Integer implicitly. Month and day must hold numbers
         ' whenever the year is set. PersianCalendar throws for a day the month lacks, such as day
         ' 30 of month 12 outside a leap year.
-        Dim M_Date As Date = PDate.ToDateTime(txt_Sal.Text, txt_Mah.Text, txt_Roz.Text, 0, 0, 0, 0)
+        Dim M_Date As Date = PDate.ToDateTime(txt_Sal.Text, txt_Mah.Text, If(Z_Roz_Visible, txt_Roz.Text, "1"), 0, 0, 0, 0)
         Return M_Date
     End Function
 
@@ -218,7 +218,7 @@ Public Class UC_Date
             Case txt_Sal.Name
         End Select
 
-        ToltHelp.Hide(txt_Roz)
+        ToltHelp.Hide(txt_Sal)
 
     End Sub
     Private Sub txt_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_Sal.TextChanged, txt_Mah.TextChanged, txt_Roz.TextChanged
@@ -427,7 +427,7 @@ Public Class UC_Date
 
         ' When the control is disabled, the child boxes also report Enabled False, so only
         ' xBackColor changes. Its zero alpha makes LostFocus fall back to white.
-        BackColor = Me.txt_Sal.BackColor
+        If Not Me.ContainsFocus Then BackColor = Me.txt_Sal.BackColor
         If Me.Enabled = False Then
             BackColor = Color.Transparent
         End If
@@ -471,9 +471,9 @@ Public Class UC_Date
     Public Function Check_Validate(Optional Optinal_Caption As String = Nothing) As Boolean
         If Me.Enabled = False Then Return True
         If Optinal_Caption = vbNullString Then Optinal_Caption = Me.Caption
-        ' Only the day box is tested; year and month may be empty. A disabled control always
-        ' passes.
-        If txt_Roz.Text = "" Then
+        ' Only the last visible box is tested (the month when the day is hidden); the other boxes
+        ' may be empty. A disabled control always passes.
+        If If(Z_Roz_Visible, txt_Roz.Text, txt_Mah.Text) = "" Then
             PM_EmptyError(Me, Optinal_Caption, "", 2500, ToolTipIcon.Warning)
             Return False
         End If
