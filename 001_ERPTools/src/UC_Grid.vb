@@ -675,14 +675,14 @@ Partial Public Class UC_Grid
     End Function
     ''' <summary>
     ''' Marks rows checked whose column 1 value, read with Val, is in Data_Code, by setting column 0
-    ''' of the bound DataTable to True. The table row is picked by gridExRow.RowIndex, so this
-    ''' relies on the grid rows being in the same order as the table rows.
+    ''' of the bound DataTable to True. The table row is taken from each grid row's bound
+    ''' DataRowView, so sorting or filtering the grid does not change which row is marked.
     ''' </summary>
     Sub SetCheckInGrid(ByVal Data_Code As List(Of Long))
         Dim gridExRows As GridEXRow() = Me.Grid.GetRows()
         For Each gridExRow As GridEXRow In gridExRows
             If Data_Code.Contains(CLng(Val(gridExRow.Cells(1).Value))) Then
-                DirectCast(Grid.DataSource, DataTable).Rows(gridExRow.RowIndex)(0) = True
+                DirectCast(gridExRow.DataRow, DataRowView).Row(0) = True
             End If
         Next gridExRow
         Grid.UpdateData()
@@ -855,24 +855,26 @@ Partial Public Class UC_Grid
                     ' Printing does nothing on an empty grid, and any error during preview is
                     ' ignored. The page is landscape when the parent is wider than 900 pixels.
                     If _JanusGrid.RecordCount = 0 Then Exit Sub
-                    Dim printPreviewDialog1 As PrintPreviewDialog = New PrintPreviewDialog()
-                    Dim gridexPrintDocument1 As GridEXPrintDocument = New GridEXPrintDocument()
-                    gridexPrintDocument1.GridEX = _JanusGrid
-                    gridexPrintDocument1.DefaultPageSettings.Margins.Left = 20
-                    gridexPrintDocument1.DefaultPageSettings.Margins.Right = 20
-                    gridexPrintDocument1.DefaultPageSettings.Margins.Top = 20
-                    gridexPrintDocument1.DefaultPageSettings.Margins.Bottom = 30
-                    gridexPrintDocument1.PageHeaderCenter = FindForm.Text
-                    gridexPrintDocument1.FitColumns = Janus.Windows.GridEX.FitColumnsMode.SizingColumn
-                    If Parent.Width > 900 Then
-                        gridexPrintDocument1.DefaultPageSettings.Landscape = True
-                    Else
-                        gridexPrintDocument1.DefaultPageSettings.Landscape = False
-                    End If
-                    printPreviewDialog1.Document = gridexPrintDocument1
-                    printPreviewDialog1.Height = My.Computer.Screen.WorkingArea.Height
-                    printPreviewDialog1.Width = My.Computer.Screen.WorkingArea.Width
-                    printPreviewDialog1.ShowDialog()
+                    Using printPreviewDialog1 As PrintPreviewDialog = New PrintPreviewDialog()
+                        Using gridexPrintDocument1 As GridEXPrintDocument = New GridEXPrintDocument()
+                            gridexPrintDocument1.GridEX = _JanusGrid
+                            gridexPrintDocument1.DefaultPageSettings.Margins.Left = 20
+                            gridexPrintDocument1.DefaultPageSettings.Margins.Right = 20
+                            gridexPrintDocument1.DefaultPageSettings.Margins.Top = 20
+                            gridexPrintDocument1.DefaultPageSettings.Margins.Bottom = 30
+                            gridexPrintDocument1.PageHeaderCenter = FindForm.Text
+                            gridexPrintDocument1.FitColumns = Janus.Windows.GridEX.FitColumnsMode.SizingColumn
+                            If Parent.Width > 900 Then
+                                gridexPrintDocument1.DefaultPageSettings.Landscape = True
+                            Else
+                                gridexPrintDocument1.DefaultPageSettings.Landscape = False
+                            End If
+                            printPreviewDialog1.Document = gridexPrintDocument1
+                            printPreviewDialog1.Height = My.Computer.Screen.WorkingArea.Height
+                            printPreviewDialog1.Width = My.Computer.Screen.WorkingArea.Width
+                            printPreviewDialog1.ShowDialog()
+                        End Using
+                    End Using
                 Catch ex As Exception
 
                 End Try
@@ -888,9 +890,10 @@ Partial Public Class UC_Grid
                 gridExExporter1.IncludeCollapsedRows = True
                 gridExExporter1.IncludeHeaders = True
                 If saveFileDialog1.ShowDialog() = DialogResult.OK Then
-                    Dim xStream As System.IO.Stream = saveFileDialog1.OpenFile()
-                    gridExExporter1.Export(xStream)
-                    xStream.Close()
+                    Using xStream As System.IO.Stream = saveFileDialog1.OpenFile()
+                        gridExExporter1.Export(xStream)
+                        xStream.Close()
+                    End Using
                     MessageBox.Show(" فایل " & " " & saveFileDialog1.FileName & vbNewLine & _
                                     "  در مسیر انتخابی ذخیره شد ")
                 End If
