@@ -20,9 +20,9 @@ Public Class UC_Object
     <System.ComponentModel.DefaultValue(true)>
     Public Property IS_NextFocus As Boolean = true
     <System.ComponentModel.DefaultValue(true)>
-    Public Property Caption_Visible As Boolean
+    Public Property Caption_Visible As Boolean = true
     <System.ComponentModel.DefaultValue(GetType(Color), "ControlText")>
-    Public Property Caption_Color As Color = Color.Black
+    Public Property Caption_Color As Color = SystemColors.ControlText
     <System.ComponentModel.DefaultValue(0)>
     Public Property Text_Auto_Size As Noe_Size
     Public Property Caption As String
