@@ -102,10 +102,10 @@ Public Function Z_Save_Byte(xImage As Image) As Object
 End Function
 Public Function Z_Save_Stream() As System.IO.MemoryStream
     If Image Is Nothing Then Return Nothing 'خواندن
-    Using ms = New System.IO.MemoryStream
-        Image.Save(ms, System.Drawing.Imaging.ImageFormat.Jpeg)
-        Return ms
-    End Using
+    Dim ms = New System.IO.MemoryStream
+    Image.Save(ms, System.Drawing.Imaging.ImageFormat.Jpeg)
+    ms.Position = 0
+    Return ms
 End Function
 Public Sub Z_Load_Byte(cData As Object)
     ' Clearing first leaves the box empty for DBNull or empty bytes. IS_Changed is reset only
@@ -119,7 +119,9 @@ Public Sub Z_Load_Byte(cData As Object)
         ms1.Write(byt, 0, byt.Length)
         ' Copying into a new Bitmap ends the image's dependence on the stream, which is closed
         ' next.
-        Image = CType(New System.Drawing.Bitmap(New System.Drawing.Bitmap(ms1)), System.Drawing.Image)
+        Using Src As New System.Drawing.Bitmap(ms1)
+            Image = CType(New System.Drawing.Bitmap(Src), System.Drawing.Image)
+        End Using
         IS_Changed = False
         ms1.Close()
     End If
@@ -134,7 +136,9 @@ Private Sub TSB_Open_Click(sender As Object, e As EventArgs) Handles TSB_Open.Cl
     If nDialogResult = System.Windows.Forms.DialogResult.OK Then
         ' The copy releases the file lock that a Bitmap opened from a path holds. The setter
         ' is bypassed, so IS_Changed and the size check are done here instead.
-        PictureBox1.Image = CType(New System.Drawing.Bitmap(New System.Drawing.Bitmap(openFileDialog1.FileName)), System.Drawing.Image)
+        Using src As New System.Drawing.Bitmap(openFileDialog1.FileName)
+            PictureBox1.Image = CType(New System.Drawing.Bitmap(src), System.Drawing.Image)
+        End Using
         IS_Changed = True
         Size_Pic(0)
     End If
@@ -155,7 +159,7 @@ Private Sub TSB_Save_Click(sender As Object, e As EventArgs) Handles TSB_Save.Cl
     Dim nDialogResult As DialogResult = saveFileDialog1.ShowDialog()
     ' Nothing is written when the box is empty, even after OK.
     If nDialogResult = System.Windows.Forms.DialogResult.OK AndAlso Image IsNot Nothing Then
-        Image.Save(saveFileDialog1.FileName)
+        Image.Save(saveFileDialog1.FileName, System.Drawing.Imaging.ImageFormat.Bmp)
 
 
     End If
