@@ -407,12 +407,14 @@ Public Class UC_TextBox
     End Function
 
     Public Function Z_Horof(Optional ByVal Rial As ERP.Public.Public_Horof.Exchange = ERP.Public.Public_Horof.Exchange.Rial) As String
-        ' Returns Nothing when the amount is 0 or does not start with a number, so the tooltip
+        ' Returns Nothing when the amount is 0 or the text is not a number, so the tooltip
         ' then shows no words.
         If Val(txt.Text) = 0 Then Return Nothing
+        Dim Amount As Double
+        If Not Double.TryParse(txt.Text, System.Globalization.NumberStyles.Any, System.Globalization.CultureInfo.CurrentCulture, Amount) Then Return Nothing
         ' NumberStyles.Any accepts group separators, and CLng rounds any fraction before
         ' conversion.
-        Return New ERP.Public.Public_Horof().ConvertNumber(CLng(Double.Parse(txt.Text, System.Globalization.NumberStyles.Any)), Rial)
+        Return New ERP.Public.Public_Horof().ConvertNumber(CLng(Amount), Rial)
     End Function
 
 #End Region
