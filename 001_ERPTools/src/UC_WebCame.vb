@@ -71,14 +71,17 @@ Public Class UC_WebCame
         Dim Img() As Byte = cData
         If Img Is Nothing Then Exit Sub
         If Img.Length > 0 Then
-            Dim ms As MemoryStream = New MemoryStream(Img, True)
-            ms.Write(Img, 0, Img.Length)
+            Using ms As MemoryStream = New MemoryStream(Img, True)
+                ms.Write(Img, 0, Img.Length)
 
-            ' The outer copy lets the picture outlive the stream, because a Bitmap read straight
-            ' from a stream needs that stream kept open.
-            Dim bm As New Bitmap(New Bitmap(ms))
-            Me.PictureBox1.Image = bm
-            ms.Close()
+                ' The outer copy lets the picture outlive the stream, because a Bitmap read straight
+                ' from a stream needs that stream kept open.
+                Using Src As New Bitmap(ms)
+                    Dim bm As New Bitmap(Src)
+                    Me.PictureBox1.Image = bm
+                End Using
+                ms.Close()
+            End Using
         End If
     End Sub
     Public Function Z_Pic() As Bitmap
@@ -102,7 +105,15 @@ Public Class UC_WebCame
         ' AForge reuses the frame bitmap once the handlers return, so the picture box is given its
         ' own copy.
         Dim Img As Bitmap = CType(eventArgs.Frame.Clone(), Bitmap)
-        Me.PictureBox1.Image = Img
+        If Me.IsDisposed OrElse Not Me.IsHandleCreated Then
+            Img.Dispose()
+            Return
+        End If
+        Me.BeginInvoke(New Action(Sub()
+                                      Dim Old As Image = Me.PictureBox1.Image
+                                      Me.PictureBox1.Image = Img
+                                      If Old IsNot Nothing Then Old.Dispose()
+                                  End Sub))
     End Sub
 
     Private Sub CmdSacn_Click(sender As Object, e As EventArgs) Handles cmdSacn.Click
