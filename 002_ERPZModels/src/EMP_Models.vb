@@ -15,9 +15,9 @@ Public Class EMP_Employe
         Z_Name_Table = "EMP_Employe"
         ' Must match Code_Employe's DB_Name, which is also the identity column.
         Z_Name_PK = "Code_Employe"
-        ' This is an SQL expression, not a column. Name_Employe is optional, so under SQL
-        ' Server's default null handling a missing first name makes the whole caption NULL.
-        Z_Name_Caption = "Name_Employe + ' ' + Fame_Employe"
+        ' This is an SQL expression, not a column. Name_Employe is optional, so a missing
+        ' first name is wrapped in ISNULL to keep the whole caption from becoming NULL.
+        Z_Name_Caption = "ISNULL(Name_Employe + ' ', '') + Fame_Employe"
         Z_Name_Form = "Form_Employe"
         IS_Identity = True
         Z_Category = Category.FACTORY_Category
@@ -48,8 +48,8 @@ Public Class EMP_Employe
     Public Property FathersName As New V_Object("FathersName", "نام پدر", DataType.nvarchar, 50, True, List_View_Type.Edit_View)
     Public Property InsuranceCode As New V_Object("InsuranceCode", "کد نامین اجتماعی", DataType.Text, 10, True, List_View_Type.Edit_View)
     Public Property InsuranceDate As New V_Object("InsuranceDate", "تاریخ شروع بیمه", DataType.Persian_Date, 10, True, List_View_Type.Edit_View)
-    Public Property DisCountMin As New V_Object("DisCountMin", "حداقل تخفیف", DataType.bit, 2, True, List_View_Type.Edit_View)
-    Public Property DisCountMax As New V_Object("DisCountMax", "حداکثر تخفیف", DataType.bit, 3, True, List_View_Type.Edit_View)
+    Public Property DisCountMin As New V_Object("DisCountMin", "حداقل تخفیف", DataType.int, 2, True, List_View_Type.Edit_View)
+    Public Property DisCountMax As New V_Object("DisCountMax", "حداکثر تخفیف", DataType.int, 3, True, List_View_Type.Edit_View)
     Public Property DisCountPrice As New V_Object("DisCountPrice", "سقف مبلغی تخفیف در ماه", DataType.int, 2, True, List_View_Type.Edit_View)
 
     ''' <summary>
