@@ -27,7 +27,7 @@ Public Class S_Notification
     Inherits MVC_Classes
 
     Sub New()
-        Me.Z_Type = Table_Type.S_Notification_F
+        Me.Z_Type = Table_Type.S_Notification
         Me.Z_Caption = "یادداشت مشتری"
         Me.Z_Name_Table = "S_Notification"
         Me.Z_Name_PK = "Code_S_Notification"
