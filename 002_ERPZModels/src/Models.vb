@@ -69,8 +69,8 @@ Public Class SH_Stock_Taking
 
     Public Property Code_SH_Taking As New V_Object("Code_SH_Taking", "کد انبارگردانی", V_Object.DataType.Int, 0, True, V_Object.List_View_Type.Normal)
     Public Property ShortDescription As New V_Object("ShortDescription", "توضیحات کوتاه", V_Object.DataType.NVarChar, 20000, False, V_Object.List_View_Type.Normal)
-    Public Property Date_SH_Save As New V_Object("Date_SH_Save", "تاریخ ثبت", V_Object.DataType.Bit, 0, True, V_Object.List_View_Type.Hidden)
-    Public Property Date_SH_Taking As New V_Object("Date_SH_Taking", "تاریخ انبارگردانی", V_Object.DataType.Bit, 0, True, V_Object.List_View_Type.Normal)
+    Public Property Date_SH_Save As New V_Object("Date_SH_Save", "تاریخ ثبت", V_Object.DataType.DateTime, 0, True, V_Object.List_View_Type.Hidden)
+    Public Property Date_SH_Taking As New V_Object("Date_SH_Taking", "تاریخ انبارگردانی", V_Object.DataType.DateTime, 0, True, V_Object.List_View_Type.Normal)
     Public Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", True, 101, V_Object.List_View_Type.Normal, True, V_Object.DataType.BigInt)
     Public Property Status As New V_Object("Status", "وضعیت", V_Object.DataType.tinyint, 0, True, V_Object.List_View_Type.Hidden)
     Public Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.DateTime, 0, True, V_Object.List_View_Type.Hidden)

@@ -730,8 +730,8 @@ GO
 CREATE TABLE dbo.SH_Stock_Taking (
     Code_SH_Taking bigint IDENTITY(1,1) NOT NULL PRIMARY KEY,
     ShortDescription varchar(20000) NULL,
-    Date_SH_Save bit NOT NULL,
-    Date_SH_Taking bit NOT NULL,
+    Date_SH_Save datetime NOT NULL,
+    Date_SH_Taking datetime NOT NULL,
     Code_Store bigint NOT NULL,
     Status tinyint NOT NULL,
     Date_Create datetime NOT NULL,
