@@ -91,10 +91,10 @@ Public Class P_Product
         Return String.Join("','", Items)
     End Function
     Public Function SQL_Check_STR_Size(ByVal Code_P As Long, ByVal STR_Size As String) As String
-        Return "Select * FROM dbo.fn_Spliter((Select STR_Size From P_Product Where Code_Product = " & Code_P & "),',') Where Word  = " & STR_Size
+        Return "Select * FROM dbo.fn_Spliter((Select STR_Size From P_Product Where Code_Product = " & Code_P & "),',') Where Word  = N'" & If(STR_Size, "").Replace("'", "''") & "'"
     End Function
     Public Function SQL_Check_STR_Color(ByVal Code_P As Long, ByVal STR_Color As String) As String
-        Return "Select * FROM dbo.fn_Spliter((Select STR_Color From P_Product Where Code_Product = " & Code_P & "),',') Where Word  = " & STR_Color
+        Return "Select * FROM dbo.fn_Spliter((Select STR_Color From P_Product Where Code_Product = " & Code_P & "),',') Where Word  = N'" & If(STR_Color, "").Replace("'", "''") & "'"
     End Function
     Public Function SQL_List_Android() As String
         Return " Select " & Code_Product.DB_Name & " as [" & Code_Product.Caption & "]
