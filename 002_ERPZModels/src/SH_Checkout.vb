@@ -32,7 +32,7 @@ Public Class SH_DepositBank
         Z_Name_Table = "SH_DepositBank"
         Z_Name_PK = "Code_DepositBank"
         '-----------------------------------
-        Z_Name_Caption = "'تسویه شماره ' + Ltrim(Code_DepositBank)"
+        Z_Name_Caption = "'واریز به بانک شماره ' + Ltrim(Code_DepositBank)"
         Z_Name_Form = "frm_SH_DepositBank"
         IS_Identity = True
         IS_Editable = False
