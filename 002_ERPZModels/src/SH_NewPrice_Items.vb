@@ -44,11 +44,11 @@ Public Class SH_NewPrice_Items
         Dim ChangheC As String = Nothing
         Select Case Type_Changhe
             Case 0
-                ChangheC = LastPrice.DB_Name & "+" & Price_R
+                ChangheC = LastPrice.DB_Name & "+" & Price_R.ToString(System.Globalization.CultureInfo.InvariantCulture)
             Case 1
-                ChangheC = LastPrice.DB_Name & " + (" & LastPrice.DB_Name & "/100) * " & Price_R
+                ChangheC = LastPrice.DB_Name & " + (" & LastPrice.DB_Name & "/100) * " & Price_R.ToString(System.Globalization.CultureInfo.InvariantCulture)
             Case 2
-                ChangheC = CStr(Price_R)
+                ChangheC = Price_R.ToString(System.Globalization.CultureInfo.InvariantCulture)
         End Select
         ChangheC = ChangheC.Replace(Table_TMP, "P_Product")
         Dim QRY As String = "Insert into " & Z_Name_Table & " Select 0,Code_Product," & ChangheC & "," & NEWID_Faktors & " From P_Product Where Code_Product in("
