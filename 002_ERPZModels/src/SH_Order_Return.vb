@@ -30,7 +30,7 @@ Public Class SH_Order_Return
     ''' <summary>
     ''' Joins the sold line to the color table on the color code to reach the color serial.
     ''' </summary>
-    Public Property SN_Color As New V_Object(String.Format("(Select {0} From {1} F2 Inner Join {4} P ON P.{5} = F2.{5} Where {2}.{3}= F2.{3})", New P_Color().SN_Color.DB_Name, New SH_Order_Items().Z_Name_Table, Table_TMP, ID_Order.DB_Name, New P_Color().Z_Name_Table, New P_Color().Code_P_Color.DB_Name), "سریال رنگ", V_Object.DataType.Money, 0, True, V_Object.List_View_Type.Display_Only)
+    Public Property SN_Color As New V_Object(String.Format("(Select {0} From {1} F2 Inner Join {4} P ON P.{5} = F2.{5} Where {2}.{3}= F2.{3})", New P_Color().SN_Color.DB_Name, New SH_Order_Items().Z_Name_Table, Table_TMP, ID_Order.DB_Name, New P_Color().Z_Name_Table, New P_Color().Code_P_Color.DB_Name), "سریال رنگ", V_Object.DataType.String, 0, True, V_Object.List_View_Type.Display_Only)
     Public Property Code_Size As New V_Object(String.Format("(Select {0} From {1} F2 Where {2}.{3}= F2.{3})", New SH_Order_Items().Code_Size.DB_Name, New SH_Order_Items().Z_Name_Table, Table_TMP, ID_Order.DB_Name), "سایز", V_Object.DataType.Money, 0, True, V_Object.List_View_Type.Display_Only)
     Public Property OrderStatusId As New V_Object("OrderStatusId", "وضعیت فاکتور", V_Object.DataType.Int, 0, True, V_Object.List_View_Type.Hide)
     Public Property ShortDescription As New V_Object("ShortDescription", "توضیحات کوتاه", V_Object.DataType.String, 20000, False, V_Object.List_View_Type.Hide)
