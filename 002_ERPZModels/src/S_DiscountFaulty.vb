@@ -20,7 +20,7 @@ Public Class S_DiscountFaulty
     End Sub
     Public Property Code_S_DiscountFaulty As New [Public].EMVC.V_Object("Code_S_DiscountFaulty", "کد", [Public].EMVC.V_Object.DataType.Number,, True, [Public].EMVC.V_Object.List_View_Type.Main)
     Public Property Name_S_DiscountFaulty As New [Public].EMVC.V_Object("Name_S_DiscountFaulty", "نام", [Public].EMVC.V_Object.DataType.String, 100, True, [Public].EMVC.V_Object.List_View_Type.Main)
-    Public Property DiscountPercent As New [Public].EMVC.V_Object("DiscountPercent", "درصد تخفیف", [Public].EMVC.V_Object.DataType.Boolean, 2, True, [Public].EMVC.V_Object.List_View_Type.Main)
+    Public Property DiscountPercent As New [Public].EMVC.V_Object("DiscountPercent", "درصد تخفیف", [Public].EMVC.V_Object.DataType.Number, 2, True, [Public].EMVC.V_Object.List_View_Type.Main)
     ''' <summary>
     ''' Same overload and arguments as Code_Store in S_Footer. Keep the two in step if store
     ''' filtering changes.

@@ -314,7 +314,7 @@ GO
 CREATE TABLE dbo.S_DiscountFaulty (
     Code_S_DiscountFaulty bigint IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Name_S_DiscountFaulty varchar(100) NOT NULL,
-    DiscountPercent bit NOT NULL,
+    DiscountPercent bigint NOT NULL,
     Code_Store bigint NULL,
     Description varchar(500) NULL,
     Status bit NOT NULL,
