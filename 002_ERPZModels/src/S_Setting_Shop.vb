@@ -12,7 +12,7 @@ Public Class S_Setting_Shop : Inherits MVC_Classes
         Me.Z_Name_PK = "Code_S_Setting_Shop"
         ' The display text joins a Persian label with a SQL expression on the key column, so
         ' renaming the key column means updating this string too.
-        Me.Z_Name_Caption = "تنظیمات + " & "ltrim(Code_S_Setting_Shop)"
+        Me.Z_Name_Caption = "N'تنظیمات ' + " & "ltrim(Code_S_Setting_Shop)"
         Me.Z_Name_Form = "Form_S_Setting_Shop"
         Me.Z_Category = Category.C0010_S_Setting_Store
         ' The key is not marked as identity, so a value for Code_S_Setting_Shop has to be supplied
