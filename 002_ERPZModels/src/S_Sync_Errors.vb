@@ -38,9 +38,9 @@ Public Class S_Sync_Errors : Inherits MVC_Classes
 
     ''' <summary>
     ''' Returns only the SQL text. The caller runs it and reads one scalar count. DATEDIFF counts
-    ''' hour boundaries crossed going from GETDATE() to ErrorDateTime.
+    ''' hour boundaries crossed going from ErrorDateTime to GETDATE().
     ''' </summary>
     Public Function SQL_Count_Error() As String
-        Return "Select Count(*) from S_Sync_Errors Where DATEDIFF(Hour,Getdate(),ErrorDateTime) > 24"
+        Return "Select Count(*) from S_Sync_Errors Where DATEDIFF(Hour,ErrorDateTime,Getdate()) > 24"
     End Function
 End Class
