@@ -39,7 +39,7 @@ Public Class S_User_Log : Inherits MVC_Classes
         Z_Caption = "عملیات کاربران"
         Z_Name_Table = "S_User_Log"
         Z_Name_PK = "ID_Log"
-        Z_Name_Caption = "Name_Log"
+        Z_Name_Caption = "ShortDescription"
         Z_Name_Form = "Form_S_User_Log"
         Z_Category = Category.Setting
         IS_Identity = True
