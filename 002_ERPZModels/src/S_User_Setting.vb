@@ -60,6 +60,8 @@ Public Class S_User_Setting : Inherits MVC_Classes
         Dim shaM As New SHA1CryptoServiceProvider()
 
         Dim DATA As Byte() = shaM.ComputeHash(System.Text.Encoding.ASCII.GetBytes(Pass.Value & String_provider))
+        shaM.Dispose()
+        md5.Dispose()
         Dim sb As New System.Text.StringBuilder()
         For Each b As Byte In DATA
             sb.Append(b.ToString("x2").ToLower())
