@@ -278,23 +278,30 @@ Public Class EMVC
         Public Caption As String
         Public Z_Type As Table_Type
         Public IS_Print As Boolean
+        Private Function SQL_Text(Value As Object) As String
+            Return "'" & Convert.ToString(Value).Replace("'", "''") & "'"
+        End Function
+        Private Function SQL_Num(Value As Object) As String
+            If IsNumeric(Value) Then Return Convert.ToString(Value)
+            Return SQL_Text(Value)
+        End Function
         Public Function Set_RPT_Between(Value1 As Object, Value2 As Object, Optional First_Char As String = " AND ", Optional Name_Table As String = Nothing) As String
             Select Case xDataType
                 Case DataType.Varchar_, DataType.Date_, DataType.Tel_, DataType.Num_Text_, DataType.Mobile_
-                    Return " " & First_Char & " " & Name_Table & DB_Name & " Between '" & Value1 & "' AND '" & Value2 & "' "
+                    Return " " & First_Char & " " & Name_Table & DB_Name & " Between " & SQL_Text(Value1) & " AND " & SQL_Text(Value2) & " "
                 Case Else
-                    Return " " & First_Char & " " & Name_Table & DB_Name & " Between " & Value1 & " AND " & Value2 & " "
+                    Return " " & First_Char & " " & Name_Table & DB_Name & " Between " & SQL_Num(Value1) & " AND " & SQL_Num(Value2) & " "
             End Select
         End Function
         Public Function Set_RPT_Param_Like(Value As Object, Name_Table As String) As String
-            Return " AND " & Name_Table & DB_Name & " Like '%" & Value & "%'"
+            Return " AND " & Name_Table & DB_Name & " Like '%" & Convert.ToString(Value).Replace("'", "''") & "%'"
         End Function
         Public Function Set_RPT_Param(Value As Object, Name_Table As String) As String
             Select Case xDataType
                 Case DataType.Varchar_, DataType.Date_, DataType.Tel_, DataType.Num_Text_, DataType.Mobile_
-                    Return " AND " & Name_Table & DB_Name & " = '" & Value & "'"
+                    Return " AND " & Name_Table & DB_Name & " = " & SQL_Text(Value)
                 Case Else
-                    Return " AND " & Name_Table & DB_Name & " = " & Value
+                    Return " AND " & Name_Table & DB_Name & " = " & SQL_Num(Value)
             End Select
 
         End Function
@@ -328,7 +335,7 @@ Public Class EMVC
         Public Sub New(DB_Name As String, Caption As String, xIS_Required As Boolean, Noe_List As Integer, Optional List_View As List_View_Type = List_View_Type.Not_SMA, Optional IS_Print As Boolean = False, Optional xDataType_SH As DataType = DataType.BigInt_)
             Z_Type = Noe_List
             Me.IS_Print = IS_Print
-            New_All(DB_Name, Caption, DataType.SH_List, 0, xIS_Required, List_View, DataType.BigInt_)
+            New_All(DB_Name, Caption, DataType.SH_List, 0, xIS_Required, List_View, xDataType_SH)
         End Sub
 
         Public Sub New(DB_Name As String, Caption As String, xDataType As DataType, Optional Max_Len As Integer = 0, Optional xIS_Required As Boolean = False, Optional List_View As List_View_Type = List_View_Type.SMA_Report)
@@ -860,6 +867,7 @@ Public Class EMVC
             End If
         Next
         If CMB_Find.Items.Count > 0 Then
+            If SelectedIndex >= CMB_Find.Items.Count Then SelectedIndex = CMB_Find.Items.Count - 1
             CMB_Find.SelectedIndex = SelectedIndex
         End If
 

@@ -153,7 +153,7 @@ Public Class ModelsTests
         Model.Save_To_Db(Params, Model.Z_Name_PK)
         Assert.Equal({"@Code_NewPrice", "@Code_Product", "@NewPrice", "@NEWID_Faktor"}, Params.Names.ToArray())
         Assert.Equal(New Object() {SqlDbType.Money, 125000, True, 0}, Params.Items("@NewPrice"))
-        Assert.Equal(New Object() {SqlDbType.BigInt, Nothing, False, 14}, Params.Items("@Code_Product"))
+        Assert.Equal(New Object() {SqlDbType.Int, Nothing, False, 8}, Params.Items("@Code_Product"))
     End Sub
 
     <Fact>
