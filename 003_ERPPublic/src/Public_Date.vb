@@ -114,7 +114,7 @@ Public Class Public_Date
         Dim mTime() As Object = Split(xTime, ":")
         ' xTime must contain a colon, or mTime(1) does not exist; minutes above 59 are reset
         ' to 0.
-        If Val(mTime(0)) > 24 Then mTime(0) = "0"
+        If Val(mTime(0)) > 23 Then mTime(0) = "0"
         If Val(mTime(1)) > 59 Then mTime(1) = "0"
         Dim tmpDate As Date = Pdate.ToDateTime(mDate(0), mDate(1), mDate(2), Val(mTime(0)), Val(mTime(1)), 1, 1)
         Return tmpDate
