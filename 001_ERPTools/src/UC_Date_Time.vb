@@ -351,8 +351,8 @@ Public Class UC_Date_Time
                         End If
                 End Select
             Case txt_H.Name
-                ' 24 passes this check; only values above it reset to "00".
-                If Val(sender.Text) > 24 Then
+                ' Hours above 23 reset to "00".
+                If Val(sender.Text) > 23 Then
 
                     sender.Text = "00"
                     sender.Selectall()
