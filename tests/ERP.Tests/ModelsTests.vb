@@ -238,6 +238,7 @@ Public Class ModelsTests
         Assert.Equal("  AND  S_City.Name_EN Between 'A' AND 'M' ", Model.Name_EN.Set_RPT_Between("A", "M", , "S_City."))
         Assert.Equal("  OR  Code_S_City Between 1 AND 9 ", Model.Code_S_City.Set_RPT_Between(1, 9, " OR "))
         Assert.Equal(" AND C.Name_S_City Like '%هر%'", Model.Name_S_City.Set_RPT_Param_Like("هر", "C."))
+        Assert.Equal(" AND C.Name_EN = 'Ma''arif'", Model.Name_EN.Set_RPT_Param("Ma'arif", "C."))
         Assert.Equal(" AND C.Code_S_Country IN (1,2)", Model.Code_S_Country.Set_RPT_Param_In("1,2", "C."))
         Assert.Equal(" AND C.Code_S_Country IN (00)", Model.Code_S_Country.Set_RPT_Param_In(Nothing, "C."))
     End Sub

@@ -9,6 +9,7 @@ Public Class PublicTests
         Assert.Matches("^1445/09/1[01]$", d.Mdl_Date_Load(New Date(2024, 3, 20), 0))
         Assert.Equal(d.Mdl_Date_Load(New Date(2024, 3, 19), 0), d.Mdl_Date_Load(New Date(2024, 3, 20), -1))
         Assert.Equal(New Date(2024, 3, 20, 10, 30, 1).AddMilliseconds(1), PM_Date_To_Miladi("1403/01/01-10:30"))
+        Assert.Equal(New Date(2024, 3, 20, 0, 0, 1).AddMilliseconds(1), PM_Date_To_Miladi("1403/01/01-24:00"))
         Assert.Equal(d.Mdl_Date_Load(Now), PM_Date())
         ' 1402 is a common year: its last month has 29 days.
         Assert.Equal("1403/01/01", d.Mdl_Date_Add("1402/12/29", 1))

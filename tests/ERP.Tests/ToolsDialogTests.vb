@@ -71,6 +71,14 @@ Public Class ToolsDialogTests
         Back_Dir = "keep"
         F = New Form_BackUP(Back_Dir, "ERP_DB")
         Assert.Equal("keep", Back_Dir)
+
+        ' A bare file name goes back as it is.
+        When_Open(Of Form_BackUP)(Sub(D)
+                                      Ctl(Of UC_TextBox)(D, "txt_Dir").Value = "ERP_DB_2.bak"
+                                      Click(D, "CmdSave")
+                                  End Sub)
+        F = New Form_BackUP(Back_Dir, "ERP_DB")
+        Assert.Equal("ERP_DB_2.bak", Back_Dir)
     End Sub
 
     <Fact>

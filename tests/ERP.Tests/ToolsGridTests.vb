@@ -207,6 +207,12 @@ Public Class ToolsGridTests
         Select_Row(G, 1, 9)
         Assert.Equal(("9", "C"), (G.CurrentValue(1), G.CurrentValue("Name")))
         Assert.Same(T.Rows(2), G.CurrentDataRow)
+
+        ' Sorted by price, the rows checked are still those with the codes given.
+        T.Rows(2)("Sel") = False
+        View(G).Sort(View(G).Columns("Price"), System.ComponentModel.ListSortDirection.Ascending)
+        G.SetCheckInGrid(New List(Of Long) From {5})
+        Assert.Equal("5", G.GetCheckedInGrid("Code", Count))
     End Sub
 
     <Fact>

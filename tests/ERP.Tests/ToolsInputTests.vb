@@ -96,6 +96,9 @@ Public Class ToolsInputTests
             Assert.Equal({Code}, Lost.ToArray())
             Type(Ctl(Of TextBox)(Name, "txt"), "O'Neil;")
             Assert.Equal(" ONeil:", Name.Clear_Text())
+            ' A pasted amount with its unit has no words.
+            Ctl(Of TextBox)(Money, "txt").Text = "500 ریال"
+            Assert.Null(Money.Z_Horof())
         Finally
             F.Dispose()
         End Try
@@ -127,6 +130,11 @@ Public Class ToolsInputTests
             Press(CBX, ChrW(13))
             Assert.Equal(1, Lost)
             Assert.True(Ctl(Of TextBox)(Next_Box, "txt").Focused)
+            ' A list not yet filled clears and hides.
+            Dim Empty As New UC_ComboBox
+            Empty.Clear()
+            Empty.Valid_AND_Visible(False)
+            Assert.Equal(-1, Empty.Value)
         Finally
             F.Dispose()
         End Try
@@ -137,7 +145,8 @@ Public Class ToolsInputTests
         Dim Day As New UC_Date With {.Caption = "تاریخ:"}
         Dim Time As New UC_Date_Time With {.Caption = "زمان:"}
         Dim Next_Box As New UC_TextBox With {.Caption = "شرح:"}
-        Dim F = Host(Day, Time, Next_Box)
+        Dim Month As New UC_Date With {.Caption = "ماه:", .Z_Roz_Visible = False}
+        Dim F = Host(Day, Time, Next_Box, Month)
         Dim Lost As New List(Of Object)
         AddHandler Day.Z_Keylost, Sub(s, e) Lost.Add(s)
         AddHandler Time.Z_Keylost, Sub(s, e) Lost.Add(s)
@@ -170,6 +179,8 @@ Public Class ToolsInputTests
             Dim H = Ctl(Of TextBox)(Time, "txt_H"), M = Ctl(Of TextBox)(Time, "txt_M")
             Type(H, "25")
             Assert.Equal("00", H.Text)
+            Type(H, "24")
+            Assert.Equal("00", H.Text)
             Type(H, "9")
             Type(M, "30")
             Press(M, ChrW(13))
@@ -179,6 +190,12 @@ Public Class ToolsInputTests
             Dim Before As Date = Now.AddDays(2).AddMinutes(-1)
             Time.Reset_Date(2)
             Assert.InRange(Time.Miladi_Value, Before, Now.AddDays(2))
+
+            ' Without the day box, a year and month are a whole date: the month's first day.
+            Ctl(Of TextBox)(Month, "txt_Sal").Text = "1403"
+            Ctl(Of TextBox)(Month, "txt_Mah").Text = "02"
+            Assert.Equal(New Date(2024, 4, 20), Month.Miladi_Value)
+            Assert.True(Month.Check_Validate())
         Finally
             F.Dispose()
         End Try
@@ -523,6 +540,15 @@ Public Class ToolsInputTests
             Dim Bytes As Byte() = Pic.Value()
             Assert.Equal({&HFF, &HD8}, Bytes.Take(2).Select(Function(B) CInt(B)))
             Assert.Equal(Imaging.ImageFormat.Jpeg.Guid, Image.FromStream(New IO.MemoryStream(Bytes)).RawFormat.Guid)
+            Assert.Equal(&HFF, Pic.Z_Save_Stream().ReadByte())
+
+            ' Saved from the toolbar, the file is a bitmap.
+            When_Open(Of System.Windows.Forms.Form)(Sub(D)
+                                                        D.Controls.OfType(Of ComboBox)().First(Function(C) C.DropDownStyle = ComboBoxStyle.DropDown).Text = File & ".bmp"
+                                                        CType(D.AcceptButton, Button).PerformClick()
+                                                    End Sub, Function(D) D.Text = "ذخیره تصویر")
+            Tools.Items("TSB_Save").PerformClick()
+            Assert.Equal("BM", Text.Encoding.ASCII.GetString(IO.File.ReadAllBytes(File & ".bmp"), 0, 2))
 
             Pic.Image = Nothing
             Pic.Z_Load_Byte(Bytes)
@@ -535,6 +561,7 @@ Public Class ToolsInputTests
         Finally
             F.Dispose()
             IO.File.Delete(File)
+            IO.File.Delete(File & ".bmp")
         End Try
     End Sub
 
