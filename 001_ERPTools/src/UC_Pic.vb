@@ -120,7 +120,7 @@ Public Sub Z_Load_Byte(cData As Object)
         ' Copying into a new Bitmap ends the image's dependence on the stream, which is closed
         ' next.
         Using Src As New System.Drawing.Bitmap(ms1)
-            Image = CType(New System.Drawing.Bitmap(Src), System.Drawing.Image)
+            Image = New System.Drawing.Bitmap(Src)
         End Using
         IS_Changed = False
         ms1.Close()
@@ -136,8 +136,8 @@ Private Sub TSB_Open_Click(sender As Object, e As EventArgs) Handles TSB_Open.Cl
     If nDialogResult = System.Windows.Forms.DialogResult.OK Then
         ' The copy releases the file lock that a Bitmap opened from a path holds. The setter
         ' is bypassed, so IS_Changed and the size check are done here instead.
-        Using src As New System.Drawing.Bitmap(openFileDialog1.FileName)
-            PictureBox1.Image = CType(New System.Drawing.Bitmap(src), System.Drawing.Image)
+        Using Src As New System.Drawing.Bitmap(openFileDialog1.FileName)
+            PictureBox1.Image = New System.Drawing.Bitmap(Src)
         End Using
         IS_Changed = True
         Size_Pic(0)
@@ -190,7 +190,7 @@ Public Function Save_Thumb(Optional widthT As Integer = 200) As Image
             imgPhoto.Save(ms, System.Drawing.Imaging.ImageFormat.Jpeg)
             Dim byt() As Byte = ms.ToArray
             ms.Write(byt, 0, byt.Length)
-            imgPhoto = CType(New System.Drawing.Bitmap(New System.Drawing.Bitmap(ms)), System.Drawing.Image)
+            imgPhoto = New System.Drawing.Bitmap(New System.Drawing.Bitmap(ms))
 
         End Using
         Return imgThumb
