@@ -77,8 +77,7 @@ Public Class UC_WebCame
                 ' The outer copy lets the picture outlive the stream, because a Bitmap read straight
                 ' from a stream needs that stream kept open.
                 Using Src As New Bitmap(ms)
-                    Dim bm As New Bitmap(Src)
-                    Me.PictureBox1.Image = bm
+                    Me.PictureBox1.Image = New Bitmap(Src)
                 End Using
                 ms.Close()
             End Using
