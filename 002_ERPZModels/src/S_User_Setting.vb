@@ -56,12 +56,10 @@ Public Class S_User_Setting : Inherits MVC_Classes
     End Function
 
     Public Function Get_Hash(String_provider As String) As String
-        Dim md5 As New MD5CryptoServiceProvider()
         Dim shaM As New SHA1CryptoServiceProvider()
 
         Dim DATA As Byte() = shaM.ComputeHash(System.Text.Encoding.ASCII.GetBytes(Pass.Value & String_provider))
         shaM.Dispose()
-        md5.Dispose()
         Dim sb As New System.Text.StringBuilder()
         For Each b As Byte In DATA
             sb.Append(b.ToString("x2").ToLower())
