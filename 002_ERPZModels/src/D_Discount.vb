@@ -22,5 +22,5 @@ Public Class D_Discount
     Public Property Status As EMVC.V_Object = New EMVC.V_Object("Status", "وضعیت", EMVC.V_Object.DataType.Status, 0, True, EMVC.V_Object.List_View_Type.Edit)
     Public Property Date_Create As EMVC.V_Object = New EMVC.V_Object("Date_Create", "تاریخ ثبت اولیه", EMVC.V_Object.DataType.DateTime, 0, True, EMVC.V_Object.List_View_Type.Edit)
     Public Property Date_Update As EMVC.V_Object = New EMVC.V_Object("Date_Update", "آخرین تغییرات", EMVC.V_Object.DataType.DateTime, 0, True, EMVC.V_Object.List_View_Type.Edit)
-    Public Property Code_User As EMVC.V_Object = New EMVC.V_Object("Code_User", "کد کاربر", True, 100, EMVC.V_Object.List_View_Type.Edit, False, EMVC.V_Object.DataType.Int)
+    Public Property Code_User As EMVC.V_Object = New EMVC.V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, EMVC.V_Object.List_View_Type.Edit, False, EMVC.V_Object.DataType.Int)
 End Class

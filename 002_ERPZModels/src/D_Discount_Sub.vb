@@ -16,13 +16,13 @@ Public Class D_Discount_Sub
 
     Public Property ID_Discount As EMVC.V_Object = New EMVC.V_Object("ID_Discount", "کد", EMVC.V_Object.DataType.Int, 0, True, EMVC.V_Object.List_View_Type.Show)
 
-    Public Property Code_D_Discount As EMVC.V_Object = New EMVC.V_Object("Code_D_Discount", "کد تخفیف", True, 140, EMVC.V_Object.List_View_Type.Edit, True, EMVC.V_Object.DataType.Int)
+    Public Property Code_D_Discount As EMVC.V_Object = New EMVC.V_Object("Code_D_Discount", "کد تخفیف", True, Table_Type.D_Discount, EMVC.V_Object.List_View_Type.Edit, True, EMVC.V_Object.DataType.Int)
 
-    Public Property Code_Product As EMVC.V_Object = New EMVC.V_Object("Code_Product", "کد محصول", False, 130, EMVC.V_Object.List_View_Type.Show, True, EMVC.V_Object.DataType.Int)
+    Public Property Code_Product As EMVC.V_Object = New EMVC.V_Object("Code_Product", "کد محصول", False, Table_Type.P_Product, EMVC.V_Object.List_View_Type.Show, True, EMVC.V_Object.DataType.Int)
     Public Property Name_Product As EMVC.V_Object = New EMVC.V_Object("(Select " & New P_Product().Name_Product.DB_Name & " From " & New P_Product().Z_Name_Table & " F2 Where " & Table_TMP & "." & Code_Product.DB_Name & "= F2." & Code_Product.DB_Name & ")", "نام محصول", EMVC.V_Object.DataType.Str, 50, True, EMVC.V_Object.List_View_Type.Out)
-    Public Property Code_P_Category As EMVC.V_Object = New EMVC.V_Object("Code_P_Category", "دسته بندی اصلی", False, 135, EMVC.V_Object.List_View_Type.Show, True, EMVC.V_Object.DataType.Int)
+    Public Property Code_P_Category As EMVC.V_Object = New EMVC.V_Object("Code_P_Category", "دسته بندی اصلی", False, Table_Type.P_Category, EMVC.V_Object.List_View_Type.Show, True, EMVC.V_Object.DataType.Int)
     Public Property Name_P_Category As EMVC.V_Object = New EMVC.V_Object("(Select " & New P_Category().Z_Name_Caption & " From " & New P_Category().Z_Name_Table & " F2 Where " & Table_TMP & "." & Code_P_Category.DB_Name & "= F2." & Code_P_Category.DB_Name & ")", "دسته بندی", EMVC.V_Object.DataType.Str, 50, True, EMVC.V_Object.List_View_Type.Out)
-    Public Property Code_Brand As EMVC.V_Object = New EMVC.V_Object("Code_Brand", "تولیدکننده", False, 134, EMVC.V_Object.List_View_Type.Show, True, EMVC.V_Object.DataType.Int)
+    Public Property Code_Brand As EMVC.V_Object = New EMVC.V_Object("Code_Brand", "تولیدکننده", False, Table_Type.P_Brand, EMVC.V_Object.List_View_Type.Show, True, EMVC.V_Object.DataType.Int)
     Public Property Name_Brand As EMVC.V_Object = New EMVC.V_Object("(Select " & New P_Brand().Z_Name_Caption & " From " & New P_Brand().Z_Name_Table & " F2 Where " & Table_TMP & "." & Code_Brand.DB_Name & "= F2." & New P_Brand().Code_P_Brand.DB_Name & ")", "برند", EMVC.V_Object.DataType.Str, 50, True, EMVC.V_Object.List_View_Type.Out)
     Public Property NEWID_Faktor As EMVC.V_Object = New EMVC.V_Object("NEWID_Faktor", "NEWID_Faktor", EMVC.V_Object.DataType.BigInt, 0, False, EMVC.V_Object.List_View_Type.Edit)
     Public Function SQL_Insert_Product(ByVal NEWID_Faktors As Decimal, ByVal List_Product As String) As String

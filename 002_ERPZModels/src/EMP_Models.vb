@@ -56,18 +56,18 @@ Public Class EMP_Employe
     ''' This overload orders its arguments differently from the one used above, with the data
     ''' type last. Keep that order when editing it or the lines below that use it.
     ''' </summary>
-    Public Property Code_S_City As New V_Object("Code_S_City", "کد شهر", False, 104, List_View_Type.Edit_View, False, DataType.Text)
+    Public Property Code_S_City As New V_Object("Code_S_City", "کد شهر", False, Table_Type.S_City, List_View_Type.Edit_View, False, DataType.Text)
     Public Property ADD_Customer As New V_Object("ADD_Customer", "آدرس", DataType.nvarchar, 150, False, List_View_Type.Edit_View)
     Public Property Email_Employe As New V_Object("Email_Employe", "آدرس ایمیل", DataType.nvarchar, 50, False, List_View_Type.Edit_View)
 
     Public Property Mobile_Employe As New V_Object("Mobile_Employe", "همراه", DataType.mobile, 0, False, List_View_Type.All_View)
 
-    Public Property Code_Picture As New V_Object("Code_Picture", "تصویر", False, 102, List_View_Type.Edit_View, True, DataType.Text)
+    Public Property Code_Picture As New V_Object("Code_Picture", "تصویر", False, Table_Type.S_Picture, List_View_Type.Edit_View, True, DataType.Text)
 
     Public Property Status As New V_Object("Status", "وضعیت", DataType.bit, 0, True, List_View_Type.Edit_View)
 
-    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, 100, List_View_Type.Edit_View, False, DataType.Text)
-    Public Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", False, 101, List_View_Type.Edit_View, False, DataType.Text)
+    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, List_View_Type.Edit_View, False, DataType.Text)
+    Public Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", False, Table_Type.S_Store, List_View_Type.Edit_View, False, DataType.Text)
 
     Public Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", DataType.datetime, 0, True, List_View_Type.Edit_View)
     Public Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", DataType.datetime, 0, True, List_View_Type.Edit_View)
@@ -116,13 +116,13 @@ Public Class S_Bank
     Public Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", DataType.datetime, 0, True, List_View_Type.Edit_View)
 
 
-    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, 100, List_View_Type.Edit_View, False, DataType.Text)
+    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, List_View_Type.Edit_View, False, DataType.Text)
     Public Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", DataType.nvarchar, 50, True, List_View_Type.Edit_View)
     ''' <summary>
     ''' Unlike the employee table, the store code shows in lists here as well as in the edit
     ''' form.
     ''' </summary>
-    Public Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", False, 101, List_View_Type.All_View, True, DataType.Text)
+    Public Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", False, Table_Type.S_Store, List_View_Type.All_View, True, DataType.Text)
 End Class
 
 #End Region

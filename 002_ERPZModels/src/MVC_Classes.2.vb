@@ -46,7 +46,7 @@ Public Class S_Notification
     ''' Property initializers run in declaration order, so moving this below would leave it
     ''' Nothing when read.
     ''' </summary>
-    Public Property Code_Customer As New V_Object("Code_Customer", "کد مشتری", True, 106, V_Object.List_View_Type.ListView_Hide, True, V_Object.DataType.Link)
+    Public Property Code_Customer As New V_Object("Code_Customer", "کد مشتری", True, Table_Type.S_Customer, V_Object.List_View_Type.ListView_Hide, True, V_Object.DataType.Link)
     ''' <summary>
     ''' Scalar subquery taking the customer's LastName, with the outer query aliasing this table
     ''' as Table_TMP. It yields NULL when no customer matches. It fails if more than one
@@ -56,12 +56,12 @@ Public Class S_Notification
 
     Public Property NoteNEWID As New V_Object("NoteNEWID", "NoteNEWID", V_Object.DataType.ByteArray, 50, True, V_Object.List_View_Type.ListView_Hide)
 
-    Public Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", True, 101, V_Object.List_View_Type.ListView_Hide, True, V_Object.DataType.Link)
+    Public Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", True, Table_Type.S_Store, V_Object.List_View_Type.ListView_Hide, True, V_Object.DataType.Link)
 
     Public Property Status As New V_Object("Status", "وضعیت", V_Object.DataType.Bool_Status, 0, True, V_Object.List_View_Type.ListView_Hide)
     Public Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.Date_Time_With_UserName, 0, True, V_Object.List_View_Type.ListView_Hide)
     Public Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.Date_Time_With_UserName, 0, True, V_Object.List_View_Type.ListView_Hide)
-    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, 100, V_Object.List_View_Type.ListView_Hide, False, V_Object.DataType.Link)
+    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.ListView_Hide, False, V_Object.DataType.Link)
     Public Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.Str, 50, True, V_Object.List_View_Type.ListView_Hide)
 
 End Class

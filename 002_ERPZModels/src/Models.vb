@@ -7,9 +7,9 @@ Public Class SH_Stock_Taking_Items
     Inherits MVC_Classes
 
     Public Property ID_Taking As New V_Object("ID_Taking", "کد", V_Object.DataType.Int, 0, True, V_Object.List_View_Type.Normal)
-    Public Property Code_SH_Taking As New V_Object("Code_SH_Taking", "کد انبارگردانی", True, 219, V_Object.List_View_Type.Hidden, True, V_Object.DataType.BigInt)
+    Public Property Code_SH_Taking As New V_Object("Code_SH_Taking", "کد انبارگردانی", True, Table_Type.SH_Stock_Taking, V_Object.List_View_Type.Hidden, True, V_Object.DataType.BigInt)
     Public Property Serial As New V_Object("Serial", "سریال محصول", V_Object.DataType.NVarChar, 50, True, V_Object.List_View_Type.Normal)
-    Public Property Code_Product As New V_Object("Code_Product", "کد محصول", False, 130, V_Object.List_View_Type.Normal, True, V_Object.DataType.BigInt)
+    Public Property Code_Product As New V_Object("Code_Product", "کد محصول", False, Table_Type.P_Product, V_Object.List_View_Type.Normal, True, V_Object.DataType.BigInt)
     ''' <summary>
     ''' This correlated subquery reads the product name at query time, with Table_TMP as the
     ''' outer table's alias. It reads Code_Product.DB_Name, so it must stay declared after
@@ -71,11 +71,11 @@ Public Class SH_Stock_Taking
     Public Property ShortDescription As New V_Object("ShortDescription", "توضیحات کوتاه", V_Object.DataType.NVarChar, 20000, False, V_Object.List_View_Type.Normal)
     Public Property Date_SH_Save As New V_Object("Date_SH_Save", "تاریخ ثبت", V_Object.DataType.DateTime, 0, True, V_Object.List_View_Type.Hidden)
     Public Property Date_SH_Taking As New V_Object("Date_SH_Taking", "تاریخ انبارگردانی", V_Object.DataType.DateTime, 0, True, V_Object.List_View_Type.Normal)
-    Public Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", True, 101, V_Object.List_View_Type.Normal, True, V_Object.DataType.BigInt)
+    Public Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", True, Table_Type.S_Store, V_Object.List_View_Type.Normal, True, V_Object.DataType.BigInt)
     Public Property Status As New V_Object("Status", "وضعیت", V_Object.DataType.tinyint, 0, True, V_Object.List_View_Type.Hidden)
     Public Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.DateTime, 0, True, V_Object.List_View_Type.Hidden)
     Public Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.DateTime, 0, True, V_Object.List_View_Type.Hidden)
-    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, 100, V_Object.List_View_Type.Normal, False, V_Object.DataType.BigInt)
+    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Normal, False, V_Object.DataType.BigInt)
     Public Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.NVarChar, 50, True, V_Object.List_View_Type.Hidden)
 
     Sub New()
@@ -98,8 +98,8 @@ Public Class WS_Input_Items
     Inherits MVC_Classes
 
     Public Property ID_Input As New V_Object("ID_Input", "کد", V_Object.DataType.BigInt, 0, True, V_Object.List_View_Type.Normal)
-    Public Property Code_WS_Input As New V_Object("Code_WS_Input", "کد رسید", True, 157, V_Object.List_View_Type.Hidden, True, V_Object.DataType.BigInt)
-    Public Property Code_Product As New V_Object("Code_Product", "کد محصول", True, 130, V_Object.List_View_Type.Hidden, True, V_Object.DataType.BigInt)
+    Public Property Code_WS_Input As New V_Object("Code_WS_Input", "کد رسید", True, Table_Type.WS_Input, V_Object.List_View_Type.Hidden, True, V_Object.DataType.BigInt)
+    Public Property Code_Product As New V_Object("Code_Product", "کد محصول", True, Table_Type.P_Product, V_Object.List_View_Type.Hidden, True, V_Object.DataType.BigInt)
     ''' <summary>
     ''' This is the same subquery as in SH_Stock_Taking_Items, so it must stay after
     ''' Code_Product here too.

@@ -29,7 +29,7 @@ Inherits MVC_Classes
     Public Shadows Property Name_EN As New V_Object("Name_EN", "نام انگلیسی", V_Object.DataType.String, 100, True, V_Object.List_View_Type.Hide)
     Public Shadows Property ShortDescription As New V_Object("ShortDescription", "توضیحات کوتاه", V_Object.DataType.String, 20000, False, V_Object.List_View_Type.Hide)
     Public Shadows Property FullDescription As New V_Object("FullDescription", "توضیحات کامل", V_Object.DataType.String, 20000, False, V_Object.List_View_Type.Hide)
-    Public Shadows Property Code_Picture As New V_Object("Code_Picture", "تصویر", False, 102, V_Object.List_View_Type.Hide, True, V_Object.DataType.Reference)
+    Public Shadows Property Code_Picture As New V_Object("Code_Picture", "تصویر", False, Table_Type.S_Picture, V_Object.List_View_Type.Hide, True, V_Object.DataType.Reference)
     Public Shadows Property ShowOnWebShop As New V_Object("ShowOnWebShop", "نمایش در فروشکاه آنلاین", V_Object.DataType.boolean, 0, True, V_Object.List_View_Type.Hide)
     Public Shadows Property ShowOnMachine As New V_Object("ShowOnMachine", "نمایش در فروش اتوماتیک", V_Object.DataType.boolean, 0, True, V_Object.List_View_Type.Hide)
     Public Shadows Property ShowOnHomePage As New V_Object("ShowOnHomePage", "نمایش در صفحه اول", V_Object.DataType.boolean, 0, False, V_Object.List_View_Type.Hide)
@@ -41,7 +41,7 @@ Inherits MVC_Classes
     Public Shadows Property Status As New V_Object("Status", "وضعیت", V_Object.DataType.MultiReference, 0, True, V_Object.List_View_Type.Hide)
     Public Shadows Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.Date, 0, True, V_Object.List_View_Type.Hide)
     Public Shadows Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.Date, 0, True, V_Object.List_View_Type.Hide)
-    Public Shadows Property Code_User As New V_Object("Code_User", "کد کاربر", True, 100, V_Object.List_View_Type.Hide, False, V_Object.DataType.Reference)
+    Public Shadows Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Hide, False, V_Object.DataType.Reference)
     Public Shadows Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.String, 50, True, V_Object.List_View_Type.Hide)
 
 End Class

@@ -28,9 +28,9 @@ Inherits MVC_Classes
     ''' </summary>
     Public Shadows Property Code_P_Category As New V_Object("Code_P_Category", "کد", V_Object.DataType.TinyInt, 0, True, V_Object.List_View_Type.Show)
     Public Shadows Property Name_P_Category As New V_Object("Name_P_Category", "نام دسته", V_Object.DataType.String, 100, True, V_Object.List_View_Type.Show)
-    Public Shadows Property Code_Category_Parent As New V_Object("Code_Category_Parent", "دسته پدر", False, 135, V_Object.List_View_Type.Show, False, V_Object.DataType.Reference)
+    Public Shadows Property Code_Category_Parent As New V_Object("Code_Category_Parent", "دسته پدر", False, Table_Type.P_Category, V_Object.List_View_Type.Show, False, V_Object.DataType.Reference)
     Public Shadows Property Description As New V_Object("Description", "توضیحات", V_Object.DataType.String, 20000, False, V_Object.List_View_Type.Show)
-    Public Shadows Property Code_Picture As New V_Object("Code_Picture", "تصویر", False, 102, V_Object.List_View_Type.Hide, True, V_Object.DataType.Reference)
+    Public Shadows Property Code_Picture As New V_Object("Code_Picture", "تصویر", False, Table_Type.S_Picture, V_Object.List_View_Type.Hide, True, V_Object.DataType.Reference)
     Public Shadows Property DisplayOrder As New V_Object("DisplayOrder", "اولویت نمایش", V_Object.DataType.Int, 0, True, V_Object.List_View_Type.Hide)
     Public Shadows Property ShowOnMachine As New V_Object("ShowOnMachine", "نمایش در فروش اتوماتیک", V_Object.DataType.boolean, 0, True, V_Object.List_View_Type.Hide)
     Public Shadows Property ShowOnWebShop As New V_Object("ShowOnWebShop", "نمایش در فروشکاه آنلاین", V_Object.DataType.boolean, 0, True, V_Object.List_View_Type.Hide)
@@ -39,7 +39,7 @@ Inherits MVC_Classes
     Public Shadows Property Status As New V_Object("Status", "وضعیت", V_Object.DataType.MultiReference, 0, True, V_Object.List_View_Type.Hide)
     Public Shadows Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.Date, 0, True, V_Object.List_View_Type.Hide)
     Public Shadows Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.Date, 0, True, V_Object.List_View_Type.Hide)
-    Public Shadows Property Code_User As New V_Object("Code_User", "کد کاربر", True, 100, V_Object.List_View_Type.Hide, False, V_Object.DataType.Reference)
+    Public Shadows Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Hide, False, V_Object.DataType.Reference)
     Public Shadows Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.String, 50, True, V_Object.List_View_Type.Hide)
 
     Public Shadows Property SubProductFA As New V_Object("SubProductFA", "نامگذاری فارسی کالای زیر مجموعه", V_Object.DataType.String, 100, True, V_Object.List_View_Type.Show)

@@ -28,7 +28,7 @@ Public Class P_Color
     ''' <summary>
     ''' 135 matches Table_Type.P_Category, the list this column draws from.
     ''' </summary>
-    Property Code_P_Category As New V_Object("Code_P_Category ", "دسته بندی اصلی", False, 135, , , V_Object.DataType.List)
+    Property Code_P_Category As New V_Object("Code_P_Category ", "دسته بندی اصلی", False, Table_Type.P_Category, , , V_Object.DataType.List)
     Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.Date_Time, , , V_Object.List_View_Type.NoVisible)
 
 End Class

@@ -31,12 +31,12 @@ Public Class P_Product
     Property LastPrice As New V_Object("IsNull((Select TOP 1 NewPrice From SH_NewPrice_Items" &
                                        " F2 Where " & Table_TMP & "." & Code_Product.DB_Name & "= F2." & Code_Product.DB_Name & " Order By ID_NewPrice Desc),Price)", "آخرین قیمت", V_Object.DataType.Money, 10, True, V_Object.List_View_Type.T_All_View)
     Property OldPrice As New V_Object("OldPrice", "قیمت قدیم", V_Object.DataType.Money, 0, False, V_Object.List_View_Type.T_List_View)
-    Property Code_TaxCategory As New V_Object("Code_TaxCategory", "جدول مالیاتی", True, 133, V_Object.List_View_Type.T_List_View, True, V_Object.DataType.Bigint)
-    Property Code_P_Category As New V_Object("Code_P_Category ", "دسته بندی اصلی", True, 135, V_Object.List_View_Type.T_List_View, True, V_Object.DataType.Bigint)
+    Property Code_TaxCategory As New V_Object("Code_TaxCategory", "جدول مالیاتی", True, Table_Type.P_TaxCategory, V_Object.List_View_Type.T_List_View, True, V_Object.DataType.Bigint)
+    Property Code_P_Category As New V_Object("Code_P_Category ", "دسته بندی اصلی", True, Table_Type.P_Category, V_Object.List_View_Type.T_List_View, True, V_Object.DataType.Bigint)
     Property Name_P_Category As New V_Object("(Select " & New P_Category().Z_Name_Caption & " From " & New P_Category().Z_Name_Table &
                                          " F2 Where " & Table_TMP & "." & Code_P_Category.DB_Name & "= F2." & Code_P_Category.DB_Name & ")",
                                              "دسته بندی", V_Object.DataType.NvarChar_or_MultiLanguage, 50, True, V_Object.List_View_Type.T_All_View)
-    Property Code_Brand As New V_Object("Code_Brand", "تولیدکننده", True, 134, V_Object.List_View_Type.T_List_View, True, V_Object.DataType.Bigint)
+    Property Code_Brand As New V_Object("Code_Brand", "تولیدکننده", True, Table_Type.P_Brand, V_Object.List_View_Type.T_List_View, True, V_Object.DataType.Bigint)
     Property Name_P_Brand As New V_Object("(Select " & New P_Brand().Z_Name_Caption & " From " & New P_Brand().Z_Name_Table &
                                          " F2 Where " & Table_TMP & "." & Code_Brand.DB_Name & "= F2." & New P_Brand().Code_P_Brand.DB_Name & ")",
                                        "برند", V_Object.DataType.NvarChar_or_MultiLanguage, 50, True, V_Object.List_View_Type.T_All_View)
@@ -54,7 +54,7 @@ Public Class P_Product
     Property Status As New V_Object("Status", "وضعیت", V_Object.DataType.Fix_List, 0, True, V_Object.List_View_Type.T_List_View)
     Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.DateTime, 0, True, V_Object.List_View_Type.T_List_View)
     Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.DateTime, 0, True, V_Object.List_View_Type.T_Update)
-    Property Code_User As New V_Object("Code_User", "کد کاربر", True, 100, V_Object.List_View_Type.T_List_View, False, V_Object.DataType.Bigint)
+    Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.T_List_View, False, V_Object.DataType.Bigint)
     Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.NvarChar_or_MultiLanguage, 50, True, V_Object.List_View_Type.T_List_View)
 
 

@@ -34,7 +34,7 @@ Public Class P_TaxCategory
                                                         List_View_Type.Non_Visible)
     Public Property Percentage As New V_Object("Percentage", "درصد مالیات", Dbfloat, 5, False, _
                                                         List_View_Type.Non_Visible)
-    Public Property Code_Country As New V_Object("Code_Country", "کد کشور", False, 103, _
+    Public Property Code_Country As New V_Object("Code_Country", "کد کشور", False, Table_Type.S_Country, _
                                                                 List_View_Type.Non_Visible, True)
 
     Public Property Status As New V_Object("Status", "وضعیت", StatusType, 0, True, _
@@ -47,7 +47,7 @@ Public Class P_TaxCategory
     ''' <summary>
     ''' Same definition as Code_User in W_Input, except that it is hidden from the list view here.
     ''' </summary>
-    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, 100, _
+    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, _
                                                        List_View_Type.Non_Visible, False)
     Public Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", vstring, 50, True, _
                                                         List_View_Type.Non_Visible)

@@ -40,9 +40,9 @@ Public Class SH_Balance
     Public Property Status As New V_Object("Status", "وضعیت", V_Object.DataType.Status, 0, True, V_Object.List_View_Type.Just_MVC)
     Public Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.DateTmie_Miladi, 0, True, V_Object.List_View_Type.Just_MVC)
     Public Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.DateTmie_Miladi, 0, True, V_Object.List_View_Type.Just_MVC)
-    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, 100, V_Object.List_View_Type.Just_MVC, False, V_Object.DataType.Numeric_Code)
+    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Just_MVC, False, V_Object.DataType.Numeric_Code)
     Public Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.Text, 50, True, V_Object.List_View_Type.Just_MVC)
-    Public Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", False, 101, V_Object.List_View_Type.Just_MVC, True, V_Object.DataType.Numeric_Code)
+    Public Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", False, Table_Type.S_Store, V_Object.List_View_Type.Just_MVC, True, V_Object.DataType.Numeric_Code)
 #End Region
 
     Sub New()

@@ -6,7 +6,7 @@ Public Class SH_DepositBank
     ''' A cash deposit into a bank, keyed by Code_DepositBank.
     ''' </summary>
     Public Property Code_DepositBank As New ERP.Public.EMVC.V_Object("Code_DepositBank", "کد واریز به بانک", V_Object.DataType.INT, 0, True, V_Object.List_View_Type.All)
-    Public Property Code_Bank As New ERP.Public.EMVC.V_Object("Code_Bank", "کد بانک", True, 114, V_Object.List_View_Type.All, True, V_Object.DataType.INT_FK)
+    Public Property Code_Bank As New ERP.Public.EMVC.V_Object("Code_Bank", "کد بانک", True, Table_Type.S_Bank, V_Object.List_View_Type.All, True, V_Object.DataType.INT_FK)
     Public Property Date_SH_DepositBank As New ERP.Public.EMVC.V_Object("Date_SH_DepositBank", "تاریخ", V_Object.DataType.DateTimeSh, 0, True, V_Object.List_View_Type.All)
     Public Property Price_Cash As New ERP.Public.EMVC.V_Object("Price_Cash", "مبلغ واریزی", V_Object.DataType.MONEY, 0, True, V_Object.List_View_Type.All)
     Public Property FishNum As New ERP.Public.EMVC.V_Object("FishNum", "شماره فیش", V_Object.DataType.NVARCHAR, 10, True, V_Object.List_View_Type.All)
@@ -14,10 +14,10 @@ Public Class SH_DepositBank
     Public Property Status As New ERP.Public.EMVC.V_Object("Status", "وضعیت", V_Object.DataType.BIT, 0, True, V_Object.List_View_Type.Form)
     Public Property Date_Create As New ERP.Public.EMVC.V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.DateTime, 0, True, V_Object.List_View_Type.Form)
     Public Property Date_Update As New ERP.Public.EMVC.V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.DateTime, 0, True, V_Object.List_View_Type.Form)
-    Public Property Code_User As New ERP.Public.EMVC.V_Object("Code_User", "کد کاربر", True, 100, V_Object.List_View_Type.Form, False, V_Object.DataType.INT_FK)
+    Public Property Code_User As New ERP.Public.EMVC.V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Form, False, V_Object.DataType.INT_FK)
     Public Property Save_Setting As New ERP.Public.EMVC.V_Object("Save_Setting", "Save_Setting", V_Object.DataType.NVARCHAR, 50, True, V_Object.List_View_Type.Form)
 
-    Public Property Code_Store As New ERP.Public.EMVC.V_Object("Code_Store", "کد فروشگاه", False, 101, V_Object.List_View_Type.Form, True, V_Object.DataType.INT_FK)
+    Public Property Code_Store As New ERP.Public.EMVC.V_Object("Code_Store", "کد فروشگاه", False, Table_Type.S_Store, V_Object.List_View_Type.Form, True, V_Object.DataType.INT_FK)
     ''' <summary>
     ''' Correlated subquery that looks up the store name for each row through Code_Store. Table_TMP
     ''' must match the alias the outer query gives this table. Code_Store is referenced here, so it
@@ -49,7 +49,7 @@ End Class
 Public Class SH_Checkout
     Inherits MVC_Classes
     Public Property Code_Checkout As New ERP.Public.EMVC.V_Object("Code_Checkout", "کد رسید پرداخت", V_Object.DataType.INT, 0, True, V_Object.List_View_Type.All)
-    Public Property Code_Cashier As New ERP.Public.EMVC.V_Object("Code_Cashier", "کد صندوق", True, 211, V_Object.List_View_Type.All, True, V_Object.DataType.INT_FK)
+    Public Property Code_Cashier As New ERP.Public.EMVC.V_Object("Code_Cashier", "کد صندوق", True, Table_Type.S_Cashier, V_Object.List_View_Type.All, True, V_Object.DataType.INT_FK)
     Public Property Date_SH_Checkout As New ERP.Public.EMVC.V_Object("Date_SH_Checkout", "تاریخ", V_Object.DataType.DateTimeSh, 0, True, V_Object.List_View_Type.All)
     Public Property Price_Cash As New ERP.Public.EMVC.V_Object("Price_Cash", "مبلغ نقدی", V_Object.DataType.MONEY, 0, True, V_Object.List_View_Type.All)
     Public Property Price_Return As New ERP.Public.EMVC.V_Object("Price_Return", "مبلغ برگشتی", V_Object.DataType.MONEY, 0, True, V_Object.List_View_Type.All)
@@ -60,7 +60,7 @@ Public Class SH_Checkout
     Public Property Status As New ERP.Public.EMVC.V_Object("Status", "وضعیت", V_Object.DataType.BIT, 0, True, V_Object.List_View_Type.Form)
     Public Property Date_Create As New ERP.Public.EMVC.V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.DateTime, 0, True, V_Object.List_View_Type.Form)
     Public Property Date_Update As New ERP.Public.EMVC.V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.DateTime, 0, True, V_Object.List_View_Type.All)
-    Public Property Code_User As New ERP.Public.EMVC.V_Object("Code_User", "کد کاربر", True, 100, V_Object.List_View_Type.Form, False, V_Object.DataType.INT_FK)
+    Public Property Code_User As New ERP.Public.EMVC.V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Form, False, V_Object.DataType.INT_FK)
     Public Property Save_Setting As New ERP.Public.EMVC.V_Object("Save_Setting", "Save_Setting", V_Object.DataType.NVARCHAR, 50, True, V_Object.List_View_Type.Form)
 
     Public Property Price_Naghd As New ERP.Public.EMVC.V_Object("Price_Naghd", "مبلغ صندوق", V_Object.DataType.MONEY, 0, True, V_Object.List_View_Type.All)
@@ -71,7 +71,7 @@ Public Class SH_Checkout
     ''' <summary>
     ''' Keep this declared before Name_Store, which builds its query from it.
     ''' </summary>
-    Public Property Code_Store As New ERP.Public.EMVC.V_Object("Code_Store", "کد فروشگاه", False, 101, V_Object.List_View_Type.Form, True, V_Object.DataType.INT_FK)
+    Public Property Code_Store As New ERP.Public.EMVC.V_Object("Code_Store", "کد فروشگاه", False, Table_Type.S_Store, V_Object.List_View_Type.Form, True, V_Object.DataType.INT_FK)
     ''' <summary>
     ''' Same store-name subquery as in the deposit model. It reads Code_Store.DB_Name, so Code_Store
     ''' must keep its place above this line.

@@ -20,13 +20,13 @@ Public Class SH_NewPrice
     Public Property Count_Items As New V_Object("(Select Count(*) From " & New SH_NewPrice_Items().Z_Name_Table & " F2 Where F2." & New SH_NewPrice_Items().Code_NewPrice.DB_Name & " = " & Table_TMP & "." & New SH_NewPrice_Items().Code_NewPrice.DB_Name & ")",
                                                  "تعداد اقلام", V_Object.DataType.Text,
                                                  50, True, V_Object.List_View_Type.Show_in_MVC)
-    Public Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", False, 101, V_Object.List_View_Type.Just_MVC, True, V_Object.DataType.Numeric_Code)
+    Public Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", False, Table_Type.S_Store, V_Object.List_View_Type.Just_MVC, True, V_Object.DataType.Numeric_Code)
     Public Property NEWID_Faktor As New V_Object("NEWID_Faktor", "NEWID_Faktor", V_Object.DataType.Guid, 0, False, V_Object.List_View_Type.Just_MVC)
     Public Property List_Store As New V_Object("List_Store", "فروشگاه", V_Object.DataType.Text, 500, False, V_Object.List_View_Type.Dont_Show)
     Public Property Status As New V_Object("Status", "وضعیت", V_Object.DataType.Status, 0, True, V_Object.List_View_Type.Just_MVC)
     Public Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.DateTmie_Miladi, 0, True, V_Object.List_View_Type.Just_MVC)
     Public Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.DateTmie_Miladi, 0, True, V_Object.List_View_Type.Just_MVC)
-    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, 100, V_Object.List_View_Type.Dont_Show, False, V_Object.DataType.Numeric_Code)
+    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Dont_Show, False, V_Object.DataType.Numeric_Code)
     Public Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.Text, 50, True, V_Object.List_View_Type.Just_MVC)
 
 #End Region

@@ -16,9 +16,9 @@ Public Class SH_NewPrice_Items
 
     Public Property ID_NewPrice As EMVC.V_Object = New EMVC.V_Object("ID_NewPrice", "کد", EMVC.V_Object.DataType.Int, 0, True, EMVC.V_Object.List_View_Type.Show)
 
-    Public Property Code_NewPrice As EMVC.V_Object = New EMVC.V_Object("Code_NewPrice", "کد قیمت گذاری", True, 215, EMVC.V_Object.List_View_Type.Edit, True, EMVC.V_Object.DataType.Int)
+    Public Property Code_NewPrice As EMVC.V_Object = New EMVC.V_Object("Code_NewPrice", "کد قیمت گذاری", True, Table_Type.SH_NewPrice, EMVC.V_Object.List_View_Type.Edit, True, EMVC.V_Object.DataType.Int)
 
-    Public Property Code_Product As EMVC.V_Object = New EMVC.V_Object("Code_Product", "کد محصول", True, 130, EMVC.V_Object.List_View_Type.Show, True, EMVC.V_Object.DataType.Int)
+    Public Property Code_Product As EMVC.V_Object = New EMVC.V_Object("Code_Product", "کد محصول", True, Table_Type.P_Product, EMVC.V_Object.List_View_Type.Show, True, EMVC.V_Object.DataType.Int)
     Public Property Name_Product As EMVC.V_Object = New EMVC.V_Object("(Select " & New P_Product().Name_Product.DB_Name & " From " & New P_Product().Z_Name_Table & " F2 Where " & Table_TMP & "." & Code_Product.DB_Name & "= F2." & Code_Product.DB_Name & ")", "نام محصول", EMVC.V_Object.DataType.Str, 50, True, EMVC.V_Object.List_View_Type.Out)
 
     Public Property DatePrice As EMVC.V_Object = New EMVC.V_Object(" (Select Date_SH_NewPrice FROM SH_NewPrice F2 WHERE F2." & Code_NewPrice.DB_Name & " = " & Table_TMP & "." & Code_NewPrice.DB_Name & ") ", "تاریخ", EMVC.V_Object.DataType.MobPol_4Num, 10, True, EMVC.V_Object.List_View_Type.In_Visible)

@@ -13,7 +13,7 @@ Public Class SH_Order
     ''' </summary>
     Public Property Time_Order As New V_Object("CONVERT(varchar, Date_Create, 24)", "ساعت", V_Object.DataType.String, 50, , V_Object.List_View_Type.Show_Calculate)
 
-    Public Property Code_Customer As New V_Object("Code_Customer", "کد مشتری", False, 106, V_Object.List_View_Type.Hide_Open_MS_Access)
+    Public Property Code_Customer As New V_Object("Code_Customer", "کد مشتری", False, Table_Type.S_Customer, V_Object.List_View_Type.Hide_Open_MS_Access)
     Public Property Mobile As New V_Object("Mobile", "همراه", V_Object.DataType.Mobile, 11)
     ''' <summary>
     ''' Code_Customer must stay declared above this line, because property initializers run in
@@ -22,7 +22,7 @@ Public Class SH_Order
     ''' </summary>
     Public Property Name_Customer As New V_Object($"(Select {New S_Customer().LastName.DB_Name} From {New S_Customer().Z_Name_Table} F2 Where {Table_TMP}.{Code_Customer.DB_Name}= F2.{Code_Customer.DB_Name})", "مشتری", V_Object.DataType.String, 50, , V_Object.List_View_Type.Show_Calculate)
 
-    Public Property Code_WareHouse As New V_Object("Code_WareHouse", "انبار", True, 105, V_Object.List_View_Type.Hide_Open_MS_Access, False)
+    Public Property Code_WareHouse As New V_Object("Code_WareHouse", "انبار", True, Table_Type.S_Warehouse, V_Object.List_View_Type.Hide_Open_MS_Access, False)
     ''' <summary>
     ''' Same rule as Name_Customer: Code_WareHouse has to be declared earlier for its DB_Name to be
     ''' read here.
@@ -31,7 +31,7 @@ Public Class SH_Order
 
     Public Property OrderStatusId As New V_Object("OrderStatusId", "وضعیت فاکتور", V_Object.DataType.Type, , , V_Object.List_View_Type.Hide_Open_MS_Access)
 
-    Public Property Code_Cashier As New V_Object("Code_Cashier", "کد صندوق", True, 211, V_Object.List_View_Type.Hide_Open_MS_Access, False)
+    Public Property Code_Cashier As New V_Object("Code_Cashier", "کد صندوق", True, Table_Type.S_Cashier, V_Object.List_View_Type.Hide_Open_MS_Access, False)
 
     Public Property OrderSubtotal As New V_Object("OrderSubtotal", "جمع اقلام فاکتور", V_Object.DataType.Decimal_Number)
     Public Property OrderSubTotalDiscount As New V_Object("OrderSubTotalDiscount", "جمع تخفیفات", V_Object.DataType.Decimal_Number, , , V_Object.List_View_Type.Hide)
@@ -43,18 +43,18 @@ Public Class SH_Order
     Public Property DiscountCard As New V_Object("DiscountCard", "کارت تخفیف/بن", V_Object.DataType.Decimal_Number, , , V_Object.List_View_Type.Hide)
 
 
-    Public Property Code_Checkout As New V_Object("Code_Checkout", "تسویه حساب صندوق", False, 210, V_Object.List_View_Type.Hide_Open_MS_Access, False)
+    Public Property Code_Checkout As New V_Object("Code_Checkout", "تسویه حساب صندوق", False, Table_Type.SH_Checkout, V_Object.List_View_Type.Hide_Open_MS_Access, False)
 
 
     Public Property Status As New V_Object("Status", "وضعیت", V_Object.DataType.Type, , , V_Object.List_View_Type.Hide)
     Public Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.Date_Create_SQL, , , V_Object.List_View_Type.Hide)
     Public Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.Date_Create_SQL, , , V_Object.List_View_Type.Hide)
-    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, 100, V_Object.List_View_Type.Show_Open_MS_Access, False)
+    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Show_Open_MS_Access, False)
 
 
     Public Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.String, 50, , V_Object.List_View_Type.Hide)
     Public Property Description As New V_Object("Description", "توضیحات", V_Object.DataType.String, 500, False)
-    Public Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", False, 101, V_Object.List_View_Type.Hide_Open_MS_Access)
+    Public Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", False, Table_Type.S_Store, V_Object.List_View_Type.Hide_Open_MS_Access)
 
 
 #End Region

@@ -3,8 +3,8 @@ Imports ERP.[Public].EMVC
 Public Class SH_Order_Items
     Inherits MVC_Classes
     Public Property ID_Order As New V_Object("ID_Order", "کد", V_Object.DataType.[Integer], 0, True, V_Object.List_View_Type.Hidden)
-    Public Property Code_Order As New V_Object("Code_Order", "کد فاکتور", True, 207, V_Object.List_View_Type.Disable_Edit, True, V_Object.DataType.[Integer])
-    Public Property Code_Product As New V_Object("Code_Product", "کد محصول", True, 130, V_Object.List_View_Type.Hidden, True, V_Object.DataType.[Integer])
+    Public Property Code_Order As New V_Object("Code_Order", "کد فاکتور", True, Table_Type.SH_Order, V_Object.List_View_Type.Disable_Edit, True, V_Object.DataType.[Integer])
+    Public Property Code_Product As New V_Object("Code_Product", "کد محصول", True, Table_Type.P_Product, V_Object.List_View_Type.Hidden, True, V_Object.DataType.[Integer])
     ''' <summary>
     ''' Property initializers run in declaration order, so Code_Product must stay declared above
     ''' this line. Otherwise its DB_Name is read before it exists. The subquery is correlated on
@@ -37,7 +37,7 @@ Public Class SH_Order_Items
     Public Property SN_P_Color As New V_Object(String.Format("(Select {0} From {1} F2 Where {2}.{3}= F2.{3})", (New P_Color).SN_Color.DB_Name, (New P_Color).Z_Name_Table, Table_TMP, Code_P_Color.DB_Name), "سریال رنگ", V_Object.DataType.Str, 50, True, V_Object.List_View_Type.Sort_Search)
     Public Property Code_Size As New V_Object("Code_Size", "سایز", V_Object.DataType.Float, 0, False, V_Object.List_View_Type.Hidden)
     Public Property NEWID_Faktor As New V_Object("NEWID_Faktor", "NEWID_Faktor", V_Object.DataType.Guid, 0, False, V_Object.List_View_Type.Disable_Edit)
-    Public Property Code_S_DiscountFaulty As New V_Object("Code_S_DiscountFaulty", "کد تخفیف معیوبی", False, 113, V_Object.List_View_Type.Hidden, True, V_Object.DataType.[Integer])
+    Public Property Code_S_DiscountFaulty As New V_Object("Code_S_DiscountFaulty", "کد تخفیف معیوبی", False, Table_Type.S_DiscountFaulty, V_Object.List_View_Type.Hidden, True, V_Object.DataType.[Integer])
     ''' <summary>
     ''' The inner join with the brand table gives null when the product has no matching brand.
     ''' </summary>
@@ -48,7 +48,7 @@ Public Class SH_Order_Items
     Public Property Name_Category As New V_Object(String.Format("(Select {0} From {1} F2 Inner JOIN {4} B ON F2.{5} = B.{6}  Where {2}.{3}= F2.{3})", (New P_Category).Name_P_Category.DB_Name, (New P_Product).Z_Name_Table, Table_TMP, Code_Product.DB_Name, (New P_Category).Z_Name_Table, (New P_Product).Code_P_Category.DB_Name, (New P_Category).Code_P_Category.DB_Name), "دسته بندی", V_Object.DataType.Str, 50, True, V_Object.List_View_Type.Sort_Search)
     Public Property Date_F As New V_Object(String.Format("(Select {0} From {1} F2 Where {2}.{3}= F2.{3})", (New SH_Order).Date_SH_Order.DB_Name, (New SH_Order).Z_Name_Table, Table_TMP, Code_Order.DB_Name), "تاریخ فاکتور", V_Object.DataType.Str, 50, True, V_Object.List_View_Type.Sort_Search)
     Public Property Code_Store As New V_Object(String.Format("(Select {0} From {1} F2 Where {2}.{3}= F2.{3})", (New SH_Order).Code_Store.DB_Name, (New SH_Order).Z_Name_Table, Table_TMP, Code_Order.DB_Name), "شعبه", V_Object.DataType.Int, 10, True, V_Object.List_View_Type.Sort_Search)
-    Public Property Code_Picture As New V_Object("Code_Picture", "تصویر", False, 102, V_Object.List_View_Type.Disable_Edit, False, V_Object.DataType.[Integer])
+    Public Property Code_Picture As New V_Object("Code_Picture", "تصویر", False, Table_Type.S_Picture, V_Object.List_View_Type.Disable_Edit, False, V_Object.DataType.[Integer])
     Sub New()
         Z_Name_Table = "SH_Order_Items"
         Z_Type = Table_Type.SH_Order_Items

@@ -6,14 +6,14 @@ Public Class SH_Order_Return
 #Region "Column"
     Public Property Code_Order_Return As New V_Object("Code_Order_Return", "کد فاکتور مرجوعی", V_Object.DataType.Bigint, 0, True, V_Object.List_View_Type.Display)
     Public Property Date_SH_Order_Return As New V_Object("Date_SH_Order_Return", "تاریخ", V_Object.DataType.Date_Persia, 0, True, V_Object.List_View_Type.Display)
-    Public Property Code_Order As New V_Object("Code_Order", "کد فاکتور", True, 207, V_Object.List_View_Type.Display, False, V_Object.DataType.ListformID)
+    Public Property Code_Order As New V_Object("Code_Order", "کد فاکتور", True, Table_Type.SH_Order, V_Object.List_View_Type.Display, False, V_Object.DataType.ListformID)
 
     ''' <summary>
     ''' Hidden, but it is the key that links each returned row to its sold line; PriceReturn,
     ''' SN_Color and Code_Size all look up SH_Order_Items through it.
     ''' </summary>
-    Public Property ID_Order As New V_Object("ID_Order", "کد ثبت", True, 208, V_Object.List_View_Type.Hide, True, V_Object.DataType.ListformID)
-    Public Property Code_Product As New V_Object("Code_Product", "کد محصول", True, 130, V_Object.List_View_Type.Display, True, V_Object.DataType.ListformID)
+    Public Property ID_Order As New V_Object("ID_Order", "کد ثبت", True, Table_Type.SH_Order_Items, V_Object.List_View_Type.Hide, True, V_Object.DataType.ListformID)
+    Public Property Code_Product As New V_Object("Code_Product", "کد محصول", True, Table_Type.P_Product, V_Object.List_View_Type.Display, True, V_Object.DataType.ListformID)
     ''' <summary>
     ''' Computed column: a correlated subquery where Table_TMP names the outer row and F2 the
     ''' lookup table, so Code_Product must have the same column name in both tables.
@@ -35,16 +35,16 @@ Public Class SH_Order_Return
     Public Property OrderStatusId As New V_Object("OrderStatusId", "وضعیت فاکتور", V_Object.DataType.Int, 0, True, V_Object.List_View_Type.Hide)
     Public Property ShortDescription As New V_Object("ShortDescription", "توضیحات کوتاه", V_Object.DataType.String, 20000, False, V_Object.List_View_Type.Hide)
     Public Property ReasonForReturn As New V_Object("ReasonForReturn", "علت برگشت", V_Object.DataType.Int, 0, True, V_Object.List_View_Type.Hide)
-    Public Property Code_Checkout As New V_Object("Code_Checkout", "تسویه حساب صندوق", False, 210, V_Object.List_View_Type.Hide, True, V_Object.DataType.ListformID)
+    Public Property Code_Checkout As New V_Object("Code_Checkout", "تسویه حساب صندوق", False, Table_Type.SH_Checkout, V_Object.List_View_Type.Hide, True, V_Object.DataType.ListformID)
 
-    Public Property Code_Picture As New V_Object("Code_Picture", "تصویر", False, 102, V_Object.List_View_Type.Hide, False, V_Object.DataType.ListformID)
-    Public Property Code_Cashier As New V_Object("Code_Cashier", "کد صندوق", True, 211, V_Object.List_View_Type.Hide, False, V_Object.DataType.ListformID)
+    Public Property Code_Picture As New V_Object("Code_Picture", "تصویر", False, Table_Type.S_Picture, V_Object.List_View_Type.Hide, False, V_Object.DataType.ListformID)
+    Public Property Code_Cashier As New V_Object("Code_Cashier", "کد صندوق", True, Table_Type.S_Cashier, V_Object.List_View_Type.Hide, False, V_Object.DataType.ListformID)
     Public Property Status As New V_Object("Status", "وضعیت", V_Object.DataType.Int, 0, True, V_Object.List_View_Type.Hide)
     Public Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.DateTime, 0, True, V_Object.List_View_Type.Hide)
     Public Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.DateTime, 0, True, V_Object.List_View_Type.Hide)
-    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, 100, V_Object.List_View_Type.Hide, False, V_Object.DataType.ListformID)
+    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Hide, False, V_Object.DataType.ListformID)
     Public Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.String, 50, True, V_Object.List_View_Type.Hide)
-    Public Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", False, 101, V_Object.List_View_Type.Hide, True, V_Object.DataType.ListformID)
+    Public Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", False, Table_Type.S_Store, V_Object.List_View_Type.Hide, True, V_Object.DataType.ListformID)
     ''' <summary>
     ''' Returns NULL when Code_Store has no matching store row.
     ''' </summary>

@@ -55,9 +55,9 @@ Public Class SH_Payment_Pos
 
         ' This uses the other constructor overload, whose argument order differs from the columns
         ' above. The same applies to Code_POS, Code_User and Code_Store.
-        Code_Order = New V_Object("Code_Order", "شماره فاکتور", False, 207, _Both, True, _Nvarchar_Max)
+        Code_Order = New V_Object("Code_Order", "شماره فاکتور", False, Table_Type.SH_Order, _Both, True, _Nvarchar_Max)
 
-        Code_POS = New V_Object("Code_POS", "کد POS", True, 205, _None, True, _Nvarchar_Max)
+        Code_POS = New V_Object("Code_POS", "کد POS", True, Table_Type.S_POS, _None, True, _Nvarchar_Max)
 
         ' Built from Code_POS.DB_Name, so Code_POS must be constructed before this line. The value
         ' is a correlated subquery that looks up the terminal name in the S_POS table, not a
@@ -72,11 +72,11 @@ Public Class SH_Payment_Pos
 
         Date_Update = New V_Object("Date_Update", "آخرین تغییرات", _DateTime, 0, True, _None)
 
-        Code_User = New V_Object("Code_User", "کد کاربر", True, 100, _None, False, _Nvarchar_Max)
+        Code_User = New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, _None, False, _Nvarchar_Max)
 
         Save_Setting = New V_Object("Save_Setting", "Save_Setting", _Nvarchar, 50, True, _None)
 
-        Code_Store = New V_Object("Code_Store", "کد فروشگاه", False, 101, _Both, True, _Nvarchar_Max)
+        Code_Store = New V_Object("Code_Store", "کد فروشگاه", False, Table_Type.S_Store, _Both, True, _Nvarchar_Max)
 
         Z_Type = Table_Type._Fact
         Z_Caption = "رسید پرداخت POS"

@@ -23,7 +23,7 @@ Public Class S_Campaign : Inherits MVC_Classes
     Public Property Status As New V_Object("Status", "وضعیت", V_Object.DataType.Tinyint, , True, V_Object.List_View_Type.Show_List_All)
     Public Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.DATE_Time, , True, V_Object.List_View_Type.Show_List_All)
     Public Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.DATE_Time, , True, V_Object.List_View_Type.Show_List_All)
-    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, 100, V_Object.List_View_Type.Show_List_All, False, V_Object.DataType.String_List)
+    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Show_List_All, False, V_Object.DataType.String_List)
 
     Public Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.String, 50, True, V_Object.List_View_Type.Show_List_All)
 

@@ -28,10 +28,10 @@ Public Class S_Cashier : Inherits MVC_Classes
         Status = New V_Object("Status", "وضعیت", V_Object.DataType.Check, 0, True, V_Object.List_View_Type.False_)
         Date_Create = New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.DateTime, 0, True, V_Object.List_View_Type.False_)
         Date_Update = New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.DateTime, 0, True, V_Object.List_View_Type.False_)
-        Code_User = New V_Object("Code_User", "کد کاربر", True, 100, V_Object.List_View_Type.False_, False, V_Object.DataType.Code_Link)
+        Code_User = New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.False_, False, V_Object.DataType.Code_Link)
         Save_Setting = New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.String, 50, True, V_Object.List_View_Type.False_)
         ' Must be built before Name_Store, which reads Code_Store.DB_Name.
-        Code_Store = New V_Object("Code_Store", "کد فروشگاه", True, 101, V_Object.List_View_Type.False_, False, V_Object.DataType.Code_Link)
+        Code_Store = New V_Object("Code_Store", "کد فروشگاه", True, Table_Type.S_Store, V_Object.List_View_Type.False_, False, V_Object.DataType.Code_Link)
         ' Correlated subquery: {3} appears on both sides, so the store code column must have the
         ' same name in S_Store and here. If no store matches, the name is NULL. If several match,
         ' SQL Server fails with a subquery that returned more than one value.

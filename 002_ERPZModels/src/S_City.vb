@@ -27,7 +27,7 @@ Public Class S_City : Inherits MVC_Classes
     ''' <summary>
     ''' This links each city to its country. It can be searched but is not shown in the list.
     ''' </summary>
-    Property Code_S_Country As New V_Object("Code_S_Country", "کد کشور", True, 103, V_Object.List_View_Type.Show_in_Search, False, V_Object.DataType.DT_ID_int_NotNul)
+    Property Code_S_Country As New V_Object("Code_S_Country", "کد کشور", True, Table_Type.S_Country, V_Object.List_View_Type.Show_in_Search, False, V_Object.DataType.DT_ID_int_NotNul)
     Property Status As New V_Object("Status", "وضعیت", V_Object.DataType.DT_Bit_NotNull, 0, True, V_Object.List_View_Type.Show_in_Search)
     Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.DT_DateTime_NotNull, 0, True, V_Object.List_View_Type.Show_in_Search)
 

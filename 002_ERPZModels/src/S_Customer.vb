@@ -26,7 +26,7 @@ Public Class S_Customer
     ''' </summary>
     Public Property Mobile() As V_Object = New V_Object("Mobile", "همراه", V_Object.DataType.Str_Number, 11, False, V_Object.List_View_Type.First_Column)
     Public Property SocialNetwork() As V_Object = New V_Object("SocialNetwork", "تلگرام", V_Object.DataType.Str_Number, 11, False)
-    Public Property Code_S_City() As V_Object = New V_Object("Code_S_City", "کد شهر", False, 104, , False)
+    Public Property Code_S_City() As V_Object = New V_Object("Code_S_City", "کد شهر", False, Table_Type.S_City, , False)
     Public Property ADD_Customer() As V_Object = New V_Object("ADD_Customer", "آدرس", V_Object.DataType.Str, 150, False)
     Public Property Email_Customer() As V_Object = New V_Object("Email_Customer", "آدرس ایمیل", V_Object.DataType.Str, 50, False)
     Public Property Site_Customer() As V_Object = New V_Object("Site_Customer", "آدرس سایت", V_Object.DataType.Str, 50, False)
@@ -37,8 +37,8 @@ Public Class S_Customer
     Public Property EconomicalNumber() As V_Object = New V_Object("EconomicalNumber", "شماره اقتصادی", V_Object.DataType.BigInt, 10, False)
     Public Property Description() As V_Object = New V_Object("Description", "توضیحات", V_Object.DataType.Str, 20000, False)
     '===========================================================
-    Public Property Code_Customer_Reagent() As V_Object = New V_Object("Code_Customer_Reagent", "معرف", False, 106, , False)
-    Public Property Code_Campaign() As V_Object = New V_Object("Code_Campaign", "کمپین جذب", False, 107, , False)
+    Public Property Code_Customer_Reagent() As V_Object = New V_Object("Code_Customer_Reagent", "معرف", False, Table_Type.S_Customer, , False)
+    Public Property Code_Campaign() As V_Object = New V_Object("Code_Campaign", "کمپین جذب", False, Table_Type.S_Campaign, , False)
     '===========================================================
     Public Property GET_OrderTotal() As V_Object = New V_Object("(Select isnull(SUM(OrderTotal),0) From SH_Order Where SH_Order." & Code_Customer.DB_Name & " = S_Customer." & Code_Customer.DB_Name & ") " & _
                                                                 "+ (Select ISNULL(SUM(Price_Turnover),0) FROM S_Customer_Turnover Where S_Customer_Turnover." & Mobile.DB_Name & " = S_Customer." & Mobile.DB_Name & ") " _
@@ -53,7 +53,7 @@ Public Class S_Customer
 
     '===========================================================
     Public Property ActivationCode() As V_Object = New V_Object("ActivationCode", "کد فعالسازی", V_Object.DataType.Int, 0, False)
-    Public Property Code_Store() As V_Object = New V_Object("Code_Store", "کد فروشگاه", True, 101, , True)
+    Public Property Code_Store() As V_Object = New V_Object("Code_Store", "کد فروشگاه", True, Table_Type.S_Store, , True)
     ''' <summary>
     ''' The subquery looks up the store name through the row's Code_Store. VB runs property
     ''' initializers in declaration order, so Code_Store must stay declared above this line.
@@ -62,7 +62,7 @@ Public Class S_Customer
     Public Property Status() As V_Object = New V_Object("Status", "وضعیت", V_Object.DataType.bit, 0, True)
     Public Property Date_Create() As V_Object = New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.DateTime, 0, True)
     Public Property Date_Update() As V_Object = New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.DateTime, 0, True)
-    Public Property Code_User() As V_Object = New V_Object("Code_User", "کد کاربر", True, 100, , False)
+    Public Property Code_User() As V_Object = New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, , False)
     Public Property Save_Setting() As V_Object = New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.Str, 50, True)
 
     Public Sub New()

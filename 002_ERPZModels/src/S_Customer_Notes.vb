@@ -67,7 +67,7 @@ Public Class S_Customer_Notes
 		Me.IS_Alarm = New V_Object("IS_Alarm", "یادآوری", V_Object.DataType.MBolean, 0, True, V_Object.List_View_Type.Enabled)
 		Me.Date_Alarm = New V_Object("Date_Alarm", "تاریخ یادآوری", V_Object.DataType.MDate, 0, False, V_Object.List_View_Type.Disabled)
 		' Must be created before Name_Customer, whose subquery reads this field's DB_Name.
-		Me.Code_Customer = New V_Object("Code_Customer", "کد مشتری", True, 106, V_Object.List_View_Type.Disabled, True, V_Object.DataType.MLong)
+		Me.Code_Customer = New V_Object("Code_Customer", "کد مشتری", True, Table_Type.S_Customer, V_Object.List_View_Type.Disabled, True, V_Object.DataType.MLong)
 		' Not a stored column but a correlated subquery. It fetches the customer's last name from
 		' the customer table, aliased F2, by matching Code_Customer against the outer table
 		' Table_TMP. A note with no matching customer yields NULL here. The two S_Customer
@@ -78,11 +78,11 @@ Public Class S_Customer_Notes
 																   "مشتری", V_Object.DataType.MString, 50,
 																   True, V_Object.List_View_Type.Summary_Number)
 		Me.NoteNEWID = New V_Object("NoteNEWID", "NoteNEWID", V_Object.DataType.MGUID, 50, True, V_Object.List_View_Type.Disabled)
-		Me.Code_Store = New V_Object("Code_Store", "کد فروشگاه", True, 101, V_Object.List_View_Type.Disabled, True, V_Object.DataType.MLong)
+		Me.Code_Store = New V_Object("Code_Store", "کد فروشگاه", True, Table_Type.S_Store, V_Object.List_View_Type.Disabled, True, V_Object.DataType.MLong)
 		Me.Status = New V_Object("Status", "وضعیت", V_Object.DataType.MByte, 0, True, V_Object.List_View_Type.Disabled)
 		Me.Date_Create = New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.MDate, 0, True, V_Object.List_View_Type.Disabled)
 		Me.Date_Update = New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.MDate, 0, True, V_Object.List_View_Type.Disabled)
-		Me.Code_User = New V_Object("Code_User", "کد کاربر", True, 100, V_Object.List_View_Type.Disabled, False, V_Object.DataType.MLong)
+		Me.Code_User = New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Disabled, False, V_Object.DataType.MLong)
 		Me.Save_Setting = New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.MString, 50, True, V_Object.List_View_Type.Disabled)
 
 		' Table metadata. Z_Name_Table and Z_Name_PK must match the real table and the key column

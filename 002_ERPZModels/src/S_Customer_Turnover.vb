@@ -34,7 +34,7 @@ Public Class S_Customer_Turnover : Inherits MVC_Classes
     Public Property Price_Turnover As V_Object = New V_Object("Price_Turnover", "مبلغ تراکنش", V_Object.DataType.Decimal, 0, True, V_Object.List_View_Type.All)
     Public Property OrderCount As V_Object = New V_Object("OrderCount", "تعداد فاکتور", V_Object.DataType.SmallInt, 0, True, V_Object.List_View_Type.All)
     Public Property LastOrder As V_Object = New V_Object("LastOrder", "آخرین فاکتور", V_Object.DataType.Char, 10, False, V_Object.List_View_Type.All)
-    Public Property Code_Store As V_Object = New V_Object("Code_Store", "کد فروشگاه", True, 101, V_Object.List_View_Type.Master, True, V_Object.DataType.BigInt)
+    Public Property Code_Store As V_Object = New V_Object("Code_Store", "کد فروشگاه", True, Table_Type.S_Store, V_Object.List_View_Type.Master, True, V_Object.DataType.BigInt)
     Public Property Date_Update As V_Object = New V_Object("Date_Update", "تاریخ آخرین تغییرات", V_Object.DataType.Date_MiladiDateTimeR, 0, True, V_Object.List_View_Type.Master)
 
 End Class

@@ -29,7 +29,7 @@ Public Class S_Footer
     ''' Uses the other V_Object overload, where DataType.Type comes last instead of third. Keep the
     ''' argument order as it is.
     ''' </summary>
-    Public Property Code_Store As New [Public].EMVC.V_Object("Code_Store", "کد فروشگاه", False, 101, [Public].EMVC.V_Object.List_View_Type.Filter, False, [Public].EMVC.V_Object.DataType.Type)
+    Public Property Code_Store As New [Public].EMVC.V_Object("Code_Store", "کد فروشگاه", False, Table_Type.S_Store, [Public].EMVC.V_Object.List_View_Type.Filter, False, [Public].EMVC.V_Object.DataType.Type)
     ''' <summary>
     ''' Start and end dates are both optional, and nothing in this model checks that the end date
     ''' follows the start date.
@@ -39,6 +39,6 @@ Public Class S_Footer
     Public Property Status As New [Public].EMVC.V_Object("Status", "وضعیت", [Public].EMVC.V_Object.DataType.Boolean,, True, [Public].EMVC.V_Object.List_View_Type.Filter)
     Public Property Date_Create As New [Public].EMVC.V_Object("Date_Create", "تاریخ ثبت اولیه", [Public].EMVC.V_Object.DataType.DateTime,, True, [Public].EMVC.V_Object.List_View_Type.Filter)
     Public Property Date_Update As New [Public].EMVC.V_Object("Date_Update", "آخرین تغییرات", [Public].EMVC.V_Object.DataType.DateTime,, True, [Public].EMVC.V_Object.List_View_Type.Filter)
-    Public Property Code_User As New [Public].EMVC.V_Object("Code_User", "کد کاربر", True, 100, [Public].EMVC.V_Object.List_View_Type.Filter, False, [Public].EMVC.V_Object.DataType.Type)
+    Public Property Code_User As New [Public].EMVC.V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, [Public].EMVC.V_Object.List_View_Type.Filter, False, [Public].EMVC.V_Object.DataType.Type)
     Public Property Save_Setting As New [Public].EMVC.V_Object("Save_Setting", "Save_Setting", [Public].EMVC.V_Object.DataType.String, 50, True, [Public].EMVC.V_Object.List_View_Type.Filter)
 End Class

@@ -27,12 +27,12 @@ Public Class S_Setting_Shop : Inherits MVC_Classes
     ''' Lookup-linked columns use the other V_Object constructor, whose arguments come in a
     ''' different order. Keep that order when adding one.
     ''' </summary>
-    Public Property Code_S_City As V_Object = New V_Object("Code_S_City", "کد شهر", False, 104, V_Object.List_View_Type.Master, False, V_Object.DataType.BigInt)
+    Public Property Code_S_City As V_Object = New V_Object("Code_S_City", "کد شهر", False, Table_Type.S_City, V_Object.List_View_Type.Master, False, V_Object.DataType.BigInt)
     ''' <summary>
     ''' Declared identically in S_Customer_Turnover, so change both together.
     ''' </summary>
-    Public Property Code_Store As V_Object = New V_Object("Code_Store", "کد فروشگاه", True, 101, V_Object.List_View_Type.Master, True, V_Object.DataType.BigInt)
-    Public Property Code_WareHouse As V_Object = New V_Object("Code_WareHouse", "انبار", True, 105, V_Object.List_View_Type.Master, True, V_Object.DataType.BigInt)
+    Public Property Code_Store As V_Object = New V_Object("Code_Store", "کد فروشگاه", True, Table_Type.S_Store, V_Object.List_View_Type.Master, True, V_Object.DataType.BigInt)
+    Public Property Code_WareHouse As V_Object = New V_Object("Code_WareHouse", "انبار", True, Table_Type.S_Warehouse, V_Object.List_View_Type.Master, True, V_Object.DataType.BigInt)
     Public Property OrderStatusId As V_Object = New V_Object("OrderStatusId", "وضعیت فاکتور", V_Object.DataType.SmallInt, 1, False, V_Object.List_View_Type.Master)
     Public Property IS_Discount_Order As V_Object = New V_Object("IS_Discount_Order", "فعال بودن تخفیف فاکتور", V_Object.DataType.Bit, 0, False, V_Object.List_View_Type.Master)
     ''' <summary>
@@ -43,7 +43,7 @@ Public Class S_Setting_Shop : Inherits MVC_Classes
     Public Property Status As V_Object = New V_Object("Status", "وضعیت", V_Object.DataType.Byte, 0, True, V_Object.List_View_Type.Master)
     Public Property Date_Create As V_Object = New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.Date_MiladiDateTimeR, 0, True,V_Object.List_View_Type.Master)
     Public Property Date_Update As V_Object = New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.Date_MiladiDateTimeR, 0, True,V_Object.List_View_Type.Master)
-    Public Property Code_User As V_Object = New V_Object("Code_User", "کد کاربر", True, 100, V_Object.List_View_Type.Master, False, V_Object.DataType.BigInt)
+    Public Property Code_User As V_Object = New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Master, False, V_Object.DataType.BigInt)
     Public Property Save_Setting As V_Object = New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.Varchar, 50, True, V_Object.List_View_Type.Master)
     Public Property SMS_Provider As V_Object = New V_Object("SMS_Provider", "SMS_Provider", V_Object.DataType.Byte, 1, False, V_Object.List_View_Type.Master)
     Public Property SMS_LineNumber As V_Object = New V_Object("SMS_LineNumber", "SMS_LineNumber", V_Object.DataType.Varchar, 20, False, V_Object.List_View_Type.Master)

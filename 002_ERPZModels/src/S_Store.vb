@@ -40,7 +40,7 @@ Public Class S_Store
     ''' Uses the table-link overload, but with True third and the number 100 where the other links
     ''' pass a Table_Type.
     ''' </summary>
-    Public Property Code_User As V_Object = New V_Object("Code_User", "کد کاربر", True, 100, V_Object.List_View_Type.Hide, False, V_Object.DataType.Table_ID)
+    Public Property Code_User As V_Object = New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Hide, False, V_Object.DataType.Table_ID)
     Public Property Save_Setting As V_Object = New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.String, 50, True, V_Object.List_View_Type.Hide)
     ''' <summary>
     ''' The table, key, caption and form names are matched as strings. They must follow any property

@@ -58,7 +58,7 @@ Public Class S_Sync_Center
 	Sub New()
 		Me.Code_Sync = New V_Object("Code_Sync", "کد", V_Object.DataType.MLong, 0, True, V_Object.List_View_Type.Enabled)
 		Me.Description = New V_Object("Description", "توضیحات", V_Object.DataType.MString, 100, False, V_Object.List_View_Type.Disabled)
-		Me.Code_Store = New V_Object("Code_Store", "کد فروشگاه", True, 101, V_Object.List_View_Type.Disabled, False, V_Object.DataType.MLong)
+		Me.Code_Store = New V_Object("Code_Store", "کد فروشگاه", True, Table_Type.S_Store, V_Object.List_View_Type.Disabled, False, V_Object.DataType.MLong)
 		Me.Status = New V_Object("Status", "وضعیت", V_Object.DataType.MByte, 0, True, V_Object.List_View_Type.Disabled)
 		Me.Date_Update = New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.MDate, 0, True, V_Object.List_View_Type.Disabled)
 		Me.IP_Client = New V_Object("IP_Client", "IP_Client", V_Object.DataType.MString, 20, True, V_Object.List_View_Type.Disabled)

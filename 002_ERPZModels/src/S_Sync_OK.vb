@@ -19,7 +19,7 @@ Public Class S_Sync_OK : Inherits MVC_Classes
         ' Computed column: its database name is a SQL CASE expression, so IS_Send 0 shows as
         ' receive and any other value as send.
         Send_Name = New V_Object("Case IS_Send When 0 then 'دریافت' else 'ارسال' end", "نوع", V_Object.DataType.String, 10, True, V_Object.List_View_Type.Only_View)
-        Code_Store = New V_Object("Code_Store", "کد فروشگاه", False, 101, V_Object.List_View_Type.Main, False, V_Object.DataType.Code_Link)
+        Code_Store = New V_Object("Code_Store", "کد فروشگاه", False, Table_Type.S_Store, V_Object.List_View_Type.Main, False, V_Object.DataType.Code_Link)
         StartTime = New V_Object("StartTime", "زمان", V_Object.DataType.DateTime, 0, True, V_Object.List_View_Type.Main)
         SyncDateTime = New V_Object("SyncDateTime", "اتمام", V_Object.DataType.DateTime, 0, True, V_Object.List_View_Type.False_)
         

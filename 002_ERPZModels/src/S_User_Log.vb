@@ -27,7 +27,7 @@ Public Class S_User_Log : Inherits MVC_Classes
         ID_Log = New V_Object("ID_Log", "کد", V_Object.DataType.Int, 0, True, V_Object.List_View_Type.Main)
         ' Holds a LogTypes value from 0 to 3.
         LogType = New V_Object("LogType", "نوع", V_Object.DataType.More, 0, True, V_Object.List_View_Type.False_)
-        Code_User = New V_Object("Code_User", "کد کاربر", False, 100, V_Object.List_View_Type.Main, False, V_Object.DataType.Code_Link)
+        Code_User = New V_Object("Code_User", "کد کاربر", False, Table_Type.S_User_Setting, V_Object.List_View_Type.Main, False, V_Object.DataType.Code_Link)
         Name_Version = New V_Object("Name_Version", "نسخه", V_Object.DataType.String, 15, True, V_Object.List_View_Type.Main)
         IP_Log = New V_Object("IP_Log", "آیپی", V_Object.DataType.String, 16, True, V_Object.List_View_Type.Main)
         PC_Name = New V_Object("PC_Name", "نام کامپیوتر", V_Object.DataType.String, 30, True, V_Object.List_View_Type.Main)

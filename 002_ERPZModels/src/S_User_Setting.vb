@@ -33,12 +33,12 @@ Public Class S_User_Setting : Inherits MVC_Classes
 
     Public Property PLW As New V_Object("PLW", "PLW", V_Object.DataType.String, 500, True, V_Object.List_View_Type.Show_List_None)
     Public Property LVU As New V_Object("LVU", "LVU", V_Object.DataType.String, 200, True, V_Object.List_View_Type.Show_List_None)
-    Public Property Code_Cashier As New V_Object("Code_Cashier", "کد صندوق", False, 211, V_Object.List_View_Type.Show_List_Edit, False, V_Object.DataType.String_List)
+    Public Property Code_Cashier As New V_Object("Code_Cashier", "کد صندوق", False, Table_Type.S_Cashier, V_Object.List_View_Type.Show_List_Edit, False, V_Object.DataType.String_List)
     Public Property Level_U As New V_Object("Level_U", "Level_U", V_Object.DataType.Tinyint, , True, V_Object.List_View_Type.Show_List_None)
     Public Property Name_Level As New V_Object(String.Format(" Case {0} When 1 then 'مدیر سیستم' when 2 then 'کاربر اداری' when 3 then 'مدیر شعبه' when 4 then 'مدیر صندوق' when 5 then 'صندوقدار' when 6 then 'کاربر ساده'  END ", Level_U.DB_Name), "نوع کاربر", V_Object.DataType.String, 50, True, V_Object.List_View_Type.Show_List_All_AS_S)
     Public Property Status As New V_Object("Status", "وضعیت", V_Object.DataType.Tinyint, , True, V_Object.List_View_Type.Show_List_All)
-    Public Property Code_User_Save As New V_Object("Code_User_Save", "کد کاربر ذخیره کننده", True, 100, V_Object.List_View_Type.Show_List_All, False, V_Object.DataType.String_List)
-    Public Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", False, 101, V_Object.List_View_Type.Show_List_All, False, V_Object.DataType.String_List)
+    Public Property Code_User_Save As New V_Object("Code_User_Save", "کد کاربر ذخیره کننده", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Show_List_All, False, V_Object.DataType.String_List)
+    Public Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", False, Table_Type.S_Store, V_Object.List_View_Type.Show_List_All, False, V_Object.DataType.String_List)
     Public Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.DATE_Time, , True, V_Object.List_View_Type.Show_List_All)
     Public Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.DATE_Time, , True, V_Object.List_View_Type.Show_List_All)
 

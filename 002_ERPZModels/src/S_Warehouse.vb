@@ -21,7 +21,7 @@ Public Class S_Warehouse : Inherits MVC_Classes
     ''' Property initializers run in declaration order, so moving it below would leave it Nothing
     ''' there.
     ''' </summary>
-    Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", False, 101, V_Object.List_View_Type.Show_in_Search, True, V_Object.DataType.DT_ID_int_NotNul)
+    Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", False, Table_Type.S_Store, V_Object.List_View_Type.Show_in_Search, True, V_Object.DataType.DT_ID_int_NotNul)
     ''' <summary>
     ''' This is not a stored column. It is a correlated subquery that returns the store name for
     ''' this row's Code_Store, e.g. "(Select &lt;name column&gt; From &lt;store table&gt; F2 Where
@@ -32,7 +32,7 @@ Public Class S_Warehouse : Inherits MVC_Classes
     Property Status As New V_Object("Status", "وضعیت", V_Object.DataType.DT_Bit_NotNull, 0, True, V_Object.List_View_Type.Show_in_Search)
     Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.DT_DateTime_NotNull, 0, True, V_Object.List_View_Type.Show_in_Search)
     Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.DT_DateTime_NotNull, 0, True, V_Object.List_View_Type.Show_in_Search)
-    Property Code_User As New V_Object("Code_User", "کد کاربر", True, 100, V_Object.List_View_Type.Show_in_Search, False, V_Object.DataType.DT_ID_int_NotNul)
+    Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Show_in_Search, False, V_Object.DataType.DT_ID_int_NotNul)
     Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.DT_Text_NotNul, 50, True, V_Object.List_View_Type.Show_in_Search)
 
 End Class

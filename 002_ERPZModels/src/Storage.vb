@@ -4,8 +4,8 @@ Public Class W_Transport
     Public Property ShortDescription As New V_Object("ShortDescription", "توضیحات کوتاه", V_Object.DataType.Text, 20000, False, V_Object.List_View_Type.Hide)
     Public Property Date_W_Transport As New V_Object("Date_W_Transport", "تاریخ", V_Object.DataType.Date_Time, 0, True, V_Object.List_View_Type.Show)
     Public Property CodeClearance As New V_Object("CodeClearance", "شماره بارنامه", V_Object.DataType.Text, 15, False, V_Object.List_View_Type.Hide)
-    Public Property Code_W_Output As New V_Object("Code_W_Output", "کد حواله خروج", True, 153, V_Object.List_View_Type.Show, True, 19)
-    Public Property Code_W_Transporter As New V_Object("Code_W_Transporter", "کد باربری", True, 155, V_Object.List_View_Type.Hide, True, 19)
+    Public Property Code_W_Output As New V_Object("Code_W_Output", "کد حواله خروج", True, Table_Type.W_Output, V_Object.List_View_Type.Show, True, 19)
+    Public Property Code_W_Transporter As New V_Object("Code_W_Transporter", "کد باربری", True, Table_Type.W_Transporter, V_Object.List_View_Type.Hide, True, 19)
     ''' <summary>
     ''' Property initializers run in declaration order, so this must stay below Code_W_Transporter,
     ''' whose DB_Name it reads. The result is a correlated subquery aliased F2, used as a computed
@@ -13,11 +13,11 @@ Public Class W_Transport
     ''' </summary>
     Public Property Name_W_Transporter As New V_Object("(Select " & New W_Transporter().Name_W_Transporter.DB_Name & " From " & New W_Transporter().Z_Name_Table & " F2 Where " & Table_TMP & "." & Code_W_Transporter.DB_Name & "= F2." & Code_W_Transporter.DB_Name & ")",
                                                         "باربری", V_Object.DataType.Text, 50, True, V_Object.List_View_Type.Add_Item_Full)
-    Public Property Code_Picture As New V_Object("Code_Picture", "تصویر", False, 102, V_Object.List_View_Type.Hide, True, 19)
+    Public Property Code_Picture As New V_Object("Code_Picture", "تصویر", False, Table_Type.S_Picture, V_Object.List_View_Type.Hide, True, 19)
     Public Property Status As New V_Object("Status", "وضعیت", 7, 0, True, V_Object.List_View_Type.Hide)
     Public Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", 12, 0, True, V_Object.List_View_Type.Hide)
     Public Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", 12, 0, True, V_Object.List_View_Type.Hide)
-    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, 100, V_Object.List_View_Type.Hide, False, 19)
+    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Hide, False, 19)
     Public Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.Text, 50, True, V_Object.List_View_Type.Hide)
 
 
@@ -40,11 +40,11 @@ Public Class W_Transporter
     Public Property Code_W_Transporter As New V_Object("Code_W_Transporter", "کد باربری", V_Object.DataType.Number, 0, True, V_Object.List_View_Type.Show)
     Public Property Name_W_Transporter As New V_Object("Name_W_Transporter", "نام باربری", V_Object.DataType.Text, 100, True, V_Object.List_View_Type.Show)
     Public Property ShortDescription As New V_Object("ShortDescription", "توضیحات کوتاه", V_Object.DataType.Text, 20000, False, V_Object.List_View_Type.Hide)
-    Public Property Code_Picture As New V_Object("Code_Picture", "تصویر", False, 102, V_Object.List_View_Type.Hide, True, 19)
+    Public Property Code_Picture As New V_Object("Code_Picture", "تصویر", False, Table_Type.S_Picture, V_Object.List_View_Type.Hide, True, 19)
     Public Property Status As New V_Object("Status", "وضعیت", 7, 0, True, V_Object.List_View_Type.Hide)
     Public Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", 12, 0, True, V_Object.List_View_Type.Hide)
     Public Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", 12, 0, True, V_Object.List_View_Type.Hide)
-    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, 100, V_Object.List_View_Type.Hide, False, 19)
+    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Hide, False, 19)
     Public Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.Text, 50, True, V_Object.List_View_Type.Hide)
 
 
@@ -63,8 +63,8 @@ End Class
 Public Class W_Output_Items
     Inherits MVC_Classes
     Public Property ID_Output As New V_Object("ID_Output", "کد", 19, 0, True, V_Object.List_View_Type.Show)
-    Public Property Code_W_Output As New V_Object("Code_W_Output", "کد رسید", True, 153, V_Object.List_View_Type.Hide, True, 19)
-    Public Property Code_Product As New V_Object("Code_Product", "کد محصول", True, 130, V_Object.List_View_Type.Hide, True, 19)
+    Public Property Code_W_Output As New V_Object("Code_W_Output", "کد رسید", True, Table_Type.W_Output, V_Object.List_View_Type.Hide, True, 19)
+    Public Property Code_Product As New V_Object("Code_Product", "کد محصول", True, Table_Type.P_Product, V_Object.List_View_Type.Hide, True, 19)
     ''' <summary>
     ''' This must stay below Code_Product, which it reads while the object is being built.
     ''' </summary>

@@ -27,7 +27,7 @@ Public Class V_IN_Out
     Public Property Date_Sanad As New V_Object("Date_Sanad", "تاریخ", V_Object.DataType.DateType, 0, True, V_Object.List_View_Type.Always)
     Public Property Noe_Sanad As New V_Object("Noe_Sanad", "نوع سند", V_Object.DataType.String, 20, False, V_Object.List_View_Type.Always)
 
-    Public Property Code_Product As New V_Object("Code_Product", "کد محصول", True, 130, V_Object.List_View_Type.Always, True, V_Object.DataType.Int)
+    Public Property Code_Product As New V_Object("Code_Product", "کد محصول", True, Table_Type.P_Product, V_Object.List_View_Type.Always, True, V_Object.DataType.Int)
     ''' <summary>
     ''' Keep Code_Product declared above this line, because its DB_Name is read while this
     ''' initializer runs.
@@ -44,7 +44,7 @@ Public Class V_IN_Out
     ''' <summary>
     ''' This uses DefaultCode, whereas V_IN_Out_Center lists the warehouse with Always.
     ''' </summary>
-    Public Property Code_WareHouse As New V_Object("Code_WareHouse", "انبار", True, 105, V_Object.List_View_Type.DefaultCode, True, V_Object.DataType.Int)
-    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, 100, V_Object.List_View_Type.Always, True, V_Object.DataType.Int)
-    Public Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", False, 101, V_Object.List_View_Type.Always, True, V_Object.DataType.Int)
+    Public Property Code_WareHouse As New V_Object("Code_WareHouse", "انبار", True, Table_Type.S_Warehouse, V_Object.List_View_Type.DefaultCode, True, V_Object.DataType.Int)
+    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Always, True, V_Object.DataType.Int)
+    Public Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", False, Table_Type.S_Store, V_Object.List_View_Type.Always, True, V_Object.DataType.Int)
 End Class

@@ -28,7 +28,7 @@ Public Class V_IN_Out_Center
     Public Property Date_Sanad As New V_Object("Date_Sanad", "تاریخ", V_Object.DataType.DateType, 0, True, V_Object.List_View_Type.Always)
     Public Property Noe_Sanad As New V_Object("Noe_Sanad", "نوع سند", V_Object.DataType.String, 20, False, V_Object.List_View_Type.Always)
 
-    Public Property Code_Product As New V_Object("Code_Product", "کد محصول", True, 130, V_Object.List_View_Type.Always, True, V_Object.DataType.Int)
+    Public Property Code_Product As New V_Object("Code_Product", "کد محصول", True, Table_Type.P_Product, V_Object.List_View_Type.Always, True, V_Object.DataType.Int)
     ''' <summary>
     ''' Code_Product must stay declared above this line. Initializers run in order, and its DB_Name
     ''' is read here to correlate the product-name subquery with Table_TMP.
@@ -42,11 +42,11 @@ Public Class V_IN_Out_Center
     Public Property OutPut As New V_Object("OutPut", "خروجی", V_Object.DataType.Short, 0, True, V_Object.List_View_Type.Always)
 
     Public Property ShortDescription As New V_Object("ShortDescription", "توضیحات", V_Object.DataType.String, 20000, False, V_Object.List_View_Type.Always)
-    Public Property Code_WareHouse As New V_Object("Code_WareHouse", "انبار", True, 105, V_Object.List_View_Type.Always, True, V_Object.DataType.Int)
-    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, 100, V_Object.List_View_Type.Always, True, V_Object.DataType.Int)
-    Public Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", False, 101, V_Object.List_View_Type.Always, True, V_Object.DataType.Int)
+    Public Property Code_WareHouse As New V_Object("Code_WareHouse", "انبار", True, Table_Type.S_Warehouse, V_Object.List_View_Type.Always, True, V_Object.DataType.Int)
+    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Always, True, V_Object.DataType.Int)
+    Public Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", False, Table_Type.S_Store, V_Object.List_View_Type.Always, True, V_Object.DataType.Int)
     ''' <summary>
     ''' This supplier column exists only in this model. V_IN_Out has no equivalent.
     ''' </summary>
-    Public Property Code_Provider As New V_Object("Code_Provider", "کد تامین کننده", False, 150, V_Object.List_View_Type.DefaultCode, True, V_Object.DataType.Int)
+    Public Property Code_Provider As New V_Object("Code_Provider", "کد تامین کننده", False, Table_Type.W_Provider, V_Object.List_View_Type.DefaultCode, True, V_Object.DataType.Int)
 End Class

@@ -40,6 +40,6 @@ Public Class WS_Input
     Public Property Status As New V_Object("Status", "وضعیت", V_Object.DataType.Bool_Status, 0, True, V_Object.List_View_Type.ListView_Hide)
     Public Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.Date_Time_With_UserName, 0, True, V_Object.List_View_Type.ListView_Hide)
     Public Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.Date_Time_With_UserName, 0, True, V_Object.List_View_Type.ListView_Hide)
-    Public Property Code_User As New V_Object("Code_User", "کد کاربر", False, 100, V_Object.List_View_Type.ListView_Hide, False, V_Object.DataType.Link)
+    Public Property Code_User As New V_Object("Code_User", "کد کاربر", False, Table_Type.S_User_Setting, V_Object.List_View_Type.ListView_Hide, False, V_Object.DataType.Link)
     Public Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.Str, 50, True, V_Object.List_View_Type.ListView_Hide)
 End Class

@@ -28,7 +28,7 @@ Public Class W_Input
 
     Public Property ShortDescription As New V_Object("ShortDescription", "توضیحات کوتاه", vstring, 20000)
 
-    Public Property Code_Picture As New V_Object("Code_Picture", "تصویر", False, 102, _
+    Public Property Code_Picture As New V_Object("Code_Picture", "تصویر", False, Table_Type.S_Picture, _
                                                         List_View_Type.Non_Visible, True)
 
     Public Property Date_W_Input As New V_Object("Date_W_Input", "تاریخ", Shamsi, 0, True)
@@ -38,7 +38,7 @@ Public Class W_Input
     Public Property CodeClearance As New V_Object("CodeClearance", "شماره بارنامه", vstring, 15, False, _
                                                         List_View_Type.Non_Visible)
 
-    Public Property Code_Provider As New V_Object("Code_Provider", "تامین کننده", True, 150, _
+    Public Property Code_Provider As New V_Object("Code_Provider", "تامین کننده", True, Table_Type.W_Provider, _
                                                         List_View_Type.Non_Visible, True)
 
     ''' <summary>
@@ -50,10 +50,10 @@ Public Class W_Input
             $"(Select {New W_Provider().Name_Provider.DB_Name} From {New W_Provider().Z_Name_Table} F2 Where {Table_TMP}.{Code_Provider.DB_Name}= F2.{Code_Provider.DB_Name})",
             "تامین کننده", vstring, 50, True, List_View_Type.Calculated)
 
-    Public Property Code_User_Transferee As New V_Object("Code_User_Transferee", "تحویل گیرنده", False, 100, _
+    Public Property Code_User_Transferee As New V_Object("Code_User_Transferee", "تحویل گیرنده", False, Table_Type.S_User_Setting, _
                                                         List_View_Type.Non_Visible, True)
 
-    Public Property Code_WareHouse As New V_Object("Code_WareHouse", "انبار", True, 105, _
+    Public Property Code_WareHouse As New V_Object("Code_WareHouse", "انبار", True, Table_Type.S_Warehouse, _
                                                         List_View_Type.Non_Visible, True)
 
 
@@ -85,7 +85,7 @@ Public Class W_Input
 
     Public Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", Datetime_miladi, 0, True, _
                                                         List_View_Type.Non_Visible)
-    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, 100, _
+    Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, _
                                                        List_View_Type.Visible, False)
 
 

@@ -35,7 +35,7 @@ Public Class W_RequestPrice
     ''' <summary>
     ''' 101 matches Table_Type.S_Store.
     ''' </summary>
-    Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", False, 101, , , V_Object.DataType.List)
+    Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", False, Table_Type.S_Store, , , V_Object.DataType.List)
     ''' <summary>
     ''' This reads Code_Store.DB_Name while initializing, and initializers run in declaration
     ''' order. Code_Store must stay declared above this line, or it is still Nothing here.
@@ -52,6 +52,6 @@ Public Class W_RequestPrice
     ''' <summary>
     ''' 100 matches Table_Type.S_User_Setting.
     ''' </summary>
-    Property Code_User As New V_Object("Code_User", "کد کاربر", True, 100, V_Object.List_View_Type.NoVisible, False, V_Object.DataType.List)
+    Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.NoVisible, False, V_Object.DataType.List)
     Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.Varchar, 50, , V_Object.List_View_Type.NoVisible)
 End Class

@@ -14,8 +14,8 @@ Public Class W_RequestPrice_Items : Inherits MVC_Classes
 	End Sub
 
 	Public Property ID_RequestPrice As New V_Object("ID_RequestPrice", "کد", V_Object.DataType.Long, 0, True, V_Object.List_View_Type.True)
-	Public Property Code_W_RequestPrice As New V_Object("Code_W_RequestPrice", "کد رسید", True, 161, V_Object.List_View_Type.Show_Code_And_Link, True, V_Object.DataType.Long)
-	Public Property Code_Product As New V_Object("Code_Product", "کد محصول", True, 130, V_Object.List_View_Type.True, True, V_Object.DataType.Long)
+	Public Property Code_W_RequestPrice As New V_Object("Code_W_RequestPrice", "کد رسید", True, Table_Type.W_RequestPrice, V_Object.List_View_Type.Show_Code_And_Link, True, V_Object.DataType.Long)
+	Public Property Code_Product As New V_Object("Code_Product", "کد محصول", True, Table_Type.P_Product, V_Object.List_View_Type.True, True, V_Object.DataType.Long)
 	''' <summary>
 	''' Code_Product must stay declared above, because its DB_Name is read while this initializer
 	''' runs.

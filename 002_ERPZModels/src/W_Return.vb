@@ -12,22 +12,22 @@ Public Class W_Return : Inherits MVC_Classes
 		Z_Category = Category.Warehouse
 	End Sub
 	Public Property Code_W_Return As New V_Object("Code_W_Return", "کد برگشت", V_Object.DataType.Int, 0, True, V_Object.List_View_Type.True)
-	Public Property Code_Picture As New V_Object("Code_Picture", "تصویر", False, 102, V_Object.List_View_Type.Show_Code_And_Link, True, V_Object.DataType.Long)
+	Public Property Code_Picture As New V_Object("Code_Picture", "تصویر", False, Table_Type.S_Picture, V_Object.List_View_Type.Show_Code_And_Link, True, V_Object.DataType.Long)
 	Public Property Date_W_Return As New V_Object("Date_W_Return", "تاریخ", V_Object.DataType.Date, 0, True, V_Object.List_View_Type.True)
 	Public Property DateClearance As New V_Object("DateClearance", "تاریخ ارسال", V_Object.DataType.Date, 0, False, V_Object.List_View_Type.Show_Code_And_Link)
-	Public Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", True, 101, V_Object.List_View_Type.Show_Code_And_Link, True, V_Object.DataType.Long)
+	Public Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", True, Table_Type.S_Store, V_Object.List_View_Type.Show_Code_And_Link, True, V_Object.DataType.Long)
 	''' <summary>
 	''' Correlated subquery matched to the outer row through Table_TMP. Code_Store must stay
 	''' declared above, because initializers run in declaration order and its DB_Name is read here.
 	''' </summary>
 	Public Property Name_Store As New V_Object("(Select " & New S_Store().Name_Store.DB_Name & " From " & New S_Store().Z_Name_Table & " F2 Where " & Table_TMP & "." & Code_Store.DB_Name & "= F2." & Code_Store.DB_Name & ")", "فروشگاه", V_Object.DataType.String, 50, True, V_Object.List_View_Type.Only_View)
-	Public Property Code_Store_2 As New V_Object("Code_Store_2", "کد فروشگاه مقصد", False, 101, V_Object.List_View_Type.Show_Code_And_Link, True, V_Object.DataType.Long)
+	Public Property Code_Store_2 As New V_Object("Code_Store_2", "کد فروشگاه مقصد", False, Table_Type.S_Store, V_Object.List_View_Type.Show_Code_And_Link, True, V_Object.DataType.Long)
 	''' <summary>
 	''' The destination code is compared with the store table's Code_Store column, so this relies on
 	''' that table keeping that key name.
 	''' </summary>
 	Public Property Name_Store_2 As New V_Object("(Select " & New S_Store().Name_Store.DB_Name & " From " & New S_Store().Z_Name_Table & " F2 Where " & Table_TMP & "." & Code_Store_2.DB_Name & "= F2." & Code_Store.DB_Name & ")", "فروشگاه مقصد", V_Object.DataType.String, 50, True, V_Object.List_View_Type.Only_View)
-	Public Property Code_WareHouse As New V_Object("Code_WareHouse", "انبار", True, 105, V_Object.List_View_Type.Show_Code_And_Link, True, V_Object.DataType.Long)
+	Public Property Code_WareHouse As New V_Object("Code_WareHouse", "انبار", True, Table_Type.S_Warehouse, V_Object.List_View_Type.Show_Code_And_Link, True, V_Object.DataType.Long)
 	Public Property Name_Warehouse As New V_Object("(Select " & New S_Warehouse().Name_Warehouse.DB_Name & " From " & New S_Warehouse().Z_Name_Table & " F2 Where " & Table_TMP & "." & Code_WareHouse.DB_Name & "= F2." & Code_WareHouse.DB_Name & ")", "انبار", V_Object.DataType.String, 50, True, V_Object.List_View_Type.Only_View)
 
 	Public Property NEWID_Faktor As New V_Object("NEWID_Faktor", "NEWID_Faktor", V_Object.DataType.Image, 0, False, V_Object.List_View_Type.Show_Code_And_Link)
@@ -52,7 +52,7 @@ Public Class W_Return : Inherits MVC_Classes
 	Public Property Status As New V_Object("Status", "وضعیت", V_Object.DataType.Status, 0, True, V_Object.List_View_Type.Show_Code_And_Link)
 	Public Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.DateTime, 0, True, V_Object.List_View_Type.Show_Code_And_Link)
 	Public Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.DateTime, 0, True, V_Object.List_View_Type.Show_Code_And_Link)
-	Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, 100, V_Object.List_View_Type.Show_Code_And_Link, False, V_Object.DataType.Long)
+	Public Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Show_Code_And_Link, False, V_Object.DataType.Long)
 	Public Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.String, 50, True, V_Object.List_View_Type.Show_Code_And_Link)
 
 End Class

@@ -19,8 +19,8 @@ Public Class W_Return_Items : Inherits MVC_Classes
 	''' W_Return's Count_Items and Num_Items match on this column's DB_Name, so renaming it changes
 	''' both totals.
 	''' </summary>
-	Public Property Code_W_Return As New V_Object("Code_W_Return", "کد رسید", True, 159, V_Object.List_View_Type.Show_Code_And_Link, True, V_Object.DataType.Long)
-	Public Property Code_Product As New V_Object("Code_Product", "کد محصول", True, 130, V_Object.List_View_Type.True, True, V_Object.DataType.Long)
+	Public Property Code_W_Return As New V_Object("Code_W_Return", "کد رسید", True, Table_Type.W_Return, V_Object.List_View_Type.Show_Code_And_Link, True, V_Object.DataType.Long)
+	Public Property Code_Product As New V_Object("Code_Product", "کد محصول", True, Table_Type.P_Product, V_Object.List_View_Type.True, True, V_Object.DataType.Long)
 	''' <summary>
 	''' Code_Product must stay declared above, because its DB_Name is read while this initializer
 	''' runs.

@@ -5,9 +5,9 @@ Public Class W_Output
     Property Code_W_Output As New V_Object("Code_W_Output", "کد خروج انبار", V_Object.DataType.Int, 0, True, V_Object.List_View_Type.Both)
     Property ShortDescription As New V_Object("ShortDescription", "توضیحات کوتاه", V_Object.DataType.Varchar, 20000, False, V_Object.List_View_Type.Both)
     Property Date_W_Output As New V_Object("Date_W_Output", "تاریخ", V_Object.DataType.DateType, 0, True, V_Object.List_View_Type.Both)
-    Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", True, 101, V_Object.List_View_Type.List, True, V_Object.DataType.Bigint)
+    Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", True, Table_Type.S_Store, V_Object.List_View_Type.List, True, V_Object.DataType.Bigint)
     Property Name_Store As New V_Object($"(Select {New S_Store().Name_Store.DB_Name} From {New S_Store().Z_Name_Table} F2 Where {Table_TMP}.{Code_Store.DB_Name}= F2.{Code_Store.DB_Name})", "فروشگاه", V_Object.DataType.Varchar, 50, True, V_Object.List_View_Type.NoEdit)
-    Property Code_WareHouse As New V_Object("Code_WareHouse", "انبار", True, 105, V_Object.List_View_Type.List, True, V_Object.DataType.Bigint)
+    Property Code_WareHouse As New V_Object("Code_WareHouse", "انبار", True, Table_Type.S_Warehouse, V_Object.List_View_Type.List, True, V_Object.DataType.Bigint)
     Property Name_Warehouse As New V_Object($"(Select {New S_Warehouse().Name_Warehouse.DB_Name} From {New S_Warehouse().Z_Name_Table} F2 Where {Table_TMP}.{Code_WareHouse.DB_Name}= F2.{Code_WareHouse.DB_Name})", "انبار", V_Object.DataType.Varchar, 50, True, V_Object.List_View_Type.NoEdit)
     Property Code_Factor As New V_Object("Code_Factor", "شماره فاکتور", V_Object.DataType.Bigint, 0, True, V_Object.List_View_Type.Both)
     Property ID_Transport As New V_Object($"(Select 'کد ارسال : '+ ltrim({New W_Transport().Code_W_Transport.DB_Name}) From {New W_Transport().Z_Name_Table} F2 Where {Table_TMP}.{Code_W_Output.DB_Name}= F2.{Code_W_Output.DB_Name})", "وضعیت", V_Object.DataType.Varchar, 50, True, V_Object.List_View_Type.NoEdit)
@@ -17,7 +17,7 @@ Public Class W_Output
     Property Status As New V_Object("Status", "وضعیت", V_Object.DataType.TinyInt, 0, True, V_Object.List_View_Type.List)
     Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.DateTime, 0, True, V_Object.List_View_Type.List)
     Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.DateTime, 0, True, V_Object.List_View_Type.List)
-    Property Code_User As New V_Object("Code_User", "کد کاربر", True, 100, V_Object.List_View_Type.Both, False, V_Object.DataType.Bigint)
+    Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.Both, False, V_Object.DataType.Bigint)
     Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.Varchar, 50, True, V_Object.List_View_Type.List)
 
     Sub New()
@@ -36,8 +36,8 @@ End Class
 Public Class W_Input_Items
     Inherits MVC_Classes
     Property ID_Input As New V_Object("ID_Input", "کد", V_Object.DataType.Bigint, 0, True, V_Object.List_View_Type.Both)
-    Property Code_W_Input As New V_Object("Code_W_Input", "کد رسید", True, 151, V_Object.List_View_Type.List, True, V_Object.DataType.Bigint)
-    Property Code_Product As New V_Object("Code_Product", "کد محصول", True, 130, V_Object.List_View_Type.Both, True, V_Object.DataType.Bigint)
+    Property Code_W_Input As New V_Object("Code_W_Input", "کد رسید", True, Table_Type.W_Input, V_Object.List_View_Type.List, True, V_Object.DataType.Bigint)
+    Property Code_Product As New V_Object("Code_Product", "کد محصول", True, Table_Type.P_Product, V_Object.List_View_Type.Both, True, V_Object.DataType.Bigint)
     Property Name_Product As New V_Object($"(Select {New P_Product().Name_Product.DB_Name} From {New P_Product().Z_Name_Table} F2 Where {Table_TMP}.{Code_Product.DB_Name}= F2.{Code_Product.DB_Name})", "نام محصول", V_Object.DataType.Varchar, 50, True, V_Object.List_View_Type.NoEdit)
     Property Num_Factor As New V_Object("Num_Factor", "تعداد در فاکتور", V_Object.DataType.Int, 0, True, V_Object.List_View_Type.Both)
     Property Num_Recive As New V_Object("Num_Recive", "تعداد تحویلی", V_Object.DataType.Int, 0, True, V_Object.List_View_Type.Both)
