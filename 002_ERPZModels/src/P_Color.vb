@@ -25,9 +25,6 @@ Public Class P_Color
 
     Property SN_Color As New V_Object("SN_Color", "سریال", V_Object.DataType.Varchar, 3, , V_Object.List_View_Type.Columns)
     Property Color_RGP As New V_Object("Color_RGP", "Color_RGP", V_Object.DataType.Int, , , V_Object.List_View_Type.NoVisible)
-    ''' <summary>
-    ''' 135 matches Table_Type.P_Category, the list this column draws from.
-    ''' </summary>
     Property Code_P_Category As New V_Object("Code_P_Category ", "دسته بندی اصلی", False, Table_Type.P_Category, , , V_Object.DataType.List)
     Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.Date_Time, , , V_Object.List_View_Type.NoVisible)
 

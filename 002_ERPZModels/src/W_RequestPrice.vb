@@ -32,9 +32,6 @@ Public Class W_RequestPrice
     Property Count_Items As New V_Object(String.Format("(Select Count(*) From {0} F2 Where F2.{1} = {2}.{1})", New W_RequestPrice_Items().Z_Name_Table, New W_RequestPrice_Items().Code_W_RequestPrice.DB_Name, Table_TMP), "تعداد اقلام", V_Object.DataType.Varchar, 50, , V_Object.List_View_Type.Column_New)
 
 
-    ''' <summary>
-    ''' 101 matches Table_Type.S_Store.
-    ''' </summary>
     Property Code_Store As New V_Object("Code_Store", "کد فروشگاه", False, Table_Type.S_Store, , , V_Object.DataType.List)
     ''' <summary>
     ''' This reads Code_Store.DB_Name while initializing, and initializers run in declaration
@@ -49,9 +46,6 @@ Public Class W_RequestPrice
     Property Date_Create As New V_Object("Date_Create", "تاریخ ثبت اولیه", V_Object.DataType.Date_Time, , , V_Object.List_View_Type.NoVisible)
     Property Date_Update As New V_Object("Date_Update", "آخرین تغییرات", V_Object.DataType.Date_Time, , , V_Object.List_View_Type.NoVisible)
 
-    ''' <summary>
-    ''' 100 matches Table_Type.S_User_Setting.
-    ''' </summary>
     Property Code_User As New V_Object("Code_User", "کد کاربر", True, Table_Type.S_User_Setting, V_Object.List_View_Type.NoVisible, False, V_Object.DataType.List)
     Property Save_Setting As New V_Object("Save_Setting", "Save_Setting", V_Object.DataType.Varchar, 50, , V_Object.List_View_Type.NoVisible)
 End Class
