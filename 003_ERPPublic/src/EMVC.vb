@@ -354,7 +354,7 @@ Public Class EMVC
             Me.List_View = List_View
             Select Case xDataType
                 Case DataType.Int_, DataType.SL_Code, DataType.SH_List
-                    If xDataType_SH = DataType.BigInt_ Then
+                    If xDataType_SH <> DataType.Int_ Then
                         Type = SqlDbType.BigInt
                         Me.Max_Len = 14
                     Else
