@@ -294,7 +294,7 @@ Public Class EMVC
             End Select
         End Function
         Public Function Set_RPT_Param_Like(Value As Object, Name_Table As String) As String
-            Return " AND " & Name_Table & DB_Name & " Like '%" & Convert.ToString(Value).Replace("'", "''") & "%'"
+            Return " AND " & Name_Table & DB_Name & " Like " & SQL_Text("%" & Convert.ToString(Value) & "%")
         End Function
         Public Function Set_RPT_Param(Value As Object, Name_Table As String) As String
             Select Case xDataType
