@@ -892,7 +892,6 @@ Partial Public Class UC_Grid
                 If saveFileDialog1.ShowDialog() = DialogResult.OK Then
                     Using xStream As System.IO.Stream = saveFileDialog1.OpenFile()
                         gridExExporter1.Export(xStream)
-                        xStream.Close()
                     End Using
                     MessageBox.Show(" فایل " & " " & saveFileDialog1.FileName & vbNewLine & _
                                     "  در مسیر انتخابی ذخیره شد ")

@@ -79,7 +79,6 @@ Public Class UC_WebCame
                 Using Src As New Bitmap(ms)
                     Me.PictureBox1.Image = New Bitmap(Src)
                 End Using
-                ms.Close()
             End Using
         End If
     End Sub
