@@ -183,7 +183,9 @@ Public Class UC_Barcode
     Private Sub TextBox_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt.LostFocus, txt_Code.LostFocus
         On Error Resume Next
         sender.BackColor = Color.White
-        ' Leaving either box reloads the data for the current code.
+        ' Leaving either box reloads the data for the current code; moving into the suggestion
+        ' list keeps the typed name.
+        If ListBox1.ContainsFocus Then Exit Sub
         L_Data()
     End Sub
     Private Sub Cmd_Select_LostFocus(sender As Object, e As EventArgs) Handles Cmd_Select.LostFocus
@@ -251,6 +253,7 @@ Public Class UC_Barcode
     Public Sub Clear()
         txt.Text = vbNullString
         txt_Code.Text = vbNullString
+        ToltHelp.SetToolTip(Cmd_Select, Nothing)
         zChange()
     End Sub
     Private Sub Cmd_Select_Click(sender As Object, e As EventArgs) Handles Cmd_Select.Click
@@ -333,7 +336,7 @@ Public Class UC_Barcode
             Cmd_Select_Click(Cmd_Select, Nothing)
             Exit Sub
         End If
-        Dim xCode As Long = Find_Code(ListBox1.Text)
+        Dim xCode As Long = Find_Code(txt.Text)
         ' A name with no match clears the code instead of keeping the old one.
         If xCode = 0 Then
             txt_Code.Clear()
@@ -403,7 +406,7 @@ Public Class UC_Barcode
         zChange()
         If IS_NextFocus Then Me.FindForm.SelectNextControl(Me, True, True, True, True)
     End Sub
-    Private Sub Me_Leave(sender As Object, e As EventArgs) Handles Me.Leave
+    Private Sub Me_Leave(sender As Object, e As EventArgs) Handles Me.Leave, ListBox1.LostFocus
         ' Focusing the list counts as leaving this control because the list belongs to the parent
         ' form, so it must stay visible in that case.
         If ListBox1.Focused = True Then Exit Sub

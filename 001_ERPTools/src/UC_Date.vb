@@ -105,12 +105,10 @@ Public Class UC_Date
 
     Dim PDate As New System.Globalization.PersianCalendar
     Private Function Mdl_Date_To_Miladi() As Date
-        ' An empty year returns Nothing, which is Date.MinValue.
-        If txt_Sal.Text = vbNullString Then Return Nothing
+        ' An empty year, month or shown day returns Nothing, which is Date.MinValue.
+        If txt_Sal.Text = vbNullString Or txt_Mah.Text = vbNullString Or (Z_Roz_Visible And txt_Roz.Text = vbNullString) Then Return Nothing
 
-        ' The box texts are converted to Integer implicitly. Month and day must hold numbers
-        ' whenever the year is set. PersianCalendar throws for a day the month lacks, such as day
-        ' 30 of month 12 outside a leap year.
+        ' The box texts are converted to Integer implicitly.
         Dim M_Date As Date = PDate.ToDateTime(txt_Sal.Text, txt_Mah.Text, If(Z_Roz_Visible, txt_Roz.Text, "1"), 0, 0, 0, 0)
         Return M_Date
     End Function
@@ -311,14 +309,15 @@ Public Class UC_Date
             Case txt_Roz.Name
                 Dim xx As Double = Microsoft.VisualBasic.Val(txt_Mah.Text)
                 ' Val("") is 0, so an empty month allows up to 31. Months 7 and above allow only
-                ' 30. An over-limit day is reset to "01", not clamped.
+                ' 30, and month 12 of a common year 29. An over-limit day is reset to "01", not
+                ' clamped.
                 If xx < 7 Then
                     If Microsoft.VisualBasic.Val(sender.Text) > 31 Then
                         sender.Text = "01"
                         sender.Selectall()
                     End If
                 ElseIf xx >= 7 Then
-                    If Microsoft.VisualBasic.Val(sender.Text) > 30 Then
+                    If Microsoft.VisualBasic.Val(sender.Text) > If(xx = 12 AndAlso Microsoft.VisualBasic.Val(txt_Sal.Text) > 0 AndAlso Not PDate.IsLeapYear(Microsoft.VisualBasic.Val(txt_Sal.Text)), 29, 30) Then
                         sender.Text = "01"
                         sender.Selectall()
                     End If

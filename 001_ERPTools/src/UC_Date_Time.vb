@@ -137,9 +137,9 @@ Public Class UC_Date_Time
     ''' <returns>Function</returns>
     ''' <remarks></remarks>
     Private Function Mdl_Date_To_Miladi() As Date
-        ' With no year, Miladi_Value returns DateTime.MinValue. Empty hour or minute count as 0
-        ' through Val.
-        If txt_Sal.Text = Nothing Then Return Nothing
+        ' With no year, month or day, Miladi_Value returns DateTime.MinValue. Empty hour or minute
+        ' count as 0 through Val.
+        If txt_Sal.Text = Nothing Or txt_Mah.Text = Nothing Or txt_Roz.Text = Nothing Then Return Nothing
         Dim Time_Shamsi As Date = PDate.ToDateTime(txt_Sal.Text, txt_Mah.Text, txt_Roz.Text, Val(txt_H.Text), Val(txt_M.Text), 0, 0)
         Return Time_Shamsi
     End Function
@@ -332,9 +332,9 @@ Public Class UC_Date_Time
                 End If
 
             Case txt_Roz.Name
-                ' Days 1 to 31 are allowed for months below 7 and 1 to 30 from month 7 on, month
-                ' 12 included. An empty month counts as 0, so 31 applies. A day over the limit
-                ' resets to "01".
+                ' Days 1 to 31 are allowed for months below 7 and 1 to 30 from month 7 on, but 29 in
+                ' month 12 of a common year. An empty month counts as 0, so 31 applies. A day over
+                ' the limit resets to "01".
                 Select Case Val(txt_Mah.Text)
                     Case Is < 7
                         If Val(sender.Text) > 31 Then
@@ -344,7 +344,7 @@ Public Class UC_Date_Time
                         End If
 
                     Case Is >= 7
-                        If Val(sender.Text) > 30 Then
+                        If Val(sender.Text) > If(Val(txt_Mah.Text) = 12 AndAlso Val(txt_Sal.Text) > 0 AndAlso Not PDate.IsLeapYear(Val(txt_Sal.Text)), 29, 30) Then
                             sender.Text = "01"
                             sender.Selectall()
 

@@ -250,6 +250,7 @@ Public Class UC_List_Multi
         ListBox1.Items.Clear()
         List_Name.Clear()
         List_Selected.Clear()
+        ToltHelp.SetToolTip(Cmd_Select, Nothing)
         zChange()
     End Sub
 
@@ -271,7 +272,7 @@ Public Class UC_List_Multi
     Private Sub txtName_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txt.KeyDown
         If e.KeyData = Keys.Down Or e.KeyData = Keys.Up Then
             ListBox1.Focus()
-            ListBox1.SelectedIndex = 0
+            If ListBox1.Items.Count > 0 Then ListBox1.SelectedIndex = 0
             ListBox1.Visible = True
         End If
     End Sub

@@ -276,7 +276,8 @@ Public Class UC_Lists
         On Error Resume Next
         sender.BackColor = Color.White
         ' Leaving either box reloads the name from the code, so a typed code fills in its name or
-        ' is cleared if unknown.
+        ' is cleared if unknown. Moving into the suggestion list keeps the typed name.
+        If ListBox1.ContainsFocus Then Exit Sub
         L_Data()
     End Sub
 
@@ -354,6 +355,7 @@ Public Class UC_Lists
     Sub Clear()
         txt.Text = Nothing
         txt_Code.Text = Nothing
+        ToltHelp.SetToolTip(Cmd_Select, Nothing)
         zChange()
     End Sub
 
@@ -443,9 +445,9 @@ Public Class UC_Lists
             Exit Sub
         End If
 
-        ' The code comes from the selected suggestion, not from what was typed. A name with no
-        ' match gives 0, and the code box is cleared.
-        Dim Out As Long = Find_Code(ListBox1.Text)
+        ' The code is looked up from the typed name. A name with no match gives 0, and the code
+        ' box is cleared.
+        Dim Out As Long = Find_Code(txt.Text)
         If Out = Nothing Then
             txt_Code.Clear()
         Else
@@ -526,7 +528,7 @@ Public Class UC_Lists
 
 #End Region
 
-    Private Sub Me_Leave(sender As Object, e As EventArgs) Handles Me.Leave
+    Private Sub Me_Leave(sender As Object, e As EventArgs) Handles Me.Leave, ListBox1.LostFocus
         ' The list belongs to the form, so moving focus into it counts as leaving this control; it
         ' stays open in that case.
         If ListBox1.Focused = False Then

@@ -196,7 +196,9 @@ Public Class UC_SubChild : Inherits UC_Object
     Private Sub TextBox_LostFocus(sender As System.Object, e As System.EventArgs) Handles txt_Code.LostFocus, txt.LostFocus
         On Error Resume Next
         sender.BackColor = Color.White
-        ' Leaving either box reloads the name from the code, so the two stay paired.
+        ' Leaving either box reloads the name from the code, so the two stay paired. Moving into
+        ' the suggestion list keeps the typed name.
+        If ListBox1.ContainsFocus Then Exit Sub
         L_Data()
     End Sub
     Private Sub Cmd_Select_LostFocus(sender As System.Object, e As System.EventArgs) Handles Cmd_Select.LostFocus
@@ -339,9 +341,9 @@ Public Class UC_SubChild : Inherits UC_Object
             If txt.Text = "" Then
                 Cmd_Select_Click(Cmd_Select, Nothing)
             Else
-                ' The code is looked up from the selected suggestion, not from the typed text. If
-                ' the host returns zero, the code is cleared.
-                Dim Code_Data As Long = Find_Code(ListBox1.Text)
+                ' The code is looked up from the typed name. If the host returns zero, the code is
+                ' cleared.
+                Dim Code_Data As Long = Find_Code(txt.Text)
                 If Code_Data = 0 Then
                     txt_Code.Clear()
                 Else
@@ -428,7 +430,7 @@ Public Class UC_SubChild : Inherits UC_Object
 
     End Sub
 
-    Private Sub Me_Leave(sender As Object, e As EventArgs) Handles Me.Leave
+    Private Sub Me_Leave(sender As Object, e As EventArgs) Handles Me.Leave, ListBox1.LostFocus
         ' The list sits on the parent form, so moving into it raises Leave. The list stays visible
         ' in that case.
         If ListBox1.Focused = False Then

@@ -180,6 +180,7 @@ Public Class UC_SubChild_Multi
         Me.txt.Text = Nothing
         List_Selected = New List(Of Long)
         List_Name = New List(Of String)
+        ToltHelp.SetToolTip(Cmd_Select, Nothing)
         ZChange()
     End Sub
 

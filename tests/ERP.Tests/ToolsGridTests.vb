@@ -381,8 +381,15 @@ Public Class ToolsGridTests
         Name_Box.Text = ""
         Type_Text(Name_Box, "Pe")
         Raise(Name_Box, "OnKeyDown", New KeyEventArgs(Keys.Down))
+        Assert.Equal("Pe", Name_Box.Text)
         Raise(Ctl(Of ListBox)(Host, "ListBox1"), "OnKeyPress", New KeyPressEventArgs(ChrW(Keys.Enter)))
         Assert.Equal((2.0, 1012.0, "Pear", 4), (S.Code, S.Value, Name_Box.Text, Keylost))
+
+        ' A whole name typed and Enter give its code.
+        Name_Box.Focus()
+        Name_Box.Text = "Fig"
+        Raise(Name_Box, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+        Assert.Equal(3.0, S.Code)
     End Sub
 
     <Fact>
@@ -413,6 +420,11 @@ Public Class ToolsGridTests
         Assert.Equal(("1,2,3", "Red,Green,Blue", 1), (M.Value, Ctl(Of TextBox)(M, "txt").Text, Keylost))
         M.Clear()
         Assert.Null(M.Value)
+        ' Cleared, the same codes again are a change.
+        Dim Changed As Integer
+        AddHandler M.Z_Change, Sub(sender) Changed += 1
+        M.Value = "1,2,3"
+        Assert.Equal(1, Changed)
     End Sub
 
     ''' <summary>The name of the control that a click on the middle of button Name reaches.</summary>

@@ -187,6 +187,15 @@ Public Class ToolsInputTests
             Assert.Equal("1403/01/05-09:30", Time.Value)
             Assert.Equal(New Date(2024, 3, 24, 9, 30, 0), Time.Miladi_Value)
             Assert.Equal({Day, Time}, Lost.ToArray())
+            ' Month 12 of the common year 1404 has no day 30; without a day there is no date yet.
+            For Each Box As Control In {Day, Time}
+                Ctl(Of TextBox)(Box, "txt_Sal").Text = "1404"
+                Ctl(Of TextBox)(Box, "txt_Mah").Text = "12"
+                Ctl(Of TextBox)(Box, "txt_Roz").Text = "30"
+                Assert.Equal("01", Ctl(Of TextBox)(Box, "txt_Roz").Text)
+                Ctl(Of TextBox)(Box, "txt_Roz").Text = ""
+            Next
+            Assert.Equal((Date.MinValue, Date.MinValue), (Day.Miladi_Value, Time.Miladi_Value))
             Dim Before As Date = Now.AddDays(2).AddMinutes(-1)
             Time.Reset_Date(2)
             Assert.InRange(Time.Miladi_Value, Before, Now.AddDays(2))
@@ -309,6 +318,7 @@ Public Class ToolsInputTests
             Dim List = Ctl(Of ListBox)(F, "ListBox1")
             Assert.Equal({"پنیر"}, List.Items.Cast(Of String)())
             Key_Down(Name, Keys.Down)
+            Assert.Equal("پ", Name.Text)
             Press(List, ChrW(13))
             Assert.Equal(3.0, F.Category.Value)
             Assert.Equal("پنیر", Name.Text)
@@ -373,6 +383,18 @@ Public Class ToolsInputTests
             Ctl(Of Button)(Tree, "cmd_Select").PerformClick()
             Assert.Equal(6.0, F.Category.Value)
             Assert.Equal("ماست محلی", Name.Text)
+
+            ' A whole name typed and Enter give its code.
+            Name.Focus()
+            Name.Text = "شیر"
+            Key_Down(Name, Keys.Enter)
+            Assert.Equal(2.0, F.Category.Value)
+            ' Cleared, the same code again is a change.
+            Dim Changed As Integer
+            AddHandler F.Category.Z_Change, Sub(sender) Changed += 1
+            F.Category.Value = 0
+            F.Category.Value = 2
+            Assert.Equal(2, Changed)
         Finally
             F.Dispose()
         End Try
@@ -429,6 +451,10 @@ Public Class ToolsInputTests
             End If
         End Sub
 
+        Private Sub Product_Z_Get_Data_By_Name(sender As Object, ByRef Code_Data As Long, ByRef Name_Data As String) Handles Product.Z_Get_Data_By_Name
+            If Name_Data = "شیر پاکتی" Then Code_Data = 6260100
+        End Sub
+
         Private Sub Product_Z_Not_Fount(sender As Object, ByRef Barcode As String) Handles Product.Z_Not_Fount
             Heard.Add("not found " & Barcode)
         End Sub
@@ -466,6 +492,28 @@ Public Class ToolsInputTests
             Assert.Equal("not found 999", F.Heard(0))
             Assert.DoesNotContain("enter", F.Heard)
             Assert.Equal("کالا: خالی است", Balloon_Text())
+
+            ' Moving into the suggestion list keeps a typed name, and the list hides once the focus
+            ' leaves it; a whole name typed and Enter give its code.
+            F.Product.Clear()
+            Dim Name = Ctl(Of TextBox)(F.Product, "txt")
+            Name.Focus()
+            Name.Text = "شیر"
+            Key_Down(Name, Keys.Down)
+            Assert.Equal("شیر", Name.Text)
+            Ctl(Of TextBox)(F.Next_Box, "txt").Focus()
+            Application.DoEvents()
+            Assert.False(Ctl(Of ListBox)(F, "ListBox1").Visible)
+            Name.Focus()
+            Name.Text = "شیر پاکتی"
+            Key_Down(Name, Keys.Enter)
+            Assert.Equal("6260100", F.Product.Value)
+            ' Cleared, the same code again is a change.
+            Dim Changed As Integer
+            AddHandler F.Product.Z_Change, Sub(sender) Changed += 1
+            F.Product.Value = ""
+            F.Product.Value = "6260100"
+            Assert.Equal(2, Changed)
         Finally
             F.Dispose()
         End Try
@@ -511,6 +559,15 @@ Public Class ToolsInputTests
             Assert.Equal("فروشگاه,مرکزی", Ctl(Of TextBox)(MSH, "txt").Text)
             MSH.Value = ""
             Assert.Null(MSH.Value)
+
+            ' Cleared, its list is empty until it is shown again, and an arrow key moves into it; the
+            ' same code again is a change.
+            Dim Changed As Integer
+            AddHandler Multi.Z_Change, Sub(sender) Changed += 1
+            Multi.Value = ""
+            Key_Down(Ctl(Of TextBox)(Multi, "txt"), Keys.Down)
+            Multi.Value = "7"
+            Assert.Equal(2, Changed)
         Finally
             F.Dispose()
         End Try
