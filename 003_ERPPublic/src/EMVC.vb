@@ -307,7 +307,7 @@ Public Class EMVC
         End Function
         Public Function Set_RPT_Param_In(Value As Object, Name_Table As String) As String
             If Value = Nothing Then Value = "00"
-            Return " AND " & Name_Table & DB_Name & " IN (" & Value & ")"
+            Return " AND " & Name_Table & DB_Name & " IN (" & String.Join(",", Convert.ToString(Value).Split(","c).Select(AddressOf SQL_Num)) & ")"
 
         End Function
         Public Function DB_Name_Cpation(Optional First_Char As String = ",") As String

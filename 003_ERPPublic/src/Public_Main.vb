@@ -171,7 +171,7 @@ Public Module Public_Main
         Dim Min As String = "000" & Version(2)
         Dim Build As String = "0000" & Version(3)
 
-        MyVersion = Version(0) & Version(1) & Right(Min, 3) & Right(Build, 4)
+        MyVersion = Version(0) & Right("000" & Version(1), 3) & Right(Min, 3) & Right(Build, 4)
         Return CDbl(MyVersion)
     End Function
 

@@ -241,6 +241,7 @@ Public Class ModelsTests
         Assert.Equal(" AND C.Name_EN = 'Ma''arif'", Model.Name_EN.Set_RPT_Param("Ma'arif", "C."))
         Assert.Equal(" AND C.Code_S_Country IN (1,2)", Model.Code_S_Country.Set_RPT_Param_In("1,2", "C."))
         Assert.Equal(" AND C.Code_S_Country IN (00)", Model.Code_S_Country.Set_RPT_Param_In(Nothing, "C."))
+        Assert.Equal(" AND C.Name_EN IN ('Tehran','Karaj')", Model.Name_EN.Set_RPT_Param_In("Tehran,Karaj", "C."))
     End Sub
 
     <Fact>

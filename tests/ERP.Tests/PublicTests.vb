@@ -62,8 +62,9 @@ Public Class PublicTests
         Dim Packed As Byte() = Zip("متن فارسی", "a.txt", "P@ss")
         Assert.Equal("متن فارسی", UnZip(Packed, "P@ss"))
         Assert.Null(UnZip(Packed, "wrong"))
-        Assert.Equal(120030004.0, Version_Format("1.2.3.4"))
+        Assert.Equal(10020030004.0, Version_Format("1.2.3.4"))
         Assert.True(Version_Format("1.2.10.0") > Version_Format("1.2.9.15"))
+        Assert.True(Version_Format("11.0.0.0") > Version_Format("1.10.0.0"))
         Assert.Equal(0.0, Version_Format(Nothing))
     End Sub
 
