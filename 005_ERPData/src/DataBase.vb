@@ -640,15 +640,15 @@ Close_Err:
 
                     t.AppendFormat(" varchar({0}) ", IIf(table.Columns(iCtr).MaxLength() = -1, 4000, table.Columns(iCtr).MaxLength()))
 
-                Case "SYSTEM.Single"
+                Case "SYSTEM.SINGLE"
 
 
-                    t.Append(" Single")
+                    t.Append(" real")
                     AllowInt = True
-                Case "SYSTEM.Double"
+                Case "SYSTEM.DOUBLE"
 
 
-                    t.Append(" Bigint")
+                    t.Append(" float")
                     AllowInt = True
                 Case "SYSTEM.DECIMAL"
 

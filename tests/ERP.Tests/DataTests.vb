@@ -65,14 +65,18 @@ Public Class DataTests
         End With
         Table.Columns.Add("Name", GetType(String)).MaxLength = 50
         Table.Columns.Add("Price", GetType(Decimal)).DefaultValue = 5D
+        Table.Columns.Add("Rate", GetType(Single))
+        Table.Columns.Add("Weight", GetType(Double))
         Table.Columns.Add("Made", GetType(DateTime)).Caption = "<c><defaultValue>getdate()</defaultValue></c>"
         Table.PrimaryKey = {Table.Columns("ID")}
 
         Dim Sql As String = New DataBase().GetCreateTableSql(Table, "T_Item")
-        Assert.Equal("CREATE TABLE [T_Item] (" & vbLf & vbTab & "[ID] int IDENTITY(1,1) NOT NULL," & vbLf & vbTab & "[Name] varchar(50) ," & vbLf & vbTab & "[Price] Decimal(18, 6)," & vbLf & vbTab & "[Made] datetime," &
+        Assert.Equal("CREATE TABLE [T_Item] (" & vbLf & vbTab & "[ID] int IDENTITY(1,1) NOT NULL," & vbLf & vbTab & "[Name] varchar(50) ," & vbLf & vbTab & "[Price] Decimal(18, 6)," & vbLf & vbTab & "[Rate] real," & vbLf & vbTab & "[Weight] float," & vbLf & vbTab & "[Made] datetime," &
                      vbLf & vbTab & "CONSTRAINT PK_T_Item PRIMARY KEY (ID)" & vbLf & ");" & vbLf &
                      vbLf & "ALTER TABLE T_Item ADD CONSTRAINT [DF_T_Item_Name]  Default ('') FOR [Name];" &
                      vbLf & "ALTER TABLE T_Item ADD CONSTRAINT [DF_T_Item_Price]  Default (0) For [Price];" &
+                     vbLf & "ALTER TABLE T_Item ADD CONSTRAINT [DF_T_Item_Rate]  Default (0) For [Rate];" &
+                     vbLf & "ALTER TABLE T_Item ADD CONSTRAINT [DF_T_Item_Weight]  Default (0) For [Weight];" &
                      vbLf & "ALTER TABLE T_Item ADD CONSTRAINT [DF_T_Item_Made]  DEFAULT (getdate()) FOR [Made];", Sql)
     End Sub
 
